@@ -1,0 +1,4 @@
+Partial Class Ladder
+    Inherits System.Windows.Forms.UserControl
+
+End Class

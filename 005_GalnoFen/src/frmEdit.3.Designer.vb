@@ -1,0 +1,56 @@
+Partial Class frmEdit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EnviarAlPLCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrGen As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbLinToolStripStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbColToolStripStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnRecibirDelPLC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnExpan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSize18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents lbSts As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnAnálisisUsoInstrucciones As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnInstrucciones As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbInstrucciones As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents mnInstruccionePegar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInstruccionesInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEQUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBuscar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBuscarSiguiente As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBuscarAnterior As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnColores As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents mnDescompilar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnROMPLC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRotarPosiciónPaneles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnTipografía As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mmnEnviarCompiladoCP12x As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInterrogarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmEdit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnIniciarMaximizadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnMonitorVariables As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDisplayGrande As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnLastFile16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExportarIOAPlanilla As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnPasarAModoProgramar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInspeccionarEQUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEQUsSeleccionar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbEQU As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents mnPegarEQUPrg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBuscarEQUEnTodas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnGuardarForzado As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInsertarInstrucción As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInsertarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInsertarEQUFijo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEnviarEnUnSoloClic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ddCom As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnInfoProyecto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnAbrirArchivoÚnico As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picPrj As System.Windows.Forms.PictureBox
+    Friend WithEvents picFile As System.Windows.Forms.PictureBox
+    Friend WithEvents mnBuscarYReemplazar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnInspeccionarEQUsFijos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEnviarEnUnSoloClicModoBroadcast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnListarInstrucciones As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInfoRomPLC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnVerÚltimaDepuración As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnTextoAvanzado As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnAMayúsculas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnAMinúsculas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMonitorDepuración As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnAutonumerarVariables As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnLicencias As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnVerLicenciasInstaladas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInstalarLicencia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExportarEQUs As System.Windows.Forms.ToolStripMenuItem
+End Class

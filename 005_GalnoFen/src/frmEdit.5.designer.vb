@@ -1,0 +1,49 @@
+Partial Class frmEdit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnImportarEQUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnAnalizarBinario As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnVersiónCompilador As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LadderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnCanalProgramación As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtEval As NumericTextBox.NumericTextBox1
+    Friend WithEvents mnSalvarMemoriaRetentiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRecuperarMemoriaRetentiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnCapitalizar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnIdentar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdChkUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmrUpdateSoftware As System.Windows.Forms.Timer
+    Friend WithEvents mnSaveCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRecientes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnÚltimoPrograma As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnPermitirOrdenarVariablesPorColumna As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnOrdenamientoInteligentePorDirecciones As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnShowItemInf_LDR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrTasks As System.Windows.Forms.Timer
+    Friend WithEvents mnSímbolos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnListaDeDestinoDeSaltos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picObtarex As System.Windows.Forms.PictureBox
+    Friend WithEvents picObtarexAni As System.Windows.Forms.PictureBox
+    Friend WithEvents mnImportarYMezclarEQUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlCalc As System.Windows.Forms.Panel
+    Friend WithEvents mnInsertarDestinoDeSalto As ToolStripMenuItem
+    Friend WithEvents mnAsignarNombresAEntradasYSalidasVacíasAlCrearOCragar As ToolStripMenuItem
+    Friend WithEvents mnForzarAsignarNombresAEntradasYSalidasVacías As ToolStripMenuItem
+    Friend WithEvents mnSubirFuenteDelProgramaAlPLCToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnBajarFuenteDelProgramaDesdePLCToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents ExportEasyBuilderToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnLastFile17 As ToolStripMenuItem
+    Friend WithEvents mnLastFile18 As ToolStripMenuItem
+    Friend WithEvents mnLastFile19 As ToolStripMenuItem
+    Friend WithEvents mnLastFile20 As ToolStripMenuItem
+    Friend WithEvents pnlCalculator As Panel
+    Friend WithEvents btn_0 As Button
+    Friend WithEvents btn_pi As Button
+    Friend WithEvents btn_to_mem As Button
+    Friend WithEvents btn_mr As Button
+    Friend WithEvents btn_mplus As Button
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnEdit As ToolStripMenuItem
+    Friend WithEvents mnMenuEdit As ToolStripMenuItem
+    Friend WithEvents tabCode As TabControl
+    Friend WithEvents TabPage13 As TabPage
+    Friend WithEvents imlTabs As ImageList
+    Friend WithEvents ContextMenuTABs As ContextMenuStrip
+    Friend WithEvents mnCerrar As ToolStripMenuItem
+    Friend WithEvents mnAñadirPestaña As ToolStripMenuItem
+    Friend WithEvents mnComentarSelecto As ToolStripMenuItem
+    Friend WithEvents mnRemoverComentario As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ContextMenuLabelNum As ContextMenuStrip
+    Friend WithEvents mnAlternarMarcador As ToolStripMenuItem
+    Friend WithEvents mnBMSiguiente As ToolStripMenuItem
+    Friend WithEvents mnBMAnterior As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents mnBMBorrarTodos As ToolStripMenuItem
+    Friend WithEvents mnInspeccionarEQU As ToolStripMenuItem
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents opStpb2 As RadioButton
+    Friend WithEvents opStpb1 As RadioButton
+    Friend WithEvents opParE As RadioButton
+    Friend WithEvents opParO As RadioButton
+    Friend WithEvents opParN As RadioButton
+    Friend WithEvents mnAgregarComoEQU As ToolStripMenuItem
+    Friend WithEvents cmsDtGrid As ContextMenuStrip
+    Friend WithEvents Rtf_1 As ICSharpCode.TextEditor.TextEditorControl
+    Friend WithEvents mnBuscarEnInstrucciones As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents cmdPrjInf As Button
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents scEditor As SplitContainer
+    Friend WithEvents chkLckPnl As CheckBox
+    Friend WithEvents ImageList1 As ImageList
+    Friend WithEvents splRightPanel As SplitContainer
+    Friend WithEvents tabPanel As TabControl
+    Friend WithEvents tpConfiguración As TabPage
+    Friend WithEvents tpSnipet As TabPage
+    Friend WithEvents SplitContainer3 As SplitContainer
+    Friend WithEvents Label8 As Label
+    Friend WithEvents lstSnipets As ListBox
+    Friend WithEvents mnInspeccionarEQUsFijos As ToolStripMenuItem
+    Friend WithEvents cmsLstCmpl As ContextMenuStrip
+    Friend WithEvents mnCopiarLstCmpl As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents mnAñadirAPorcionesDeCódigo As ToolStripMenuItem
+    Friend WithEvents cmsSnippets As ContextMenuStrip
+End Class

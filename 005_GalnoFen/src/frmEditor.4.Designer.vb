@@ -1,0 +1,50 @@
+Partial Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnSnippetInsert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnSnippetDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnCambiarNombreTab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbCPU As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents nmPassPrg As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkHidePassPrg As System.Windows.Forms.CheckBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtHidePassPrg As System.Windows.Forms.TextBox
+    Friend WithEvents mnBuscarEnTodasGrid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnCopiarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPegarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mn_EQU_INF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lstAC As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnInsThisEquInCode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBuscarTextoEnTodas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tpInstrucciones As System.Windows.Forms.TabPage
+    Friend WithEvents trvInst As System.Windows.Forms.TreeView
+    Friend WithEvents picContent As System.Windows.Forms.PictureBox
+    Friend WithEvents picFolderOpen As System.Windows.Forms.PictureBox
+    Friend WithEvents picFolderClosed As System.Windows.Forms.PictureBox
+    Friend WithEvents picPLC As System.Windows.Forms.PictureBox
+    Friend WithEvents imPLCs As System.Windows.Forms.ImageList
+    Friend WithEvents gbPLC As System.Windows.Forms.GroupBox
+    Friend WithEvents chkArchivosTxtCsv As System.Windows.Forms.CheckBox
+    Friend WithEvents mnCopiarTextoCelda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEliminarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabCOM As System.Windows.Forms.TabControl
+    Friend WithEvents tabCOM1 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCOM2 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCOM3 As System.Windows.Forms.TabPage
+    Friend WithEvents tabCOM4 As System.Windows.Forms.TabPage
+    Friend WithEvents cbBaudiosCom3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents opStpb23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents opParE3 As System.Windows.Forms.RadioButton
+    Friend WithEvents opParO3 As System.Windows.Forms.RadioButton
+    Friend WithEvents opParN3 As System.Windows.Forms.RadioButton
+End Class

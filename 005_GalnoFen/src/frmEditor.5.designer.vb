@@ -1,0 +1,52 @@
+Partial Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents opStpb13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtDemCom3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cbBaudiosCom4 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents opStpb24 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents opParE4 As System.Windows.Forms.RadioButton
+    Friend WithEvents opParO4 As System.Windows.Forms.RadioButton
+    Friend WithEvents opParN4 As System.Windows.Forms.RadioButton
+    Friend WithEvents opStpb14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtDemCom4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents cmsTVInst As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnTVInst_hlp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnTVInst_Inf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnTVInst_Cpy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnReasignarDireccionesdesde0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnSubirEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBajarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnCortarEQU As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnVerMonComo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDecView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHexView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBinView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnCambiarFunción As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkSplitContainer1ColapsedMode As System.Windows.Forms.CheckBox
+    Friend WithEvents tpComunicación As System.Windows.Forms.TabPage
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnMarcarAmarillo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarNaranja As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarFucsia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDesmarcarColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarCyan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarLime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarRed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarLGray As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarPink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarMarron As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnMarcarNegro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlRightPanel As System.Windows.Forms.Panel
+    Friend WithEvents tmrRefocus As System.Windows.Forms.Timer
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextMenuDoc As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnDocCortar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocCopiar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocPegar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDocEstilo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocNormal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocItálica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocNegrita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocSubrayado As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocColorTexto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocFormatoDelTexto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocAMayúscula As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocAMinúscula As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocTachado As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDocAlineadoIzquierda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocAlineadoCentro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocAlineadoDerecha As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocColorFrente As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocColorFondo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDocTipografía As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDocViñieta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents imgFormIcons As System.Windows.Forms.ImageList
+    Friend WithEvents SímbolosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_menos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_I As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_T270 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_mas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_T90 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_r As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_r180 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_L As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_L180 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_T180 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_T As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_ri As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_Le As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_Do As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDoc_Up As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnAñadirVariablesAEsteSector As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picFolderNone As System.Windows.Forms.PictureBox
+    Friend WithEvents mnModificarEscalado As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExportarEQUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInspeccionarEQUs2 As System.Windows.Forms.ToolStripMenuItem
+End Class
