@@ -522,6 +522,8 @@ Public Class ComMB
         End Get
         Set(ByVal value As e_Medios)
             _Medios = value
+            ' Ethernet speaks Modbus TCP (MBAP header, no CRC); the serial port speaks RTU.
+            _Protocolo = If(value = e_Medios.Ethernet, clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet, clsModBusRTUEth.ModBus1.e_Protocolo.RTU)
         End Set
     End Property
 
@@ -714,14 +716,15 @@ Public Class ComMB
         Ethernet
     End Enum
 
+    ' Same values as ModBus1.AreasModBus, which receives them (x4 reads with function 3).
     Public Enum AreasModBus
-        Indefinido
-        x0
-        x1
-        x3
-        x4
-        Wx0
-        Wx4
+        Indefinido = -1
+        x0 = 0
+        x1 = 1
+        x3 = 2
+        x4 = 3
+        Wx0 = 5
+        Wx4 = 6
     End Enum
 
     Public Property Tag() As Object
@@ -1334,7 +1337,7 @@ Public Class ComMB
         B(0) = BitConverter.ToInt16(BitConverter.GetBytes(uCero), 0)
         B(1) = BitConverter.ToInt16(BitConverter.GetBytes(unUno), 0)
 
-        Tx = MB.PackWr(ID, Direc, B, clsModBusRTUEth.ModBus1.AreasModBus.MaskWx4, _Protocolo)
+        Tx = MB.PackWr(ID, Direc, B, clsModBusRTUEth.ModBus1.AreasModBus.WrMsk, _Protocolo)
         GL.Sts.UltimoTxParc = MB.UltimoTxParc
 
         If _Medios = e_Medios.Serie Then
@@ -1636,7 +1639,7 @@ Public Class ComMB
             GL.Sts.NuevaCfg = False
         End If
 
-        Tx = MB.PackRd(ID, SubId, 0, clsModBusRTUEth.ModBus1.AreasModBus.DeviceId, _Protocolo)
+        Tx = MB.PackRd(ID, SubId, 0, clsModBusRTUEth.ModBus1.AreasModBus.DeviceIdent, _Protocolo)
 
         GL.Sts.UltimoTxParc = MB.UltimoTxParc
 
@@ -2096,7 +2099,7 @@ Public Class ComMB
                 'Recepción de Datos
 
                 Dim LargCabeRx As Integer
-                If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then LargCabeRx = 6
+                If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then LargCabeRx = 6
 
 
                 Dim Rta As Integer 'No hace + ubicar recepción
@@ -2110,24 +2113,24 @@ Public Class ComMB
                 Dim Rsp As New clsModBusRTUEth.clsCRC16 ' Clase a cuyo método se le ingresa vector y tamaño para devolver CRC
 
 
-                If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then Rta = -1
+                If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then Rta = -1
 
                 'EN NINGUNO DE LOS 3 CASOS ACEPTO QUE SEA IGUAL EL TAMAÑO:
                 If Rta = -1 Then  ' no se reconoce la pre
 
-                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, 0)
+                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, 0)
                     SE = 1
 
                 ElseIf Rta = 0 And GL.Sts.ComS = e_Sts_Comunicacion.EsperandoRtdoEsc Then
 
                     If Tx.Length = Buff.Length Then
-                        If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, 0)
+                        If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, 0)
                         SE = 0
                     Else
                         Rta = BuscaEco(Buff, GL.Sts.UltimoTxParc, Tx.Length)
                         If Rta = Tx.Length Then
 
-                            If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, Rta)
+                            If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, Rta)
                             SE = Rta
                         ElseIf Rta = -1 Then
 
@@ -2147,7 +2150,7 @@ Public Class ComMB
 
                 Else
                     '02/03/2012
-                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then LargCabeRx = 8
+                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then LargCabeRx = 8
 
 
                     If Buff.Length - Rta - Tx.Length + LargCabeRx < 6 And Not GL.Sts.ComS = e_Sts_Comunicacion.EsperandoRtdoEsc Then
@@ -2195,7 +2198,7 @@ Public Class ComMB
                     If GL.Sts.ComS = e_Sts_Comunicacion.EsperanoUsrCmd Then SE = 0
 
 
-                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.TCPIP Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, Rta + SE)
+                    If _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.Ethernet Then CRC = 0 Else CRC = Rsp.CRC16(Buff, Buff.Length - 2, Rta + SE)
 
 
 

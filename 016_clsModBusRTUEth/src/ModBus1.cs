@@ -272,7 +272,8 @@ namespace clsModBusRTUEth
                 ushort CRCe = BitConverter.ToUInt16(P, 0);
                 R[0] = P[0]; R[1] = P[1];   // Esto se usa para ver la respuesta luego
                 R[2] = 0; R[3] = 0; R[4] = 0; R[5] = (byte)(R.Length - 6); // protocolo modbus ethernet 
-                System.Array.Copy(R, 6, mdlModBus.LC.UltimoTxParc, 0, 4);
+                // A command with one data byte leaves only 3 bytes after the header.
+                System.Array.Copy(R, 6, mdlModBus.LC.UltimoTxParc, 0, System.Math.Min(4, R.Length - 6));
             }
             else
             {
@@ -387,6 +388,9 @@ namespace clsModBusRTUEth
                     }
                     break;
                 default:
+                    // Any other reply (a user command, or an exception reply such as 0x83)
+                    // carries no registers.
+                    mdlModBus.LC.Recibido = null;
                     if (Protocolo == e_Protocolo.Ethernet)
                     {
                         for (i = 0; i <= R.Length - 7; i += 1) R[i] = R[i + 6];

@@ -1,0 +1,42 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+''' <summary>Starts the PLC stand-in (stubs/PlcStandIn) on a free loopback port for the tests.</summary>
+Public Module PlcHelpers
+
+    Public Function FreePort() As Integer
+        Dim L As New TcpListener(IPAddress.Loopback, 0)
+        L.Start()
+        Dim P As Integer = CType(L.LocalEndpoint, IPEndPoint).Port
+        L.Stop()
+        Return P
+    End Function
+
+    Public Function StartPlc(ParamArray Args As String()) As Integer
+        Dim Port As Integer = FreePort()
+        Dim T As New Thread(Sub() PlcStandIn.Plc.Main({Port.ToString}.Concat(Args).ToArray)) With {.IsBackground = True}
+        T.Start()
+        For i = 1 To 100
+            Try
+                Using C As New TcpClient("127.0.0.1", Port)
+                End Using
+                Return Port
+            Catch ex As SocketException
+                Thread.Sleep(50)
+            End Try
+        Next
+        Throw New TimeoutException("PLC stand-in did not start")
+    End Function
+
+    ''' <summary>Waits until Done gives True, at most Ms milliseconds, letting forms run.</summary>
+    Public Function WaitFor(Done As Func(Of Boolean), Optional Ms As Integer = 3000) As Boolean
+        Dim Sw = Diagnostics.Stopwatch.StartNew
+        Do Until Done()
+            If Sw.ElapsedMilliseconds > Ms Then Return False
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+End Module
