@@ -103,7 +103,7 @@ Public Class FormBuscaPLC
             .IP_Direccion = Me.txtIP.Text
             .IP_Puerto = Me.txtIpPort.Value_Int32
             If chkUsEth.Checked Then
-                .Medio = ClassComMB.ComMB.e_Medios.TCP_IP
+                .Medio = ClassComMB.ComMB.e_Medios.Ethernet
             Else
                 .Medio = ClassComMB.ComMB.e_Medios.Serie
             End If
@@ -204,12 +204,12 @@ Public Class FormBuscaPLC
                         ' A reply raises Recibido4x, which moves the search to Identificando. A
                         ' failed reply raises ErrorComunication or ErrorCRC, which pick the next
                         ' baud rate or ID.
-                        Rtdo = .Leer(ID, 1, 1, ClassComMB.ComMB.AreasModBus.Sur9x)
+                        Rtdo = .Leer(ID, 1, 1, ClassComMB.ComMB.AreasModBus.x4)
                         ' From here on SetPort keeps the current ID instead of reloading it from
                         ' cbIDs, so the increments made by NextItemSearch take effect.
                         _BuscandoID = True
 
-                        If Rtdo = ClassComMB.ComMB.e_Sts_Conexion.ErrTimeOut Or Rtdo = ClassComMB.ComMB.e_Sts_Conexion.ErrPuertoSerie Then
+                        If Rtdo = ClassComMB.ComMB.e_Sts_Conexion.Falla Then
                             picSerie.Visible = False
                             picSerieBad.Visible = True
                         Else

@@ -441,7 +441,7 @@ Partial Public Class frmEdit
         ' Over Ethernet the baud rate has no effect, so its selector is disabled. Serial always
         ' uses no parity and one stop bit.
         If GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Ethernet Then
-            FLR.COM.Medio = ClassComMB.ComMB.e_Medios.TCP_IP
+            FLR.COM.Medio = ClassComMB.ComMB.e_Medios.Ethernet
             FLR.cbBaudios.Enabled = False
         Else
             FLR.COM.Medio = ClassComMB.ComMB.e_Medios.Serie

@@ -631,7 +631,9 @@ Public Class FormDLR
         If Rx.Length > 10 Then
             Dim nBytes, nSkipHeader As Integer
             'Ajustar los bytes a extraer según el medio
-            If COM.Medio = ClassComMB.ComMB.e_Medios.ProtocoloRTU Then nBytes = Rx.Length - 12 : nSkipHeader = 10 Else nBytes = Rx.Length - 16 : nSkipHeader = 16
+            ' Both framings reach here with the unit id first (ComMB drops the Modbus TCP header);
+            ' RTU ends in a 2-byte CRC, and the TCP buffer keeps its 6 header bytes' length at the end.
+            If COM.Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.RTU Then nBytes = Rx.Length - 12 : nSkipHeader = 10 Else nBytes = Rx.Length - 16 : nSkipHeader = 10
 
             Dim T(nBytes - 1) As Byte
             Array.Copy(Rx, nSkipHeader, T, 0, nBytes)
