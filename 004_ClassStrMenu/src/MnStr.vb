@@ -145,7 +145,7 @@ Public Class MnStr
         End Get
     End Property
 
-    Default Public Property GetItem(ByVal Index As Integer) As S_MenuItem 'msg,tipo,var,max
+    Default Public Property Item(ByVal Index As Integer) As S_MenuItem 'msg,tipo,var,max
         Get
             ' Only the upper bound is checked; past the end the getter returns an empty item and
             ' the setter does nothing.

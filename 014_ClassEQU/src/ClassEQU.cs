@@ -290,7 +290,11 @@ namespace ClassEQU
 			Status_CT = 12,
 
 			Indefinido = 255,
-			Todas = -1
+			Todas = -1,
+
+			// Older names, as MnStr lays them out (the V, M, I, Q, AI, AQ, SM, TP, CT order).
+			Entradas_boolean = V, Variables = M, Marcas = I, Inputs = Q, Outputs = AI,
+			Auxiliares_Input = AQ, Auxiliares_Output = SM, Stepmode = TP, pass = CT,
 		}
 		public enum e_Ver_como
 		{
@@ -313,6 +317,7 @@ namespace ClassEQU
 			Largo = 2,
 			int_32 = 2,
 			Real = 3,
+			flt = 3,
 			Bte = 4,
 
 			UInt = 5,
