@@ -55,7 +55,7 @@ namespace ClassEQU
             }
 		}
 
-		public string get_NombreEQUF(int Index)
+		public string NombreEQUF(int Index)
 		{
 			if (Index >= EQUsFN.Count) {
 				return null;
@@ -71,7 +71,7 @@ namespace ClassEQU
 			}
 		}
 
-		public Modelo_EQU get_ValorEQU(int Index)
+		public Modelo_EQU ValorEQU(int Index)
 		{
 			// Out-of-range indexes return a default entry instead of throwing.
 			if (Index >= EQUsN.Count | Index < 0) {
@@ -88,7 +88,7 @@ namespace ClassEQU
 			}
 		}
 
-		public Modelo_EQU get_ValorEQUF(int Index)
+		public Modelo_EQU ValorEQUF(int Index)
 		{
 			if (Index >= EQUsFN.Count | Index < 0) {
 				return new Modelo_EQU();
@@ -104,7 +104,7 @@ namespace ClassEQU
 			}
 		}
 
-		public string get_DescEQU(int Index)
+		public string DescEQU(int Index)
 		{
 			if (Index >= EQUsN.Count) {
 				return null;
@@ -124,7 +124,7 @@ namespace ClassEQU
 			}
 		}
 
-		public string get_DescEQUF(int Index)
+		public string DescEQUF(int Index)
 		{
 			if (Index >= EQUsFN.Count | Index < 0) {
 				return null;
@@ -146,7 +146,7 @@ namespace ClassEQU
 		/// An index past the end reports Todas (-1), the value that stands for "any area". A
 		/// negative index throws.
 		/// </summary>
-		public Area_de_EQU get_EquArea(int Index)
+		public Area_de_EQU EquArea(int Index)
 		{
 			if (Index >= EQUsN.Count) {
 				return Area_de_EQU.Todas;

@@ -53,7 +53,7 @@ public class ClassEQUTests
         Assert.Equal(0, t.IndexOfFx("SM_RELOJ"));
         Assert.Equal(-1, t.IndexOfFx(""));
         Assert.Equal(3, t.BuscaEQU("sm_reloj").Direc);
-        Assert.Equal("SM_Reloj", t.get_NombreEQUF(0));
+        Assert.Equal("SM_Reloj", t.NombreEQUF(0));
         t.EQUFxClear();
         Assert.Equal(0, t.CountF);
     }
