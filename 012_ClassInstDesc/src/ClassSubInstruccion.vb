@@ -274,6 +274,9 @@ Public Class ClassSubInstruccion
     PID = 14
     HMI = 15
     SBR = 16
+    MSG = 17        'Takes a quoted text argument
+    CAST_TO = 18    'Converts between types
+    SP_UNI_0B = 19  'Takes bit addresses unpacked
   End Enum
 
   ''' <summary>
@@ -292,6 +295,15 @@ Public Class ClassSubInstruccion
     Cf = 9
     Lbl = 10
     Txt = 11
+    'The same types as the compiler names them
+    Bool = Dig
+    byte8 = Bte
+    word16 = Int
+    word32 = Lng
+    F32 = Sng
+    CF32 = Cf
+    Llbl = Lbl
+    Str = Txt
   End Enum
 #End Region '"CONSTANTES"
 

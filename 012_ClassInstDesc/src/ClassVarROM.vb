@@ -20,6 +20,7 @@ Public Class ClassVarROM
     Has_Filter = CULng(2 ^ 10)
     Internal = CULng(2 ^ 11)
     Scalable = CULng(2 ^ 12)
+    afAnalogInputs_IsScaled = Scalable
     Intrnl_Measure = CULng(2 ^ 0)
   End Enum
 
@@ -116,6 +117,7 @@ Public Class ClassVarROM
     None = -1
     Digital = 0 'manejo de bit en Ins UI_ y UO_, byte addrs ó Temporizadores y Timpos de scan.
     dig = 0
+    Is_Bool = 0
     Entero = 1 'manejo en bytes, words, dwords y dato Temporizadores y Timpos de scan.
     int = 1
     int16 = 1
