@@ -215,11 +215,11 @@ Partial Public Class Compila
                             ' The hidden argument takes its size from the variant's declared type.
                             ' Any other type leaves Talla unchanged.
                             Select Case R.SI.Argumentos(0).TipoVariable
-                                Case ClassSubInstruccion.E_TipoVariable.byte8
+                                Case ClassSubInstruccion.E_TipoVariable.Bte
                                     fEQU.Talla = E_Talla.int8
-                                Case ClassSubInstruccion.E_TipoVariable.word16
+                                Case ClassSubInstruccion.E_TipoVariable.Int
                                     fEQU.Talla = E_Talla.int16
-                                Case ClassSubInstruccion.E_TipoVariable.word32
+                                Case ClassSubInstruccion.E_TipoVariable.Lng
                                     fEQU.Talla = E_Talla.int32
                             End Select
                         Else
@@ -321,7 +321,7 @@ Partial Public Class Compila
         ' type whatever their size, and constant bits use the 16-bit constant type.
         For i = 0 To R.EQs.Count - 1
             If R.EQs(i).IsBool Then
-                Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Bool) & ","
+                Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Dig) & ","
             Else
                 If R.EQs(i).IsCte Then
                     Select Case R.EQs(i).Talla
@@ -332,14 +332,14 @@ Partial Public Class Compila
                         Case E_Talla.int32
                             Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.C32) & ","
                         Case E_Talla.Sng
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.CF32) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Cf) & ","
                         Case E_Talla.int8
                         Case E_Talla.Txt
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Str) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Txt) & ","
                     End Select
                 ElseIf R.EQs(i).IsLbl Then
                     '|| La firma admite un número pero...
-                    Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Llbl) & ","
+                    Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Lbl) & ","
                     Select Case R.EQs(i).Talla
                         Case E_Talla.Bit
                         Case E_Talla.int16
@@ -349,13 +349,13 @@ Partial Public Class Compila
                 Else
                     Select Case R.EQs(i).Talla
                         Case E_Talla.Bit
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Bool) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Dig) & ","
                         Case E_Talla.int16
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.word16) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Int) & ","
                         Case E_Talla.int32
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.word32) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Lng) & ","
                         Case E_Talla.Sng
-                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.F32) & ","
+                            Firma &= Desc.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Sng) & ","
                     End Select
                 End If
             End If

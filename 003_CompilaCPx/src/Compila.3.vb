@@ -157,7 +157,7 @@ Partial Public Class Compila
                 ' Each area starts at the running sum of the sizes before it, in the same order as
                 ' the offsets in CheckAddress, so the two must be changed together.
                 Select Case eQU.Area
-                    Case ClassEQU.ClassEQU.Area_de_EQU.MARCAS
+                    Case ClassEQU.ClassEQU.Area_de_EQU.V
                         eQU.Direc += 0
                     Case ClassEQU.ClassEQU.Area_de_EQU.VARIABLES
                         eQU.Direc += Desc.ParaCmpl.AreaV
@@ -328,7 +328,7 @@ Partial Public Class Compila
         D.Rtdo = True
         With Desc.ParaCmpl
             Select Case EQ.Area
-                Case ClassEQU.ClassEQU.Area_de_EQU.MARCAS
+                Case ClassEQU.ClassEQU.Area_de_EQU.V
                     If EQ.Direc >= .AreaV - Sz Then D.Rtdo = False
                 Case ClassEQU.ClassEQU.Area_de_EQU.VARIABLES
                     D.Offset = .AreaV

@@ -332,12 +332,12 @@ Partial Public Class Compila
 		_Idioma = Idioma
 	End Sub
 	Public Function DetectaVersBIOS(Fte As String) As String
-		Dim sI As New clsIni
+		Dim sI As New IniConfig
 		sI.IniFile = Fte
 		Return sI.GetIni("DESCRIPTION", "ROM", "0")
 	End Function
 	Public Function DetectaModeloPLC(Fte As String) As ClassInstDesc.Descriptor.Modelo_Modelos_PLC
-		Dim sI As New clsIni
+		Dim sI As New IniConfig
 		Dim i As Integer = 0
 		Dim CPU As String
 		Dim MV() As ClassInstDesc.Descriptor.Modelo_Modelos_PLC

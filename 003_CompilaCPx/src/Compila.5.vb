@@ -75,7 +75,7 @@ Partial Public Class Compila
         Localization.ArchivoFuente = Arch
         Localization.TabNames = New List(Of String)
 
-        Dim INIFUENTE As New clsIni
+        Dim INIFUENTE As New IniConfig
         INIFUENTE.IniFile = Arch
 
         fl = New StreamReader(Arch, System.Text.Encoding.Default)

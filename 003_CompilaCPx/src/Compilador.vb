@@ -35,30 +35,30 @@ Partial Public Class Compila
                 'hemos detectado una posible equivalencia  
                 'vamos a ver si los argumentos del casting nos llevan a una instruccion equivalente
                 Dim N As Modelo_EQU = R.EQs(0)
-                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.cadFijaRAM).ToUpper Then
+                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.Txt).ToUpper Then
                     'si el casting hace referencia a punteros(realmente solo hay un puntero redefinido) no se hace equivalencia
                 End If
 
 
                 ' A constant outside the signed 16-bit range is returned without any cast.
-                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.def16).ToUpper Then
+                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.Int).ToUpper Then
                     'realizamos el casting constante C16
                     If R.EQs(0).Valor < -32768 Or R.EQs(0).Valor > 32767 Then Return R
-                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.def8).ToUpper
+                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.C16).ToUpper
                     N.NumBytes = 2
                 End If
 
 
-                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.def32).ToUpper Then
+                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.Lng).ToUpper Then
                     'realizamos el casting constante C32
-                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.defSng).ToUpper
+                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.C32).ToUpper
                     N.NumBytes = 4
                 End If
 
 
-                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.def64).ToUpper Then
+                If Tipos(1) = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.Sng).ToUpper Then
                     'realizamos el casting constante C64
-                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.defDbl).ToUpper
+                    Firma = [Enum].GetName(GetType(E_TipoVariable), E_TipoVariable.Cf).ToUpper
                     N.NumBytes = 4
                 End If
                 Fir = Fir.Replace(Tipos(0), Firma)

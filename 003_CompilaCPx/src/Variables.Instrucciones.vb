@@ -427,7 +427,7 @@ Partial Public Class Compila
                     Vr = Desc.AI_Var(iEq)
                     EQ.Direc = Vr.Addrs
                     EQ.DirecAbs = Vr.Addrs
-                    EQ.Area = Vr.Area
+                    EQ.Area = CType(Vr.Area, ClassEQU.ClassEQU.Area_de_EQU)
                     FA = EQ.Area
                     Select Case FA
                         Case ClassEQU.ClassEQU.Area_de_EQU.V : EQ.DirecAbs = Desc.OffsetAreaV : EQ.IEC_Name = "v" & EQ.Direc.ToString
@@ -450,7 +450,7 @@ Partial Public Class Compila
                     End Select
                     ' Bit 12 of the descriptor flags marks the variable as scalable.
                     ' CompilaAnal.Complia writes scaling only for AI entries that have it set.
-                    EQ.Escalable = ((Vr.Flags And &H1000) <> 0)
+                    EQ.Escalable = ((CULng(Vr.Flags) And &H1000UL) <> 0UL)
                     EQ.IsBool = (Vr.Format = ClassInstDesc.ClassVarROM.e_Frmt.Is_Bool)
                     If EQ.IsBool Then
                         Dim u As ClassUnion.Union.Word32Overlay
@@ -480,7 +480,7 @@ Partial Public Class Compila
                     EQ.Valor = 0
                     EQ.Ver_B_color = Vr.ColorBack
                     EQ.Ver_F_color = Vr.ColorFront
-                    EQ.Ver_como = Vr.Format
+                    EQ.Ver_como = CType(Vr.ViewAs, ClassEQU.ClassEQU.e_Ver_como)
                     EQ.ZS.i32 = 0
                     Return EQ
                 End If

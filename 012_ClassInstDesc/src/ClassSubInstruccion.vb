@@ -295,15 +295,6 @@ Public Class ClassSubInstruccion
     Cf = 9
     Lbl = 10
     Txt = 11
-    'The same types as the compiler names them
-    Bool = Dig
-    byte8 = Bte
-    word16 = Int
-    word32 = Lng
-    F32 = Sng
-    CF32 = Cf
-    Llbl = Lbl
-    Str = Txt
   End Enum
 #End Region '"CONSTANTES"
 

@@ -295,6 +295,13 @@ namespace ClassEQU
 			// Older names, as MnStr lays them out (the V, M, I, Q, AI, AQ, SM, TP, CT order).
 			Entradas_boolean = V, Variables = M, Marcas = I, Inputs = Q, Outputs = AI,
 			Auxiliares_Input = AQ, Auxiliares_Output = SM, Stepmode = TP, pass = CT,
+
+			// The compiler's names, by the offsets and limits it applies to them.
+			ENTRADAS = I, SALIDAS = Q, ENT_ANALO = AI, SAL_ANALO = AQ, TEMPORIZADORES = SM, S_MARCAS = TP, CONSTANTES = CT,
+			AreaV = V, AreaM = M, AreaI = I, AreaQ = Q, AreaAI = AI, AreaAQ = AQ, AreaSM = SM, AreaTP = TP, AreaCT = CT, AreaFT = Cte,
+			Null = V, Ctxt = Txt, CntCTU = CT, CntCTD = CT, NINGUNO = SM, Funciones = SM, NODEF = Indefinido, NaN = Indefinido,
+			REGISTRO = 13,	// an address already absolute
+			GRUPO = 14,	// a group, which has no address
 		}
 		public enum e_Ver_como
 		{
@@ -319,6 +326,15 @@ namespace ClassEQU
 			Real = 3,
 			flt = 3,
 			Bte = 4,
+			// The compiler's names, by the byte counts it gives them.
+			int16 = Entero, wrd = Entero, INT = Entero, Palabra_Larga = Entero,
+			Bit = Digital, DIG = Digital, Cuarto_de_Palabra = Digital,
+			int32 = Largo, dbl = Largo, LNG = Largo,
+			Sng = Real, FLOAT = Real,
+			int8 = Bte, oct = Bte, NOINDICA = Bte, BYTE = Bte,
+			Txt = Texto, cad = Texto,
+			No_definida = Ninguno,
+			nbt = 8,	// a word operand addressed like a bit
 
 			UInt = 5,
 			ULng = 6,
@@ -705,6 +721,8 @@ namespace ClassEQU
             x4 = 4,
             Cte = 254,
             NoImporta = 255,
+            // The compiler's names for the Modbus tables.
+            COIL = x0, MW0 = x3, HOLDING = x4, Nulo = Cte,
         }
 
         #endregion

@@ -14,6 +14,7 @@ namespace ClassUnion
             [FieldOffset(0)] public int Word0;
             [FieldOffset(0)] public uint uWord0;
             [FieldOffset(0)] public int i32;
+            [FieldOffset(0)] public uint ui32;
             [FieldOffset(0)] public int l;
             [FieldOffset(0)] public float Sng0;
 

@@ -36,6 +36,9 @@ static int read_lines(const char *file, char ***lines)
     if (!f) return 0;
     while (fgets(buf, sizeof buf, f)) {
         buf[strcspn(buf, "\r\n")] = 0;
+        /* Files written in the machine's default encoding (UTF-8 under Mono) may start with a BOM. */
+        if (n == 0 && (unsigned char)buf[0] == 0xEF && (unsigned char)buf[1] == 0xBB && (unsigned char)buf[2] == 0xBF)
+            memmove(buf, buf + 3, strlen(buf + 3) + 1);
         if (n == cap) *lines = realloc(*lines, (cap = cap * 2 + 16) * sizeof(char *));
         (*lines)[n++] = strdup(buf);
     }

@@ -39,9 +39,9 @@ Public Class DescriptorTests
     <Fact>
     Public Sub TypeNamesAndNumbers_ForSignatures()
         Dim D As New Descriptor
-        Assert.Equal("Int", D.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.word16))
+        Assert.Equal("Int", D.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Int))
         Assert.Equal("C16", D.E_TipoVariable(7))
-        Assert.Equal("Cf", D.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.CF32))
+        Assert.Equal("Cf", D.E_TipoVariable(ClassSubInstruccion.E_TipoVariable.Cf))
         Assert.Equal(12.5, D.KillComma("12,5"))
         Assert.Equal(-0.5, D.KillComma(" -.5 "))
     End Sub

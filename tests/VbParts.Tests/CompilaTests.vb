@@ -1,0 +1,72 @@
+Imports CompilaCPx
+
+Public Class CompilaTests
+
+    Private Shared ReadOnly Dsc As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")
+
+    ' Writes cmpl.tmp as the editor does: [DESCRIPTION], variables, tab names, then the program
+    ' lines with their fixed columns (line, tab, separator, text).
+    Private Shared Function Source(Equs As String(), Tabs As String(), Prog As String()) As String
+        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "cmp" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(Dir)
+        Dim L As New List(Of String) From {"[DESCRIPTION]", "CPU=CP121", "ROM=276", "ID=3", "", "[SECTION EQU]"}
+        L.AddRange(Equs)
+        L.Add("[SECTION TABNAMES]")
+        L.AddRange(Tabs)
+        L.Add("[SECTION PROGRAM]")
+        For i = 0 To Prog.Length - 1
+            Dim P() As String = Prog(i).Split("|"c)
+            L.Add((i + 1).ToString("00000") & CInt(P(0)).ToString("000") & " " & P(1))
+        Next
+        Dim F As String = IO.Path.Combine(Dir, "cmpl.tmp")
+        IO.File.WriteAllLines(F, L, Text.Encoding.Default)
+        Return F
+    End Function
+
+    Private Shared Function NewCompiler(Msgs As List(Of String)) As Compila
+        Dim C As New Compila("es-AR")
+        AddHandler C.MsgCmpl, Sub(M) Msgs.Add(M)
+        Assert.True(C.LoadDescriptor(Dsc))
+        Return C
+    End Function
+
+    <Fact>
+    Public Sub CompilarAhora_WritesTheBinaryAndTheListing()
+        Dim Msgs As New List(Of String)
+        Dim C = NewCompiler(Msgs)
+        Dim F = Source({"Marcha = i0.0¨bool¨¨0¨-1¨-16777216¨0¨", "Motor = q0.1¨bool¨¨0¨-1¨-16777216¨0¨",
+                        "Cuenta = m10¨int¨¨0¨-1¨-16777216¨0¨"},
+                       {"Main", "Sub1"},
+                       {"0|        LD      Marcha", "0|        ST      Motor", "0|        TON     tp2, 12.5",
+                        "0|bucle:  INC     Cuenta", "0|        EQ      5, Cuenta", "0|        JMP     bucle",
+                        "0|        CAL     Sub1", "0|        END", "1|Sub1:   MOV     I#16#00FF, m20", "1|        RET"})
+        Assert.True(C.LoadFuente(F))
+        Dim Ok As Boolean = C.CompilarAhora(True, True)
+        Assert.True(Ok, C.UltimoError.Msg & " | " & String.Join(" / ", Msgs))
+        Dim Bin As Byte() = IO.File.ReadAllBytes(IO.Path.ChangeExtension(F, ".bin"))
+        ' Header: id, header size, ROM and model; the CRC of bytes 2 to the end in bytes 0-1.
+        Assert.Equal(3, Bin(2))
+        Assert.Equal(&H80, Bin(14))
+        Assert.Equal(276, BitConverter.ToUInt16(Bin, &H12))
+        Assert.Equal(121, BitConverter.ToUInt16(Bin, &H14))
+        Dim Crc As Integer = New clsModBusRTUEth.clsCRC16().CRC16(Bin, Bin.Length, 2)
+        Assert.Equal(Crc, Bin(0) Or CInt(Bin(1)) << 8)
+        ' The code starts after the header with LD Marcha: the opcode of LD__DIG, and i0.0 as a bit address.
+        Dim D As New ClassInstDesc.Descriptor
+        D.CargaDescriptor(Dsc)
+        Assert.Equal(D.Inst("LD").SubInstr("LD__DIG,").OpC, BitConverter.ToUInt16(Bin, &H80))
+        Assert.Equal(D.OffsetAreaI * 8, BitConverter.ToUInt16(Bin, &H82))
+        ' TON tp2, 12.5: the timer number and the time in tenths.
+        Assert.Equal({2, 125}, {BitConverter.ToUInt16(Bin, &H8A), BitConverter.ToUInt16(Bin, &H8C)})
+        ' JMP bucle goes back to INC at &H8E; CAL Sub1 to the first line of page Sub1.
+        Assert.Equal(D.Inst("JMP").SubInstr("JMP__LBL,").OpC, BitConverter.ToUInt16(Bin, &H98))
+        Assert.Equal(&H8E, BitConverter.ToUInt16(Bin, &H9A))
+        Assert.Equal(&HA2, BitConverter.ToUInt16(Bin, &H9E))
+        Assert.Equal(&HFF, BitConverter.ToUInt16(Bin, &HA4))
+        Dim Dbg As String = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetDirectoryName(F), "cmpl.dbg"))
+        Assert.Contains("JMP__LBL,", Dbg)
+        Assert.Contains("#@0_9_-1_1", Dbg)
+        Assert.Contains(Msgs, Function(M) M.Contains("BUCLE"))
+        Assert.Contains("TON", C.AnalisisUsoInstrucciones())
+    End Sub
+End Class
