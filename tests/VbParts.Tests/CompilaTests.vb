@@ -69,4 +69,56 @@ Public Class CompilaTests
         Assert.Contains(Msgs, Function(M) M.Contains("BUCLE"))
         Assert.Contains("TON", C.AnalisisUsoInstrucciones())
     End Sub
+
+    ' Compiles a program that must fail; gives the messages raised through MsgCmpl.
+    Private Shared Function Fails(Prog As String(), ByRef C As Compila) As String
+        Dim Msgs As New List(Of String)
+        C = NewCompiler(Msgs)
+        Assert.True(C.LoadFuente(Source({"Cuenta = m10¨int¨¨0¨-1¨-16777216¨0¨"}, {"Main"}, Prog)))
+        Assert.False(C.CompilarAhora(True, True))
+        Return String.Join(vbLf, Msgs)
+    End Function
+
+    <Fact>
+    Public Sub CompilarAhora_ErrorsGiveTheMessageAndTheLine()
+        Dim C As Compila = Nothing
+        Dim M As String = Fails({"0|        LD      i0.0", "0|        FOO     Cuenta"}, C)
+        Assert.Contains("Lin_2_0: ", M)
+        Assert.Contains("FOO", M)
+        Assert.Equal(2, C.UltimoError.NumLinea)
+        Assert.Contains("tp99", Fails({"0|        TON     tp99, 1"}, C))
+        Assert.Contains("Nadie", Fails({"0|        INC     Nadie"}, C))
+        Assert.Contains("NOHAY", Fails({"0|        JMP     nohay"}, C).ToUpper)
+        ' A descriptor allowing 4 bytes of program makes any program too big.
+        Dim Small As String = IO.Path.Combine(IO.Path.GetTempPath(), "small" & Guid.NewGuid.ToString("N") & ".dsc")
+        IO.File.WriteAllText(Small, IO.File.ReadAllText(Dsc).Replace("MaxBytecompilado=16384", "MaxBytecompilado=4"))
+        Dim S As New Compila("es-AR"), Said As New List(Of String)
+        AddHandler S.MsgCmpl, Sub(T) Said.Add(T)
+        Assert.True(S.LoadDescriptor(Small))
+        Assert.True(S.LoadFuente(Source({}, {"Main"}, {"0|        INC     m10", "0|        END"})))
+        Assert.False(S.CompilarAhora(True, True))
+        Assert.Contains(Said, Function(T) T.StartsWith("Lin_3_0: "))
+    End Sub
+
+    <Fact>
+    Public Sub Variables_DirectAddressesAndModels()
+        Dim C = NewCompiler(New List(Of String))
+        Assert.True(C.EquAdd("Nivel = ai2¨int¨Nivel del tanque¨1¨-1¨-16777216¨0¨"))
+        Assert.False(C.EquAdd("Malo = x12¨int¨¨0¨-1¨-16777216¨0¨"))
+        Assert.False(C.EquAdd("Bit = m3.2¨lng¨¨0¨-1¨-16777216¨0¨"))
+        Dim N = C.EQU.BuscaEQU("nivel")
+        Assert.Equal(ClassEQU.ClassEQU.Area_de_EQU.AI, N.Area)
+        Assert.Equal("Nivel del tanque", N.Desc)
+        Assert.Equal(ClassEQU.ClassEQU.e_Ver_como.Hex_, N.Ver_como)
+        Dim A = C.AnalArg("q0.3")
+        Assert.True(A.IsBool)
+        Assert.Equal(3, A.nBit)
+        Assert.Equal(ClassEQU.ClassEQU.Tipo_de_EQU.x0, A.ModbusArea)
+        Assert.Equal(C.Desc.OffsetAreaQ, A.DirecAbs)
+        Assert.Equal(255, CInt(C.AnalArg("zz9").ModbusArea))
+        Assert.Equal(-1, C.UltimoError.NumLinea)
+        Assert.Contains("CP121", C.ListaModelosReconocibles())
+        Assert.Contains("MOV", C.Instkeys)
+        Assert.Contains("MOV__C16,INT,", C.BuscarInstruccion("mov"))
+    End Sub
 End Class
