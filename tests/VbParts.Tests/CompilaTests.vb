@@ -117,6 +117,9 @@ Public Class CompilaTests
         Assert.Equal(C.Desc.OffsetAreaQ, A.DirecAbs)
         Assert.Equal(255, CInt(C.AnalArg("zz9").ModbusArea))
         Assert.Equal(-1, C.UltimoError.NumLinea)
+        ' ai2 sits after V, M, I and Q; Modbus counts from 1.
+        Assert.Equal(C.Desc.OffsetAreaAI + 2 + 1, C.EQU_ModbusAddress("Nivel"))
+        Assert.Equal("Nivel", C.EQU_por_Dir(C.Desc.OffsetAreaAI + 2).Nombre)
         Assert.Contains("CP121", C.ListaModelosReconocibles())
         Assert.Contains("MOV", C.Instkeys)
         Assert.Contains("MOV__C16,INT,", C.BuscarInstruccion("mov"))
