@@ -335,6 +335,8 @@ namespace ClassEQU
 			Txt = Texto, cad = Texto,
 			No_definida = Ninguno,
 			nbt = 8,	// a word operand addressed like a bit
+			// The menu editor's names, by the ranges it checks.
+			_Int = Entero, LInt = Largo, _Real = Real,
 
 			UInt = 5,
 			ULng = 6,
