@@ -6,13 +6,14 @@ Public Class CompilaTests
 
     ' Writes cmpl.tmp as the editor does: [DESCRIPTION], variables, tab names, then the program
     ' lines with their fixed columns (line, tab, separator, text).
-    Private Shared Function Source(Equs As String(), Tabs As String(), Prog As String()) As String
+    Private Shared Function Source(Equs As String(), Tabs As String(), Prog As String(), Optional Extra As String() = Nothing) As String
         Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "cmp" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(Dir)
         Dim L As New List(Of String) From {"[DESCRIPTION]", "CPU=CP121", "ROM=276", "ID=3", "", "[SECTION EQU]"}
         L.AddRange(Equs)
         L.Add("[SECTION TABNAMES]")
         L.AddRange(Tabs)
+        If Extra IsNot Nothing Then L.AddRange(Extra)
         L.Add("[SECTION PROGRAM]")
         For i = 0 To Prog.Length - 1
             Dim P() As String = Prog(i).Split("|"c)
@@ -123,5 +124,24 @@ Public Class CompilaTests
         Assert.Contains("CP121", C.ListaModelosReconocibles())
         Assert.Contains("MOV", C.Instkeys)
         Assert.Contains("MOV__C16,INT,", C.BuscarInstruccion("mov"))
+    End Sub
+
+    <Fact>
+    Public Sub CompilarAhora_PutsTheHmiMenuAfterTheCode()
+        Dim C = NewCompiler(New List(Of String))
+        Dim F = Source({"Cuenta = m10¨int¨¨0¨-1¨-16777216¨0¨"}, {"Main"}, {"0|        INC     Cuenta", "0|        END"},
+                       {"[SECTION MENU]", "1111" & vbTab & "2222" & vbTab & "Cuenta", "[SECTION MENUITEMS]", "NIVEL" & vbTab & "TODOS" & vbTab & "Cuenta" & vbTab & "100" & vbTab & "NO"})
+        Assert.True(C.LoadFuente(F))
+        Assert.True(C.CompilarAhora(True, False))
+        Dim Bin As Byte() = IO.File.ReadAllBytes(IO.Path.ChangeExtension(F, ".bin"))
+        ' The code (INC with its address, END) is 6 bytes; the menu follows it.
+        Dim MenuLng As Integer = BitConverter.ToUInt16(Bin, 12)
+        Assert.True(MenuLng > 0)
+        Assert.Equal(1111, BitConverter.ToUInt16(Bin, &H80 + 6))
+        Dim M As New ClassStrMenu.MnStr
+        AddHandler M.Dame_EQU_de, Sub(A As Integer, ByRef E As ClassEQU.ClassEQU.Modelo_EQU) E = C.EQU.BuscaEQU("Cuenta")
+        Assert.True(M.Descompila(Bin, &H80 + 6))
+        Assert.Equal("NIVEL", M(0).Msg)
+        Assert.Equal(2222, M.PassAdmin)
     End Sub
 End Class
