@@ -256,6 +256,18 @@ Public Class ClassSubInstruccion
     Comportamiento_exótico_con_contadores__ºestado_en_vez_de_cuentaµ = 524288
   End Enum
 
+  ''' <summary>
+  ''' Flags of a variant as the CP12x and CP22x binaries read them back (the decompiler): RST marks
+  ''' a timer or counter reset over Modbus, Abs an absolute address.
+  ''' </summary>
+  Enum E_Flags12x
+    RST = &H10
+  End Enum
+  Enum E_Flags22x
+    RST = &H10
+    Abs = &H8000
+  End Enum
+
   Enum E_Grupo
     UNCLASIFIED = 0
     Bit_Logic = 1
