@@ -159,12 +159,6 @@ Partial Public Class Ladder
         Dim Node As TreeNode
     End Structure
 
-    Private Structure S_MonPrint
-        Dim Clr As Color
-        Dim X As Integer
-        Dim Y As Integer
-        Dim Rta As String
-    End Structure
 
 
 #End Region

@@ -135,8 +135,6 @@ Partial Public Class Ladder
         _CMPL = Compila
     End Sub
 
-    Public Property NumTab() As Integer
-
     Public ReadOnly Property VisibleCells() As S_DrawFromTo
         Get
             With dgvLdr

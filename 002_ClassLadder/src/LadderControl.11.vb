@@ -14,10 +14,6 @@ Imports ClassInstDesc.ClassInstruccionesDesc
 Partial Public Class LadderControl
     Inherits UserControl
 
-    'Declare para DLL de compilador
-    <DllImport("SFClib.dll", EntryPoint:="compilador", CallingConvention:=CallingConvention.Cdecl)>
-    Public Shared Function compilador(<MarshalAs(UnmanagedType.LPStr)> ByVal TG As String, <MarshalAs(UnmanagedType.LPStr)> ByVal TB As String, <MarshalAs(UnmanagedType.LPStr)> ByVal retornoConstructor As StringBuilder) As Int32
-    End Function
 
     'Controles
 

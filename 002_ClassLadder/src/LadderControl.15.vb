@@ -5,11 +5,6 @@ Imports ClassInstDesc.ClassSubInstruccion
 Partial Public Class LadderControl
     Inherits System.Windows.Forms.UserControl
 
-    ''' <summary>
-    ''' This is the Win32 message that turns a window's redrawing off and back on.
-    ''' </summary>
-    Private Const WM_SETREDRAW As Integer = &HB
-
     ' Internal Fcn.
     Private Sub FET_Fill_Variants(ByVal FET As FormEditType, ByVal Inst As ClassInstDesc.ClassInstruccion, ByVal OnlyOR As Boolean, ByVal IsOutZone As Boolean, Optional ByVal CambiarTipo As Boolean = False)
         'inicializar inslist para hardcore

@@ -157,7 +157,7 @@ Partial Public Class LadderControl
 
     End Sub
 
-    Private Sub cmsLdr_ParentChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmsLdr.ParentChanged
+    Private Sub cmsLdr_ParentChanged(ByVal sender As Object, ByVal e As EventArgs) Handles LadderContextMenu.ParentChanged
     End Sub
 
 #Region "MENU CELL"

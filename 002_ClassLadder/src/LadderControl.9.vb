@@ -18,7 +18,6 @@ Partial Public Class LadderControl
     ''' incontables veces
     ''' </summary>
     ''' <remarks></remarks>
-    Const WM_SETREDRAW As Integer = &HB
 #End Region
 #Region "Variables_Ladder"
 #End Region
