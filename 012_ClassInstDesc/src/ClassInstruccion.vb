@@ -22,4 +22,31 @@ Public Class ClassInstruccion
     Public Property Grupo As ClassSubInstruccion.E_Grupo
     Public Property Descripcion As String = ""
     Public Property SubInstr As New Dictionary(Of String, ClassSubInstruccion)
+
+    ' What the ladder editors read of an instruction.
+    Public Property AliasName As String = ""
+    Public Property Imagen As System.Drawing.Image
+    ''' <summary>The ladder drawing of the variant in use (LadderControl.E_DrawAs).</summary>
+    Public Property DrawAs As Integer
+
+    ''' <summary>Arguments the user writes, those of the first variant that are not hidden.</summary>
+    Public ReadOnly Property CantArgs As UShort
+        Get
+            If SubInstr.Count = 0 Then Return 0
+            Return CUShort(SubInstr.Values.First.Argumentos.Where(Function(A) Not A.IsHide).Count)
+        End Get
+    End Property
+
+    Public ReadOnly Property PreLoadInst As UShort
+        Get
+            If SubInstr.Count = 0 Then Return 0
+            Return SubInstr.Values.First.PreLoadInst
+        End Get
+    End Property
+
+    Public ReadOnly Property OR_able As Boolean
+        Get
+            Return (CInt(FLAGS) And ClassSubInstruccion.E_FLAGS.Is_LDR_ORable) <> 0
+        End Get
+    End Property
 End Class
