@@ -142,8 +142,8 @@ Partial Public Class Ladder
             If CL.Mon.Value <> "0" Then Rtn.Clr = _ColorMonr Else Rtn.Clr = _Color
             Select Case CL.Mon.Talla
                 Case E_Tipo_a_leer.Bit
-                Case E_Tipo_a_leer.Byte
-                Case E_Tipo_a_leer.Int
+                Case E_Tipo_a_leer.Word
+                Case E_Tipo_a_leer.Flt
                 Case E_Tipo_a_leer.DWord
             End Select
         Else

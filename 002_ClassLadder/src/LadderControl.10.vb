@@ -97,9 +97,9 @@ Partial Public Class LadderControl
                         ' Candidates come from argument 1 of every EXEPROC sub-instruction, not
                         ' only from the procedure chosen in argument 0.
                         For Each Proc In _compiler.Desc.Inst!EXEPROC.SubInstr.Values
-                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.BOOL Then cbArgs.Items.AddRange(Get_var_anal(True, False, False, False, False))
-                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.DINT Then cbArgs.Items.AddRange(Get_var_anal(False, True, False, False, False))
-                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.REAL Then cbArgs.Items.AddRange(Get_var_anal(False, False, True, False, False))
+                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.Dig Then cbArgs.Items.AddRange(Get_var_anal(True, False, False, False, False))
+                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.Lng Then cbArgs.Items.AddRange(Get_var_anal(False, True, False, False, False))
+                            If Proc.Argumento(1).TipoVariable = ClassSubInstruccion.E_TipoVariable.Sng Then cbArgs.Items.AddRange(Get_var_anal(False, False, True, False, False))
                         Next
 
                 End Select

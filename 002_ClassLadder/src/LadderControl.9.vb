@@ -392,7 +392,7 @@ Partial Public Class LadderControl
 
         'recopilar las basicas
         For x = 0 To _compiler.EQU.Count - 1
-            EQUs = _compiler.EQU.get_ValorEQU(x)
+            EQUs = _compiler.EQU.ValorEQU(x)
             If EQUs.IsBool Then
                 ' With both flags set, the result holds the input and output areas together.
                 If OnlyInputs = True Then
@@ -410,7 +410,7 @@ Partial Public Class LadderControl
 
         'recupear las simuladas del BigPLC
         For x = 0 To _compiler.EQU.CountF - 1
-            EQUs = _compiler.EQU.get_ValorEQUF(x)
+            EQUs = _compiler.EQU.ValorEQUF(x)
             If EQUs.IsBool Then
                 varConsulta.Add(EQUs.Nombre)
             End If
@@ -438,7 +438,7 @@ Partial Public Class LadderControl
 
         'recopilar las basicas
         For x = 0 To _compiler.EQU.Count - 1
-            equs = _compiler.EQU.get_ValorEQU(x)
+            equs = _compiler.EQU.ValorEQU(x)
             If equs.IsBool Then Continue For
             ' Size and area tests are independent, so one variable matching two selected filters
             ' is added twice.
@@ -461,7 +461,7 @@ Partial Public Class LadderControl
 
         'recupear las simuladas del BigPLC
         For x = 0 To _compiler.EQU.CountF - 1
-            equs = _compiler.EQU.get_ValorEQUF(x)
+            equs = _compiler.EQU.ValorEQUF(x)
             If equs.IsBool Then Continue For
             If Mix16 Then
                 If equs.Talla = ClassEQU.ClassEQU.E_Talla.mix_con_signo_16bits Then varConsulta.Add(equs.Nombre)

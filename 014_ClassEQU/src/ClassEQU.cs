@@ -302,6 +302,9 @@ namespace ClassEQU
 			Null = V, Ctxt = Txt, CntCTU = CT, CntCTD = CT, NINGUNO = SM, Funciones = SM, NODEF = Indefinido, NaN = Indefinido,
 			REGISTRO = 13,	// an address already absolute
 			GRUPO = 14,	// a group, which has no address
+			// The ladder editors' names, by the variable lists they build.
+			VariableHMI = V, Marcador_M = M, Entrada_status_I = I, marca_interna_de_entrada_al_PLC = I,
+			marca_interna_de_salida_al_proceso = Q, Temporizador = TP, Contador = CT,
 		}
 		public enum e_Ver_como
 		{
@@ -337,6 +340,8 @@ namespace ClassEQU
 			nbt = 8,	// a word operand addressed like a bit
 			// The menu editor's names, by the ranges it checks.
 			_Int = Entero, LInt = Largo, _Real = Real,
+			// The ladder's names, by the analog filters that use them.
+			mix_con_signo_16bits = Entero, mix_con_signo_32bits = Largo, mix_de_32_bits_con_signo_en_coma_flotante = Real,
 
 			UInt = 5,
 			ULng = 6,
