@@ -58,12 +58,7 @@ Public Class CpuModule
         Dim BlockAt As Integer = Img.Count
         Img.AddRange(Block0)
         Dim B As Byte() = Img.ToArray
-        B(2) = IdPLC
-        B(3) = CByte(Math.Max(0, "noem".IndexOf(ParidadCOM2.ToLower)) Or If(StopBitsCOM2 = "2", 4, 0))
-        Put(B, 4, BuadiosCOM2 And &HFFFF)
-        B(6) = DemoraRtaCom(0) : B(7) = DemoraRtaCom(1)
-        Put(B, 8, B.Length And &HFFFF)
-        Put(B, 10, DosDate(Now))
+        PutHead(B, IdPLC, ParidadCOM2, StopBitsCOM2, BuadiosCOM2, DemoraRtaCom)
         Put(B, 12, BlockAt - OffsetJumps - CodeBytes)
         B(14) = CByte(OffsetJumps And &HFF)
         B(15) = CByte(ExpCnt)
@@ -87,6 +82,19 @@ Public Class CpuModule
         End If
         WriteWithCrc(B, FileName)
         _PrgSize = B.Length
+    End Sub
+
+    ''' <summary>Parity letters of the COM bytes, by their code in bits 0-1.</summary>
+    Friend Const Paridades As String = "noem"
+
+    ''' <summary>Bytes 2 to 11 of the header, shared by the CP12x and GSM images.</summary>
+    Friend Shared Sub PutHead(ByVal B As Byte(), ByVal IdPLC As Byte, ByVal Paridad As String, ByVal StopBits As String, ByVal Baud As Integer, ByVal Demoras As Byte())
+        B(2) = IdPLC
+        B(3) = CByte(Math.Max(0, Paridades.IndexOf(Paridad.ToLower)) Or If(StopBits = "2", 4, 0))
+        Put(B, 4, Baud And &HFFFF)
+        B(6) = Demoras(0) : B(7) = Demoras(1)
+        Put(B, 8, B.Length And &HFFFF)
+        Put(B, 10, DosDate(Now))
     End Sub
 
     Friend Shared Sub Put(ByVal B As Byte(), ByVal At As Integer, ByVal V As Integer)
@@ -117,12 +125,7 @@ Public Class clsCPGSM
     Public Sub SaveAsBin121(ByVal CodeBytes As Integer, ByVal Lines As Integer, ByVal Code As Byte(), ByVal IdPLC As Byte, ByVal FileName As String, ByVal Reserved As Integer)
         Dim B(16 + CodeBytes - 1) As Byte
         Array.Copy(Code, 0, B, 16, CodeBytes)
-        B(2) = IdPLC
-        B(3) = CByte(Math.Max(0, "noem".IndexOf(ParidadCOM2.ToLower)) Or If(StopBitsCOM2 = "2", 4, 0))
-        CpuModule.Put(B, 4, BuadiosCOM2 And &HFFFF)
-        B(6) = DemoraRtaCom(0) : B(7) = DemoraRtaCom(1)
-        CpuModule.Put(B, 8, B.Length And &HFFFF)
-        CpuModule.Put(B, 10, CpuModule.DosDate(Now))
+        CpuModule.PutHead(B, IdPLC, ParidadCOM2, StopBitsCOM2, BuadiosCOM2, DemoraRtaCom)
         CpuModule.WriteWithCrc(B, FileName)
     End Sub
 End Class

@@ -144,7 +144,7 @@ Public Class clsCP22x
             Cfg(p) = ""
             If Coms.Length >= 6 * (p + 1) Then
                 Dim R As Integer = 6 * p
-                Cfg(p) = (CInt(Coms(R)) Or CInt(Coms(R + 1)) << 8 Or CInt(Coms(R + 2)) << 16).ToString & "," & "noem"(Coms(R + 5) And 3) & "," & If((Coms(R + 5) And 4) <> 0, "2", "1")
+                Cfg(p) = (CInt(Coms(R)) Or CInt(Coms(R + 1)) << 8 Or CInt(Coms(R + 2)) << 16).ToString & "," & CpuModule.Paridades(Coms(R + 5) And 3) & "," & If((Coms(R + 5) And 4) <> 0, "2", "1")
             End If
         Next
         H.Com2Cfg = Cfg(0) : H.Com3Cfg = Cfg(1) : H.Com4Cfg = Cfg(2)
