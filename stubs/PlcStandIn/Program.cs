@@ -153,6 +153,8 @@ namespace PlcStandIn
         static ushort Word(byte[] b, int i) => (ushort)(b[i] << 8 | b[i + 1]);
         static byte[] Sub(byte[] b, int start, int n) { var r = new byte[n]; Array.Copy(b, start, r, 0, n); return r; }
 
+        // The device's own CRC (standard Modbus, low byte first on the wire), kept apart from the
+        // program's clsCRC16 so that a fault there shows up as a bad frame.
         public static ushort Crc(byte[] b, int n)
         {
             ushort crc = 0xFFFF;
