@@ -86,6 +86,43 @@ Partial Public Class Ladder
         _FILL
         _TPD
         _XOR
+        ' Instructions of other PLC families that Ldr2i and MonData name; no menu creates them.
+        _AND
+        _ANDN
+        _OR
+        _ORN
+        _PID
+        _SER
+        _EXE
+        DIRECTO
+        _CMP
+        _EQU
+        _NEG
+        _IL
+        _JMPCN
+        _LABEL
+        SV
+        _NOTF
+        _NOTR
+        _NOTT
+        _SW
+        _CNST
+        _RAMP
+        _SWST
+        _DRUM
+        _SHRG
+        ' Wire pieces, the negative codes MapBlock writes into S_BlkMap.Wire (drawn in Dibu).
+        T_LeftFromVerReturn = -1
+        ToGND = -2
+        ToVLeftRet = -3
+        ToDown = -4
+        Line = -5
+        FromToUpRight = -6
+        FromVUpReturn = -7
+        RigthFromVerReturn = -8
+        ToRight = -9
+        GNDUpRight = -10
+        Vertical = -11
     End Enum
 
     Public Structure S_DrawFromTo

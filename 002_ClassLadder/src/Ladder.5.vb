@@ -157,7 +157,7 @@ Partial Public Class Ladder
         Select Case DrawStyle
             Case E_DrawAs._ADD
             Case E_DrawAs._SUB
-            Case E_DrawAs.LDT
+            Case E_DrawAs._LDT
             Case E_DrawAs.LD : Rtn.Y = 55
             Case E_DrawAs.LDN : Rtn.Y = 55
             Case E_DrawAs._MUL

@@ -171,6 +171,27 @@ Partial Public Class Ladder
 #End Region
 
 #Region "Funciones"
+    ''' <summary>
+    ''' The move boxes: the common 50 x 37 box on the rung with an arrow inside; CMOV (the
+    ''' conditional move) has a short lead on top like the arithmetic boxes.
+    ''' </summary>
+    Private Sub Draw_MOVE(ByVal Pn As Pen, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer)
+        With dgvLdr
+            Pn.Width = 2
+            .CreateGraphics.DrawRectangle(Pn, X1 + 10, Y1 + 27, 50, 37)
+            .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 10, Y1 + 40)
+            .CreateGraphics.DrawLine(Pn, X2 - 10, Y1 + 40, X2, Y1 + 40)
+            .CreateGraphics.DrawLine(Pn, X1 + 25, Y1 + 45, X1 + 45, Y1 + 45)
+            .CreateGraphics.DrawLine(Pn, X1 + 45, Y1 + 45, X1 + 40, Y1 + 40)
+            .CreateGraphics.DrawLine(Pn, X1 + 45, Y1 + 45, X1 + 40, Y1 + 50)
+        End With
+    End Sub
+
+    Private Sub Draw_CMOV(ByVal Pn As Pen, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer)
+        Draw_MOVE(Pn, X1, Y1, X2, Y2)
+        dgvLdr.CreateGraphics.DrawLine(Pn, X1 + 35, Y1 + 15, X1 + 35, Y1 + 27)
+    End Sub
+
     Private Sub Draw_FAVG(ByVal Pn As Pen, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer)
         With dgvLdr
             Pn.Width = 2

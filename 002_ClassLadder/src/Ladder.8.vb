@@ -430,7 +430,7 @@ Partial Public Class Ladder
                         If Nodos(0).Nodes.Count = 0 And Nodos(0).Index > 0 Then
                             MnObj1arg(mnLD_OR, N.DrawStyle, True)
                         End If
-                    Case E_DrawAs.ANDT
+                    Case E_DrawAs._LDT
                         If (Nodos(0).Nodes.Count > 0) Or (Nodos(0).Nodes.Count = 0 And Nodos(0).Index = 0) Then
                             MnObj1arg(mnANDT, N.DrawStyle, True)
                         End If
@@ -465,23 +465,23 @@ Partial Public Class Ladder
                         MnObj1arg(mnMUL, N.DrawStyle, True)
                     Case E_DrawAs._DIV
                         MnObj1arg(mnDIV, N.DrawStyle, True)
-                    Case E_DrawAs.TOF
+                    Case E_DrawAs._TP_C
                         MnObj3arg(mnTOFF, E_DrawAs._TP_C, True)
-                    Case E_DrawAs._CTU
+                    Case E_DrawAs.CTU
                         MnObj3arg(mnCTU, E_DrawAs.CTU, True)
-                    Case E_DrawAs._CTD
+                    Case E_DrawAs.CTD
                         MnObj3arg(mnCTD, E_DrawAs.CTD, True)
-                    Case E_DrawAs._TOF
+                    Case E_DrawAs.TOF
                         MnObj2arg(mnTOFF, E_DrawAs.TOF, True)
-                    Case E_DrawAs._TON
+                    Case E_DrawAs.TON
                         MnObj2arg(mnTON, E_DrawAs.TON, True)
-                    Case E_DrawAs._TP
+                    Case E_DrawAs.TP
                         MnObj2arg(mnTP, E_DrawAs.TP, True)
                     Case E_DrawAs._MOD
                         MnObj1arg(mnMOD, N.DrawStyle, True)
-                    Case E_DrawAs._RTRIG
+                    Case E_DrawAs.R_TRIG
                         MnObj0arg(mnRTRIG, N.DrawStyle, True)
-                    Case E_DrawAs._FTRIG
+                    Case E_DrawAs.F_TRIG
                         MnObj0arg(mnFTRIG, N.DrawStyle, True)
                     Case E_DrawAs._NOT
                         MnObj0arg(mnNOT, N.DrawStyle, True)

@@ -263,7 +263,7 @@ Partial Public Class Ladder
                     ' Each family lists only variants with the same operand count, so switching
                     ' type keeps Args valid.
                     Select Case _DrawStyle
-                        Case E_DrawAs._LDN, E_DrawAs._AND, E_DrawAs._ANDN, E_DrawAs._OR, _
+                        Case E_DrawAs.LDN, E_DrawAs._AND, E_DrawAs._ANDN, E_DrawAs._OR, _
                             E_DrawAs._ORN, E_DrawAs.R_TRIG, E_DrawAs.F_TRIG, E_DrawAs._NOT
                             .AddVariante(E_DrawAs.LD)
                             .AddVariante(E_DrawAs.LDN)
@@ -528,9 +528,143 @@ Partial Public Class Ladder
 
 #End Region
 #Region "OPERACIONES_2_arg"
+    ''' <summary>
+    ''' The dialogs list the program's variables (the compiler's EQU table).
+    ''' </summary>
+    Private Sub EQU2FormDefObjTyp(ByVal Frm As FormDefObjTyp)
+        Frm.EQUs = _CMPL.EQU
+    End Sub
 
+    ''' <summary>
+    ''' Inserts an instruction without operands (edges, NOT) beside the selected node, or fills a
+    ''' lone "nul" placeholder. There is nothing to edit in one that exists.
+    ''' </summary>
+    Private Sub MnObj0arg(ByVal Sender As ToolStripMenuItem, ByVal _DrawStyle As E_DrawAs, Optional ByVal EditMode As Boolean = False)
+        If EditMode Then Exit Sub
+        Dim nTag As S_CllLnk = CType(dgvLdr.Item(_MoSt.Col, _MoSt.Row).Tag, S_CllLnk)
+        Dim Busq() As TreeNode = trvLdr.Nodes.Find(CStr(nTag.Valor), True)
+        If Busq.Length = 0 Then Exit Sub
+        Dim NodT As New S_NodeTag
+        NodT.Args = New List(Of String) From {Sender.Text}
+        NodT.DrawStyle = _DrawStyle
+        NodT.NoVar = True
+        PonerNodo(Busq(0), NodT, False)
+    End Sub
+
+    ''' <summary>
+    ''' Places NodT: over a lone "nul" placeholder or, when editing, over the node itself;
+    ''' otherwise as a new node on the side "add to the right" says.
+    ''' </summary>
+    Private Sub PonerNodo(ByVal Nodo As TreeNode, ByVal NodT As S_NodeTag, ByVal EditMode As Boolean)
+        SetUndo()
+        If EditMode OrElse (Nodo.Parent IsNot Nothing AndAlso Nodo.Parent.Nodes.Count = 1 AndAlso Nodo.Text.ToLower = "nul") Then
+            Nodo.Text = NodT.Args(0)
+            Nodo.Tag = NodT
+        Else
+            _ItmCnt += 1
+            If mnAñadirALaDerecha.Checked Then
+                InsDer(Nodo, NodT.Args(0), NodT)
+            Else
+                InsIzq(Nodo, NodT.Args(0), NodT)
+            End If
+        End If
+        trvLdr.Refresh()
+        _Blks = ListBlocks()
+        RaiseEvent Modificado(NumTab)
+        dgvLdr.Invalidate()
+    End Sub
 #End Region
 #Region "OPERACIONES_3_arg"
+    ''' <summary>
+    ''' Counters and the preset timer: the counter (or timer) and its preset. Ldr2i loads the third
+    ''' argument before the instruction as the preset, so the preset stands in both.
+    ''' </summary>
+    Private Sub MnObj3arg(ByVal Sender As ToolStripMenuItem, ByVal _DrawStyle As E_DrawAs, Optional ByVal EditMode As Boolean = False)
+        Dim nTag As S_CllLnk = CType(dgvLdr.Item(_MoSt.Col, _MoSt.Row).Tag, S_CllLnk)
+        Dim Busq() As TreeNode = trvLdr.Nodes.Find(CStr(nTag.Valor), True)
+        If Busq.Length = 0 Then Exit Sub
+        Dim NodT As New S_NodeTag
+        frmDOT = New FormDefObjTyp
+        With frmDOT
+            .picObj.Image = Sender.Image
+            .lbInstName.Text = Sender.Text
+            ._nArg = 2
+            EQU2FormDefObjTyp(frmDOT)
+            .lbArg1.Text = If(_DrawStyle = E_DrawAs._TP_C, "Temporizador", "Contador")
+            .lbArg2.Text = "Preset"
+            .cbAreas1.SelectedIndex = If(_DrawStyle = E_DrawAs._TP_C, 7, 8)
+            .cbAreas2.SelectedIndex = .cbAreas2.Items.Count - 1
+            If .ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                .Dispose()
+                Exit Sub
+            End If
+            NodT.Args = New List(Of String) From {.NombreEQU, .Arg2.Replace(",", "."), .Arg2.Replace(",", ".")}
+            NodT.DrawStyle = _DrawStyle
+            .Dispose()
+        End With
+        PonerNodo(Busq(0), NodT, EditMode)
+    End Sub
+
+    ''' <summary>
+    ''' Outputs (level 1 of a block): ST, STN, S, R, the jumps, calls and returns and CMOV, with
+    ''' one operand. The block's "nul" output is filled in place; otherwise the output is added
+    ''' under the block with its own "nul" input. Editing changes the output under the cursor,
+    ''' among the variants cmdCambiarTipo offers.
+    ''' </summary>
+    Private Sub MnObjOut(ByVal Sender As Object, ByVal _DrawStyle As E_DrawAs, ByVal EditMode As Boolean)
+        Dim nTag As S_CllLnk = CType(dgvLdr.Item(_MoSt.Col, _MoSt.Row).Tag, S_CllLnk)
+        Dim Busq() As TreeNode = trvLdr.Nodes.Find(CStr(nTag.Valor), True)
+        If Busq.Length = 0 Then Exit Sub
+        Dim Salida As TreeNode = Busq(0)
+        If Salida.Level = 0 Then Salida = Salida.Nodes(0)
+        Do While Salida.Level > 1
+            Salida = Salida.Parent
+        Loop
+        Dim NodT As New S_NodeTag
+        NodT.Args = New List(Of String) From {""}
+        frmDOT = New FormDefObjTyp
+        With frmDOT
+            .picObj.Image = Sender.Image
+            .lbInstName.Text = Sender.Text
+            ._nArg = 1
+            EQU2FormDefObjTyp(frmDOT)
+            .cbAreas1.SelectedIndex = .cbAreas1.Items.Count - 1
+            .DrawStyle = _DrawStyle
+            If EditMode Then
+                .DrawStyle = CType(Salida.Tag, S_NodeTag).DrawStyle
+                .cmdCambiarTipo.Visible = True
+                For Each V As E_DrawAs In {E_DrawAs.ST, E_DrawAs.STN, E_DrawAs._S, E_DrawAs._R}
+                    .AddVariante(V)
+                Next
+            End If
+            If .ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                .Dispose()
+                Exit Sub
+            End If
+            NodT.DrawStyle = CType(.DrawStyle, E_DrawAs)
+            NodT.Args(0) = .NombreEQU
+            .Dispose()
+        End With
+        SetUndo()
+        If EditMode Or Salida.Text.ToLower = "nul" Then
+            Salida.Text = NodT.Args(0)
+            Salida.Tag = NodT
+        Else
+            _ItmCnt += 1
+            Dim Nuevo As TreeNode = Salida.Parent.Nodes.Add(_ItmCnt.ToString, NodT.Args(0))
+            Nuevo.Tag = NodT
+            Dim Nul As New S_NodeTag
+            Nul.Args = New List(Of String) From {"nul"}
+            Nul.DrawStyle = E_DrawAs.LD
+            Nul.NoVar = True
+            _ItmCnt += 1
+            Nuevo.Nodes.Add(_ItmCnt.ToString, "nul").Tag = Nul
+        End If
+        trvLdr.Refresh()
+        _Blks = ListBlocks()
+        RaiseEvent Modificado(NumTab)
+        dgvLdr.Invalidate()
+    End Sub
 #End Region
 #End Region
 End Class

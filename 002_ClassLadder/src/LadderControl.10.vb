@@ -486,10 +486,9 @@ Partial Public Class LadderControl
     End Sub
 
     Public Function GetInstFromDrawAs(DrawAs As E_DrawAs) As ClassInstruccion
-        Dim Inst_name As String = System.Enum.GetName(GetType(E_DrawAs), DrawAs)
+        Dim Inst_name As String = DrawAsName(DrawAs)
         ' Enum names carry one leading character before the instruction name, e.g. _ADD looks up
-        ' ADD. Names without that prefix, such as LadderContact, are looked up with their first
-        ' letter removed.
+        ' ADD; DrawAsName gives the contact and the coil as _LD and _ST.
         Inst_name = Inst_name.Substring(1)
         Try
             Dim Inst_ As ClassInstruccion = _compiler.Desc.Inst(Inst_name)
@@ -512,7 +511,7 @@ Partial Public Class LadderControl
         ' The dictionary ends up with only the instructions the description knows.
         For i As Integer = 0 To NamS.Length - 1
             Try
-                Dim Inst = _compiler.Desc.Inst(NamS(i).Substring(1))
+                Dim Inst = _compiler.Desc.Inst(DrawAsName(NumS(i)).Substring(1))
                 Dic_DrawAs.Add(NumS(i), Inst.Nombre)
             Catch ex As Exception
             End Try

@@ -533,7 +533,7 @@ Partial Public Class LadderControl
                     ArgTrans = True
 
                     'Solo toma los Nombres sin Args
-                    Item = [Enum].GetName(GetType(E_DrawAs), LdrNet.Item(x, y).DrawAs)
+                    Item = DrawAsName(LdrNet.Item(x, y).DrawAs)
                     ' Connection cells add only their enum name in upper case to the layout.
                     ' "_Ninguno" becomes "0".
                     If (x And 1) = 0 Then
@@ -1121,8 +1121,8 @@ Partial Public Class LadderControl
                         Select Case .DrawAs
                             ' Only label and jump objects are renamed, and only when their first
                             ' argument matches OldLb exactly.
-                            Case E_DrawAs.LBL, E_DrawAs.JA, E_DrawAs.JAC, _
-                                 E_DrawAs.JC, E_DrawAs.JCN, E_DrawAs.JN
+                            Case E_DrawAs._JMP, E_DrawAs._JMPC, E_DrawAs._JMPNC, _
+                                 E_DrawAs._CAL, E_DrawAs._CALC, E_DrawAs._CALNC
                                 If .Args(0) = OldLb Then
                                     .Args(0) = NewLb
                                 End If

@@ -431,7 +431,7 @@ Partial Public Class LadderControl
 
         ' The instruction key is the enum name without its first character. A failed lookup shows
         ' a message and leaves the network untouched.
-        Dim sDrawAs As String = [Enum].GetName(GetType(E_DrawAs), MTag.DrawAs)
+        Dim sDrawAs As String = DrawAsName(MTag.DrawAs)
         sDrawAs = sDrawAs.Substring(1)
         Dim CI As ClassInstruccion
         Try

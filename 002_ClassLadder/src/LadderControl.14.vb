@@ -16,7 +16,7 @@ Partial Public Class LadderControl
         Dim inst As ClassInstruccion
         ' Enum names carry a one-character prefix; the rest is the instruction key, and "_" is put
         ' back when parsing.
-        Dim sDraw As String = [Enum].GetName(GetType(E_DrawAs), DrawAs)
+        Dim sDraw As String = DrawAsName(DrawAs)
         Dim I, APSB, ArgIni As Integer
         sDraw = sDraw.Substring(1)
 
@@ -81,7 +81,7 @@ Partial Public Class LadderControl
 
                 sDraw = frmFET.lstvVar.SelectedItems(0).Text
 
-                LdrObj.DrawAs = CType([Enum].Parse(GetType(E_DrawAs), "_" & sDraw), E_DrawAs)
+                LdrObj.DrawAs = DrawAsFromName("_" & sDraw)
 
                 inst = _compiler.Desc.Inst(sDraw)
                 inst.DrawAs = LdrObj.DrawAs
@@ -244,7 +244,7 @@ Partial Public Class LadderControl
         End If
 
         DrawAs = MTag.DrawAs
-        sDraw = [Enum].GetName(GetType(E_DrawAs), DrawAs)
+        sDraw = DrawAsName(DrawAs)
         sDraw = sDraw.Substring(1)
 
         Try
@@ -284,7 +284,7 @@ Partial Public Class LadderControl
 
                 sDraw = frmFET.lstvVar.SelectedItems(0).Text
 
-                LdrObj.DrawAs = CType([Enum].Parse(GetType(E_DrawAs), "_" & sDraw), E_DrawAs)
+                LdrObj.DrawAs = DrawAsFromName("_" & sDraw)
 
 
                 inst = _compiler.Desc.Inst(sDraw)

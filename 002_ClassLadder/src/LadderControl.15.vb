@@ -294,7 +294,7 @@ Partial Public Class LadderControl
                 ' This relies on the E_DrawAs declaration order. Every value from CalSub to CalNC
                 ' and from JmpLbl to JmpNC counts as a call or jump, so reordering the enum
                 ' changes what is found.
-                Case E_DrawAs.CalSub To E_DrawAs.CalNC, E_DrawAs.JmpLbl To E_DrawAs.JmpNC
+                Case E_DrawAs._CAL To E_DrawAs._CALNC, E_DrawAs._JMP To E_DrawAs._JMPNC
                 Case Else : Continue For
             End Select
             Return True  'found a CALL or JMP instruction somewhere in the outputs zone

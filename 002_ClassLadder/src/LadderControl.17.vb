@@ -362,7 +362,7 @@ Partial Public Class LadderControl
             ' then swaps the two objects.
             For j = 0 To LdrNet.Alto - 1
                 Select Case LdrNet.Item(1, j).DrawAs
-                    Case E_DrawAs.S, E_DrawAs.SI, E_DrawAs.SR, E_DrawAs._S, E_DrawAs._SI, E_DrawAs._SR
+                    Case E_DrawAs._S, E_DrawAs._SET
                         O_ob1 = LdrNet.Item(1, j) : o_px1 = j : Exit For
                 End Select
             Next
@@ -394,7 +394,7 @@ Partial Public Class LadderControl
         If _ReadOnlyView Then Return
         ' This is the same Nothing-as-False test as in mnSalidasLdr_Click.
         If cmdInsRight.Enabled = Nothing Then Exit Sub
-        LdrObj_ = [Enum].GetName(GetType(E_DrawAs), E_DrawAs.LadderContact)
+        LdrObj_ = DrawAsName(E_DrawAs.LadderContact)
         LdrObj_ = LdrObj_.Substring(1)
         _CellEvt.X = _mouseState.Col
         _CellEvt.Y = _mouseState.Row
@@ -453,7 +453,7 @@ Partial Public Class LadderControl
         Dim LdrObj_ As String
 
         If _ReadOnlyView Then Return
-        LdrObj_ = [Enum].GetName(GetType(E_DrawAs), E_DrawAs.LadderContact)
+        LdrObj_ = DrawAsName(E_DrawAs.LadderContact)
         LdrObj_ = LdrObj_.Substring(1)
         _CellEvt.X = _mouseState.Col
         _CellEvt.Y = _mouseState.Row

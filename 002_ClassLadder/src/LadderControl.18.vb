@@ -20,7 +20,7 @@ Partial Public Class LadderControl
         'Objeto contacto NA por defecto
         Dim LdrObj As s_LdrObj    'Estructura vacía
         Dim kTyp As E_DrawAs = E_DrawAs.LadderContact   'Creará objetos tipo Contacto por defecto
-        Tag = [Enum].GetName(GetType(E_DrawAs), kTyp)
+        Tag = DrawAsName(kTyp)
         Tag = Tag.Substring(1)
 
         'No puede ser cualquier elemento el que acepte una acción de insertar contacto PARALELO, en este if se filtra.

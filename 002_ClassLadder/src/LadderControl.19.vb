@@ -144,7 +144,7 @@ Partial Public Class LadderControl
                     Select Case LDR_Tmp.Item(cl, FSld + 1).DrawAs
                         Case E_DrawAs.Vertical2, E_DrawAs.TeeDown, _
                             E_DrawAs.TeeLeft, E_DrawAs.TeeUp, _
-                            E_DrawAs.HorizontalLine, E_DrawAs.Coil, E_DrawAs.D, E_DrawAs.M
+                            E_DrawAs.HorizontalLine, E_DrawAs.Coil
                             LDR_Tmp.Item(cl, FSld).DrawAs = E_DrawAs.Vertical2
                         Case Else
                     End Select
@@ -417,7 +417,7 @@ Partial Public Class LadderControl
                     LDR_Tmp.Item(2, FSld).DrawAs = E_DrawAs.Vertical2
                 Case E_DrawAs.CornerDown, E_DrawAs.CornerUp
                     Select Case LDR_Tmp.Item(2, FSld + 1).DrawAs
-                        Case E_DrawAs.Vertical2, E_DrawAs.TeeDown, E_DrawAs.TeeLeft, E_DrawAs.TeeUp, E_DrawAs.HorizontalLine, E_DrawAs.Coil, E_DrawAs.D, E_DrawAs.M
+                        Case E_DrawAs.Vertical2, E_DrawAs.TeeDown, E_DrawAs.TeeLeft, E_DrawAs.TeeUp, E_DrawAs.HorizontalLine, E_DrawAs.Coil
                             Select Case LDR_Tmp.Item(2, FSld).DrawAs
                                 Case E_DrawAs.CornerDown
                                     LDR_Tmp.Item(2, FSld).DrawAs = E_DrawAs.TeeDown
@@ -437,7 +437,7 @@ Partial Public Class LadderControl
         End If
 
         Select Case LDR_Tmp.Item(2, FSld + 1).DrawAs
-            Case E_DrawAs.Vertical2, E_DrawAs.TeeDown, E_DrawAs.TeeLeft, E_DrawAs.TeeUp, E_DrawAs.HorizontalLine, E_DrawAs.Coil, E_DrawAs.D, E_DrawAs.M
+            Case E_DrawAs.Vertical2, E_DrawAs.TeeDown, E_DrawAs.TeeLeft, E_DrawAs.TeeUp, E_DrawAs.HorizontalLine, E_DrawAs.Coil
                 Select Case LDR_Tmp.Item(2, FSld).DrawAs
                     Case E_DrawAs.CornerDown
                         LDR_Tmp.Item(2, FSld).DrawAs = E_DrawAs.TeeDown
@@ -557,7 +557,7 @@ Partial Public Class LadderControl
         If Not Me.cmdInsBlk.Enabled Then Exit Sub
 
         ' The enum name loses its first character, the leading '_'.
-        NombreInst = System.Enum.GetName(GetType(E_DrawAs), EditDrawAs)
+        NombreInst = DrawAsName(EditDrawAs)
         NombreInst = NombreInst.Substring(1)  'quita '_'
 
         '-- select desde teclas
@@ -658,11 +658,11 @@ Partial Public Class LadderControl
 
     End Sub
 
-    Private Sub Ladder_2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Ladder_2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 
-    Private Sub Ladder_2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Ladder_2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
 
         ' The split container fills the control below the toolbar.
         With Me.SplitContainer1
@@ -690,7 +690,7 @@ Partial Public Class LadderControl
         Try
             ' The enum name minus its first character is the key into the instruction table. For
             ' example, "_ADD" gives "ADD". Any failure here ends the command without a message.
-            InstruccionName = Me._cellLink.Valor.ToString
+            InstruccionName = DrawAsName(Me._cellLink.Valor)
             InstruccionName = InstruccionName.Substring(1, InstruccionName.Length - 1)
         Catch ex As Exception
             Exit Sub

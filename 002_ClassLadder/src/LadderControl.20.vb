@@ -29,6 +29,13 @@ Partial Public Class LadderControl
                 Return 30
             End Get
         End Property
+
+        ''' <summary>Networks(n)(x, y) reads the cell Item(x, y).</summary>
+        Default Public ReadOnly Property Cell(ByVal x As Integer, ByVal y As Integer) As s_LdrObj
+            Get
+                Return Item(x, y)
+            End Get
+        End Property
     End Structure
 
     ''' <summary>
@@ -184,6 +191,39 @@ Partial Public Class LadderControl
         _IFLT = 1000132
         _IFNE = 1000133
     End Enum
+
+    ''' <summary>
+    ''' The name the code reads for a kind: the instruction after one leading character (_ADD is
+    ''' ADD), and the older names of the renamed members, which the translation to instruction
+    ''' list sends for the wires (Hc, Hl, V, T0, T90, T180, T270, L0, L90, C) and the instruction
+    ''' look-ups strip to LD and ST.
+    ''' </summary>
+    Public Shared Function DrawAsName(ByVal DrawAs As E_DrawAs) As String
+        Select Case DrawAs
+            Case E_DrawAs.LadderContact : Return "_LD"
+            Case E_DrawAs.Store : Return "_ST"
+            Case E_DrawAs.Contact : Return "Hc"
+            Case E_DrawAs.HorizontalLine : Return "Hl"
+            Case E_DrawAs.Vertical2 : Return "V"
+            Case E_DrawAs.TeeRight : Return "T0"
+            Case E_DrawAs.TeeUp : Return "T90"
+            Case E_DrawAs.TeeLeft : Return "T180"
+            Case E_DrawAs.TeeDown : Return "T270"
+            Case E_DrawAs.CornerDown : Return "L0"
+            Case E_DrawAs.CornerUp : Return "L90"
+            Case E_DrawAs.Coil : Return "C"
+        End Select
+        Return [Enum].GetName(GetType(E_DrawAs), DrawAs)
+    End Function
+
+    ''' <summary>The kind of an instruction name with its leading "_" (the reverse of DrawAsName).</summary>
+    Public Shared Function DrawAsFromName(ByVal Name As String) As E_DrawAs
+        Select Case Name
+            Case "_LD" : Return E_DrawAs.LadderContact
+            Case "_ST" : Return E_DrawAs.Store
+        End Select
+        Return CType([Enum].Parse(GetType(E_DrawAs), Name), E_DrawAs)
+    End Function
 
     ''' <summary>
     ''' Every non-zero member is a distinct power of two from 16 to 1024.
@@ -854,7 +894,7 @@ Partial Public Class LadderControl
     ''' <summary>
     ''' Only the window held in frmInspBlk, the last one opened, is stopped and disposed here.
     ''' </summary>
-    Private Sub Ladder_2_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Ladder_2_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If Not IsNothing(frmInspBlk) Then
             frmInspBlk.tmrRfrsh.Stop()
             frmInspBlk.Dispose()

@@ -313,7 +313,7 @@ Partial Public Class LadderControl
             ' The instruction key is the enum name without its first character. An undefined value
             ' makes GetName return Nothing and Substring throw. That, or a key missing from the
             ' instruction table, lands in the Catch.
-            InsStr = System.Enum.GetName(GetType(E_DrawAs), _cellLink.Valor)
+            InsStr = DrawAsName(_cellLink.Valor)
             InsStr = InsStr.Substring(1)
             Ins = _compiler.Desc.Inst.Item(InsStr)
         Catch ex As Exception

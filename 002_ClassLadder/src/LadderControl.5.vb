@@ -84,7 +84,7 @@ Partial Public Class LadderControl
 
         End If
 
-        Dim S As String = System.Enum.GetName(GetType(E_DrawAs), _cellLink.Valor)
+        Dim S As String = DrawAsName(_cellLink.Valor)
         ' The enum name minus its first character is the instruction key, so E_DrawAs._ADD looks
         ' up "ADD". A key that is not found is reported and the edit is dropped.
         Dim IN_Name As String = S.Substring(1)
@@ -481,7 +481,7 @@ Partial Public Class LadderControl
                 Dim INST As ClassInstruccion
 
                 Try
-                    INST = _compiler.Desc.Inst.Item(_cellLink.Valor.ToString.Substring(1))
+                    INST = _compiler.Desc.Inst.Item(DrawAsName(_cellLink.Valor).Substring(1))
 
                     ' ArgToDraw -1 means draw all CantArgs of the instruction.
                     If .ArgToDraw = -1 Then

@@ -350,8 +350,8 @@ Public Class Ldr2i
             sn = 2
             B &= "LD " & Nnd.Args(2) & vbNewLine ' Esta instrucción se coloca arriba
             B &= NnS
-          Case Ladder.E_DrawAs.ADD, Ladder.E_DrawAs.SV, Ladder.E_DrawAs.DIV, _
-               Ladder.E_DrawAs.MUL, Ladder.E_DrawAs.SUB, Ladder.E_DrawAs._SHL, Ladder.E_DrawAs._SHR
+          Case Ladder.E_DrawAs._ADD, Ladder.E_DrawAs.SV, Ladder.E_DrawAs._DIV, _
+               Ladder.E_DrawAs._MUL, Ladder.E_DrawAs._SUB, Ladder.E_DrawAs._SHL, Ladder.E_DrawAs._SHR
             NnS = Nnd.DrawStyle.ToString
             If NnS.StartsWith("_") Then NnS = NnS.Substring(1)
             B &= NnS
@@ -490,7 +490,7 @@ Public Class Ldr2i
       Case Ladder.E_DrawAs._TPD
         NnS = Nnd.DrawStyle.ToString
         _Code &= Ladder.E_DrawAs._TPD.ToString.Substring(1)
-      Case Ladder.E_DrawAs.ADD, Ladder.E_DrawAs.SV, Ladder.E_DrawAs.TON, Ladder.E_DrawAs.TOF, Ladder.E_DrawAs.TP
+      Case Ladder.E_DrawAs._ADD, Ladder.E_DrawAs.SV, Ladder.E_DrawAs.TON, Ladder.E_DrawAs.TOF, Ladder.E_DrawAs.TP
         NnS = Nnd.DrawStyle.ToString
         If NnS.StartsWith("_") Then NnS = NnS.Substring(1)
         _Code &= NnS
@@ -518,7 +518,7 @@ Public Class Ldr2i
         NnS = Nnd.DrawStyle.ToString
         If NnS.StartsWith("_") Then NnS = NnS.Substring(1)
         _Code &= NnS
-      Case Ladder.E_DrawAs.DIV, Ladder.E_DrawAs.MUL, Ladder.E_DrawAs.SUB
+      Case Ladder.E_DrawAs._DIV, Ladder.E_DrawAs._MUL, Ladder.E_DrawAs._SUB
         NnS = Nnd.DrawStyle.ToString
         If NnS.StartsWith("_") Then NnS = NnS.Substring(1)
         _Code &= NnS

@@ -14,12 +14,35 @@ Public Class PackLadder
         _MaxNName = 0
     End Sub
 
+    ''' <summary>
+    ''' The older editor (Ladder) keeps its diagram in a TreeView: Empaquetado and Desempaquetado
+    ''' then write and read "<type:ldr>" text, one branch per root node (EmpaquetaRama's lines).
+    ''' </summary>
+    Private _Trv As TreeView
+
+    Sub New(Trv As TreeView)
+        _Trv = Trv
+        _Pk = ""
+    End Sub
+
     Sub Dispose()
         _Pk = ""
         MyBase.Finalize()
     End Sub
 
     Sub Desempaquetado(LdrFile As String)
+        If _Trv IsNot Nothing Then
+            Dim Rama As String = ""
+            For Each Ln As String In Split(LdrFile, vbNewLine)
+                If Ln.StartsWith("{}") And Rama <> "" Then _Trv.Nodes.Add(DesempaquetaRama(Rama)) : Rama = ""
+                If Not Ln.StartsWith("<") Then Rama &= Ln & vbNewLine
+            Next
+            If Rama.Trim <> "" Then _Trv.Nodes.Add(DesempaquetaRama(Rama))
+            For Each Nd As TreeNode In _Trv.Nodes
+                RecMaxName(Nd)
+            Next
+            Exit Sub
+        End If
         If Not LdrFile.StartsWith("<type:ldr2>") Then
             'error de formato
         End If
@@ -184,6 +207,13 @@ Public Class PackLadder
         _MaxNName = NextNodo
     End Sub
     Function Empaquetado() As String
+        If _Trv IsNot Nothing Then
+            _Pk = "<type:ldr>" & vbNewLine
+            For Each Nd As TreeNode In _Trv.Nodes
+                ScanTrv(Nd)
+            Next
+            Return _Pk
+        End If
         _Pk = "<type:ldr2>" & vbNewLine
         Dim i As Integer
         Dim s As String
@@ -411,7 +441,7 @@ Public Class PackLadder
         Dim vv() As String
         Dim NodoAct As TreeNode
         Dim NodoBase As New TreeNode
-        Dim Tag As s_NodeTag
+        Dim Tag As Ladder.S_NodeTag
         Dim Nodos() As TreeNode
         Dim s As String
 
@@ -502,7 +532,7 @@ Public Class PackLadder
         Dim i As Integer
         Dim s As String
         Dim z As String
-        Dim Tag As s_NodeTag
+        Dim Tag As Ladder.S_NodeTag
 
         If Nd.Level = 0 Then
             s = "{}" & vbTab & Nd.Name & vbTab & Nd.Text & vbTab & Nd.Tag
@@ -532,6 +562,13 @@ Public Class PackLadder
 
         For i = 0 To Nd.Nodes.Count - 1
             ScanTrv(Nd.Nodes.Item(i))
+        Next
+    End Sub
+
+    Private Sub RecMaxName(Nd As TreeNode)
+        If IsNumeric(Nd.Name) AndAlso CInt(Nd.Name) > _MaxNName Then _MaxNName = CInt(Nd.Name)
+        For Each N As TreeNode In Nd.Nodes
+            RecMaxName(N)
         Next
     End Sub
 

@@ -37,11 +37,17 @@ Public Class ClassInstruccion
         End Get
     End Property
 
-    Public ReadOnly Property PreLoadInst As UShort
+    Private _PreLoadInst As UShort
+
+    ''' <summary>Those of the first variant; an instruction without variants keeps the value set.</summary>
+    Public Property PreLoadInst As UShort
         Get
-            If SubInstr.Count = 0 Then Return 0
+            If SubInstr.Count = 0 Then Return _PreLoadInst
             Return SubInstr.Values.First.PreLoadInst
         End Get
+        Set(ByVal value As UShort)
+            _PreLoadInst = value
+        End Set
     End Property
 
     Public ReadOnly Property OR_able As Boolean
@@ -49,4 +55,20 @@ Public Class ClassInstruccion
             Return (CInt(FLAGS) And ClassSubInstruccion.E_FLAGS.Is_LDR_ORable) <> 0
         End Get
     End Property
+End Class
+
+''' <summary>
+''' The FLAGS bits the ladder editor filters its instruction lists by (ClassSubInstruccion.E_FLAGS):
+''' cLdrMask an instruction of the inputs zone, cOR_Entrada one that may stand in parallel,
+''' cByEntradas one of the outputs column (output or restarting the logic), and cNo_Entradas /
+''' cNo_Salidas one kept out of the menus.
+''' </summary>
+Public Class Flags
+    Public Enum FlagGroups
+        cLdrMask = ClassSubInstruccion.E_FLAGS.Is_LDR_In
+        cOR_Entrada = ClassSubInstruccion.E_FLAGS.Is_LDR_ORable
+        cByEntradas = ClassSubInstruccion.E_FLAGS.Is_LDR_Out Or ClassSubInstruccion.E_FLAGS.Is_LDR_STot
+        cNo_Entradas = ClassSubInstruccion.E_FLAGS.Hide_LDR_Menu
+        cNo_Salidas = ClassSubInstruccion.E_FLAGS.Hide_LDR_Menu
+    End Enum
 End Class
