@@ -326,9 +326,9 @@ Partial Public Class LadderControl
         If CalLnkRow.NumBlk >= 0 Then ' 0 entry 
             If CalLnkRow.Valor = E_DrawAs.HeaderText Then
                 ' CInt of a Boolean gives -1 for True and 0 for False, so "And 1" turns it into 1
-                ' or 0. Pos is 1 only when the first cell of a header row is displayed, and 0
-                ' otherwise.
-                Pos = CInt(Me.LadderGrid.Rows(_mouseState.Row).Cells(0).Displayed) And 1
+                ' or 0. Pos is 1 only when the header row is displayed, and 0 otherwise. (The row's
+                ' Displayed, as Mono never sets a cell's.)
+                Pos = CInt(Me.LadderGrid.Rows(_mouseState.Row).Displayed) And 1
             Else
                 ' A cell with no element ends the copy without touching the clipboard.
                 If CalLnkComp.Valor = E_DrawAs._Ninguno Then Exit Sub 'clipboard reset

@@ -352,6 +352,7 @@ Partial Public Class LadderControl
                     Next
 
                     LadderGrid.Rows.Insert(NewY, Networks(cll.NumBlk).Alto + 1)
+                    RetagCells()
 
                     DibuBlk(cll.NumBlk, False, NewY)
 

@@ -256,11 +256,11 @@ Partial Public Class LadderControl
         Networks.RemoveAt(nBlk)
     End Sub
 
-    ''' <summary>The names of the networks, which a new one may not take.</summary>
+    ''' <summary>The names of the networks in lower case (as FormNuevoBloque compares them).</summary>
     Private Function ListarNombresBloques(ByVal Desde As Integer) As List(Of String)
         Dim Lst As New List(Of String)
         For i As Integer = Desde To Networks.Count - 1
-            Lst.Add(Networks(i).Nombre)
+            Lst.Add(Networks(i).Nombre.ToLower)
         Next
         Return Lst
     End Function
