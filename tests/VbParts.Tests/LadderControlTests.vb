@@ -50,6 +50,7 @@ Public Class LadderControlTests
         For Each Ev In {"OnCellMouseDown", "OnCellMouseUp"}
             GetType(DataGridView).GetMethod(Ev, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G, {E})
         Next
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G, {New DataGridViewCellEventArgs(Col, Row)})
     End Sub
 
     Private Shared Sub PressKey(C As Control, K As Keys)
@@ -222,5 +223,40 @@ Public Class LadderControlTests
         Assert.Equal(New Point(1, 1), L.BookmarkGet(0))
         L.BookmarkToogle()
         Assert.Equal(0, L.BookmarkCout)
+    End Sub
+
+    Private Sub OpenMenu()
+        GetType(ToolStripDropDown).GetMethod("OnOpening", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(L.LadderContextMenu, {New ComponentModel.CancelEventArgs})
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectDown_ThroughTheContextMenu_AndConnectAgain()
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsParallel.PerformClick()
+        L.SeleccionarCelda(New Point(4, 2))
+        L.mnDibujoT180.PerformClick()
+        L.SeleccionarCelda(New Point(4, 1))
+        L.mnDibujoT0.PerformClick()
+        Assert.Equal(E_DrawAs.TeeLeft, Obj(0, 6, 1).DrawAs)
+        OpenMenu()
+        Assert.True(L.mnDesconectarAbajo.Available)
+        L.mnDesconectarAbajo.PerformClick()
+        Assert.Equal(E_DrawAs.Contact, Obj(0, 6, 0).DrawAs)
+        Assert.Equal(E_DrawAs.Contact, Obj(0, 6, 1).DrawAs)
+        OpenMenu()
+        L.mnConectarAbajo.PerformClick()
+        Assert.Equal(E_DrawAs.TeeRight, Obj(0, 6, 0).DrawAs)
+        Assert.Equal(E_DrawAs.TeeLeft, Obj(0, 6, 1).DrawAs)
+    End Sub
+
+    <Fact>
+    Public Sub ParallelTo_JoinsTheTwoNodesPicked()
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsParallelTo.PerformClick()
+        ClickCell(1, 1, 5, 5)
+        ClickCell(5, 1, 5, 5)
+        Assert.Equal(2, L.Blocks(0).Alto)
+        Assert.Contains(Enumerable.Range(0, 11).Select(Function(X) Obj(0, X, 1).DrawAs), Function(D) D = E_DrawAs.LadderContact)
+        Assert.Equal(Cursors.Default, L.Cursor)
     End Sub
 End Class
