@@ -38,7 +38,7 @@ Partial Public Class frmEditor
     End Structure
 
     Private Structure s_ROM_2_Menu
-        Dim DrawAs As ClassLadder.Ladder_2.E_DrawAs
+        Dim DrawAs As ClassLadder.LadderControl.E_DrawAs
         Dim HndArgs As Integer
     End Structure
 

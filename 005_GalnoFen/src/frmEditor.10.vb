@@ -304,22 +304,22 @@ Partial Public Class frmEditor
             'Primero buscar en el código ladder
             If IsNothing(Rtf1(ix)) Then
                 'En este caso es código ladder
-                Dim TotalBlks As Integer = Ldr1(ix).LDR_BLKs.Count
+                Dim TotalBlks As Integer = Ldr1(ix).Blocks.Count
 
-                Dim t As ClassLadder.Ladder_2.s_LdrNet
-                Dim o As ClassLadder.Ladder_2.s_LdrObj
+                Dim t As ClassLadder.LadderControl.s_LdrNet
+                Dim o As ClassLadder.LadderControl.s_LdrObj
                 Dim x As Integer, y As Integer
                 Dim m As String
 
                 For c = 0 To TotalBlks - 1
                     t = Ldr1(ix).LDR_BLK(c)
                     For y = 0 To t.Alto - 1
-                        ' Only odd columns hold objects to compare. Srl and Drw_Txt objects are
+                        ' Only odd columns hold objects to compare. Horizontal lines and header text are
                         ' skipped, and only the first ArgToDraw arguments are checked.
                         For x = 1 To t.Ancho - 2 Step 2
                             o = t.Item(x, y)
                             Select Case o.DrawAs
-                                Case ClassLadder.Ladder_2.E_DrawAs.Srl, ClassLadder.Ladder_2.E_DrawAs.Drw_Txt
+                                Case ClassLadder.LadderControl.E_DrawAs.HorizontalLine, ClassLadder.LadderControl.E_DrawAs.HeaderText
                                 Case Else
                                     For p = 0 To o.ArgToDraw - 1                'Cambio del 1-Sept-2011
                                         If o.Args(p).ToUpper = Arg.ToUpper Then

@@ -83,7 +83,7 @@ Partial Public Class frmEditor
 	''' or indexer call before that throws NullReferenceException.
 	''' </summary>
 	Public picLineNum As List(Of PictureBox)
-	Public Ldr1 As List(Of ClassLadder.Ladder_2)
+	Public Ldr1 As List(Of ClassLadder.LadderControl)
 	Private resources As System.ComponentModel.ComponentResourceManager
 
 

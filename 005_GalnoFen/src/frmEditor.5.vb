@@ -548,7 +548,7 @@ Partial Public Class frmEditor
     Private Sub LdrBuscaEquGrid(ByVal Nombre As String)
         BuscaEquGrid(Nombre)
     End Sub
-    Private Sub DameListaLadders(ByVal Sender As ClassLadder.Ladder_2)
+    Private Sub DameListaLadders(ByVal Sender As ClassLadder.LadderControl)
         Dim Lista As New List(Of String)
         Dim LabSal As New FormListaSaltosDst
         Dim DstList As New List(Of FormListaSaltosDst.s_Dst)
