@@ -32,10 +32,10 @@ Public Class LadderControlTests
     End Function
 
     ' Runs Act on the dialog T as soon as it shows (the caller's ShowDialog waits for it).
-    Private Shared Sub Answer(Of T As Form)(Act As Action(Of T))
+    Private Shared Sub Answer(Of T As Form)(Act As Action(Of T), Optional TypeName As String = Nothing)
         Dim Tmr As New Timer With {.Interval = 50}
         AddHandler Tmr.Tick, Sub()
-                                 Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible)
+                                 Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible And (TypeName Is Nothing OrElse X.GetType().Name = TypeName))
                                  If F Is Nothing Then Exit Sub
                                  Tmr.Stop()
                                  Act(F)
@@ -258,5 +258,18 @@ Public Class LadderControlTests
         Assert.Equal(2, L.Blocks(0).Alto)
         Assert.Contains(Enumerable.Range(0, 11).Select(Function(X) Obj(0, X, 1).DrawAs), Function(D) D = E_DrawAs.LadderContact)
         Assert.Equal(Cursors.Default, L.Cursor)
+    End Sub
+
+    <Fact>
+    Public Sub InstructionInfo_ShowsTheContactsInstructionAndVariants()
+        Dim Shown As String = Nothing
+        Answer(Of Form)(Sub(F)
+                            Shown = CStr(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F))
+                            F.Close()
+                        End Sub, "MessageBoxForm")
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsInfo.PerformClick()
+        Assert.Contains("Nombre: LD", Shown)
+        Assert.Contains("Variantes: 1", Shown)
     End Sub
 End Class
