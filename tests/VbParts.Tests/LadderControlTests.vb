@@ -272,4 +272,39 @@ Public Class LadderControlTests
         Assert.Contains("Nombre: LD", Shown)
         Assert.Contains("Variantes: 1", Shown)
     End Sub
+
+    <Fact>
+    Public Sub NetworkAboveAndBelow_ThenANetworkDeleted()
+        Answer(Of FormNuevoBloque)(Sub(F)
+                                       F.txtNombre.Text = "Antes"
+                                       F.cmdAceptar.PerformClick()
+                                   End Sub)
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsNetAbove.PerformClick()
+        Answer(Of FormNuevoBloque)(Sub(F)
+                                       F.txtNombre.Text = "Despues"
+                                       F.cmdAceptar.PerformClick()
+                                   End Sub)
+        L.SeleccionarCelda(New Point(1, 3))
+        L.cmdInsNetBelow.PerformClick()
+        Assert.Equal({"Antes", "Net_1", "Despues"}, L.Blocks.Select(Function(N) N.Nombre))
+        ' The header row of the middle network deletes it.
+        L.SeleccionarCelda(New Point(1, 2))
+        L.cmdInsDelete.PerformClick()
+        Assert.Equal({"Antes", "Despues"}, L.Blocks.Select(Function(N) N.Nombre))
+        L._Undo()
+        Assert.Equal({"Antes", "Net_1", "Despues"}, L.Blocks.Select(Function(N) N.Nombre))
+    End Sub
+
+    <Fact>
+    Public Sub ContactToTheLeft_AndABranch()
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsLeft.PerformClick()
+        Assert.Equal(E_DrawAs.LadderContact, Obj(0, 9, 0).DrawAs)
+        Assert.Equal("???", Obj(0, 9, 0).Args(0))
+        Assert.Equal("v0", Obj(0, 7, 0).Args(0))
+        L.SeleccionarCelda(New Point(3, 1))
+        L.cmdInsBranch.PerformClick()
+        Assert.Equal(2, L.Blocks(0).Alto)
+    End Sub
 End Class
