@@ -524,6 +524,9 @@ Partial Public Class Ladder
         LdrBk = New TreeView
         _Color = Color.Blue
         _Brsh = New SolidBrush(_Color)
+        ' Dibu draws on the grid's window (CreateGraphics) while it paints; a double-buffered grid
+        ' (as Mono's is) would paint over that drawing.
+        GetType(Control).GetProperty("DoubleBuffered", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(dgvLdr, False)
         _Lck = False
     End Sub
 

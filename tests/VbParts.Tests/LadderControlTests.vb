@@ -31,18 +31,6 @@ Public Class LadderControlTests
         Return L.Blocks(Net).Item(X, Y)
     End Function
 
-    ' Runs Act on the dialog T as soon as it shows (the caller's ShowDialog waits for it).
-    Private Shared Sub Answer(Of T As Form)(Act As Action(Of T), Optional TypeName As String = Nothing)
-        Dim Tmr As New Timer With {.Interval = 50}
-        AddHandler Tmr.Tick, Sub()
-                                 Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible And (TypeName Is Nothing OrElse X.GetType().Name = TypeName))
-                                 If F Is Nothing Then Exit Sub
-                                 Tmr.Stop()
-                                 Act(F)
-                             End Sub
-        Tmr.Start()
-    End Sub
-
     ' The grid's own mouse events, as a click at (X, Y) inside the cell raises them.
     Private Sub ClickCell(Col As Integer, Row As Integer, X As Integer, Y As Integer)
         Dim G As DataGridView = L.LadderGrid

@@ -29,4 +29,48 @@ Public Class LadderTests
             Assert.Equal(Saved, Other.EmpaquetarLDR())
         End Using
     End Sub
+
+    ' The cell (an element column) that shows tree node Name.
+    Private Shared Function CellOf(L As Ladder, Name As String) As DataGridViewCell
+        For Each R As DataGridViewRow In L.dgvLdr.Rows
+            For Each C As DataGridViewCell In R.Cells
+                If (C.ColumnIndex And 1) = 1 AndAlso C.Tag IsNot Nothing AndAlso
+                    C.Tag.GetType().GetField("Valor").GetValue(C.Tag).ToString = Name Then Return C
+            Next
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Sub Pick(L As Ladder, Name As String, Variable As String)
+        Dim C = CellOf(L, Name)
+        GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L.dgvLdr,
+            {New DataGridViewCellMouseEventArgs(C.ColumnIndex, C.RowIndex, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+        Answer(Of FormDefObjTyp)(Sub(F)
+                                     F.cbAreas1.SelectedIndex = F.cbAreas1.Items.Count - 1
+                                     F.lstEQUs.SelectedItem = Variable
+                                     F.cmdOk.PerformClick()
+                                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewBlock_OutputAndContactPickedFromTheVariables()
+        Dim C As New CompilaCPx.Compila("es-AR")
+        Assert.True(C.LoadDescriptor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")))
+        Assert.True(C.EquAdd("Marcha = i0.0¨bool¨¨0¨-1¨-16777216¨0¨"))
+        Assert.True(C.EquAdd("Motor = q0.1¨bool¨¨0¨-1¨-16777216¨0¨"))
+        Using F As New Form With {.Width = 900, .Height = 600}
+            Dim L As New Ladder With {.Dock = DockStyle.Fill}
+            F.Controls.Add(L)
+            L.SetCompila(C)
+            F.Show()
+            L.NuevoBloque("B1", "arranque")
+            Application.DoEvents()
+            ' The new block's output and its input are "nul" placeholders (nodes 2 and 3).
+            Pick(L, "2", "Motor")
+            L.mnST_OR.PerformClick()
+            Pick(L, "3", "Marcha")
+            L.mnLD_AND.PerformClick()
+            Assert.Equal({"B1 LD Marcha", "ST Motor"}, L.LDR_a_IL().Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries))
+        End Using
+    End Sub
 End Class

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 
-''' <summary>Starts the PLC stand-in (stubs/PlcStandIn) on a free loopback port for the tests.</summary>
+''' <summary>Starts the PLC stand-in (stubs/PlcStandIn) on a free loopback port for the tests, and answers dialogs.</summary>
 Public Module PlcHelpers
 
     Public Function FreePort() As Integer
@@ -39,4 +39,16 @@ Public Module PlcHelpers
         Loop
         Return True
     End Function
+
+    ' Runs Act on the dialog T as soon as it shows (the caller's ShowDialog waits for it).
+    Public Sub Answer(Of T As Form)(Act As Action(Of T), Optional TypeName As String = Nothing)
+        Dim Tmr As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible And (TypeName Is Nothing OrElse X.GetType().Name = TypeName))
+                                 If F Is Nothing Then Exit Sub
+                                 Tmr.Stop()
+                                 Act(F)
+                             End Sub
+        Tmr.Start()
+    End Sub
 End Module
