@@ -295,4 +295,30 @@ Public Class LadderControlTests
         L.cmdInsBranch.PerformClick()
         Assert.Equal(2, L.Blocks(0).Alto)
     End Sub
+
+    ' Translation of each network to instruction list (through SFClib, stubs/SFClib).
+    <Fact>
+    Public Sub BlocksToIL_WritesEachNetworksInstructionList()
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsParallel.PerformClick()
+        L.SeleccionarCelda(New Point(1, 2))
+        L.mnNegarToolStrip.PerformClick()
+        Assert.Equal(L.Name & "@Net_1 LD v0" & vbCrLf & "ORN ???" & vbCrLf & "ST v1" & vbCrLf & vbCrLf, L.BlocksToIL(0))
+    End Sub
+
+    <Fact>
+    Public Sub BlocksToIL_ReportsANetworkItCannotWrite()
+        Dim Errors As New List(Of String)
+        AddHandler L.CodingError, Sub(M) Errors.Add(M)
+        L.SeleccionarCelda(New Point(3, 1))
+        L.cmdInsRight.PerformClick()
+        L.SeleccionarCelda(New Point(1, 1))
+        L.cmdInsParallel.PerformClick()
+        L.SeleccionarCelda(New Point(3, 1))
+        L.cmdInsParallel.PerformClick()
+        Dim Rta As String = L.BlocksToIL(2)
+        Assert.StartsWith("/E\@_0_0_0_2:Error: ", Rta)
+        Assert.Contains("Net_1", Rta)
+        Assert.Equal({Rta}, Errors)
+    End Sub
 End Class
