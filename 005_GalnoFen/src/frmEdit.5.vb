@@ -21,15 +21,6 @@ Partial Public Class frmEdit
 #Region "Inicialización public"
 
 
-    ''' <summary>
-    ''' Shared by all instances of this form.
-    ''' </summary>
-    Public Shared Property Cmpl() As CompilaCPx.Compila
-
-    ''' <summary>
-    ''' Shared recent-file list; every change here is saved straight away with SaveRecent.
-    ''' </summary>
-    Public Shared Property RecentFiles() As clsArchivosRecientes
 
 #End Region
 

@@ -9,8 +9,6 @@ Imports ICSharpCode.TextEditor.Util
 Partial Public Class frmEdit
     Inherits System.Windows.Forms.Form
 
-    Public Shared Property Cmpl As CompilaCPx.Compila
-
 #Region "Calculadora"
 
     Private Sub btn_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_to_mem.Click, btn_sqr.Click, btn_rgt.Click, btn_pi.Click, btn_pa2.Click, btn_pa1.Click, btn_pow.Click, btn_p.Click, btn_msub.Click, btn_mr.Click, btn_mplus.Click, btn_mm.Click, btn_mc.Click, btn_mas.Click, btn_mul.Click, btn_lft.Click, btn_log10.Click, btn_log.Click, btn_e.Click, btn_div.Click, btn_eq.Click, btn_ce.Click, btn_c.Click, btn_9.Click, btn_8.Click, btn_7.Click, btn_6.Click, btn_5.Click, btn_4.Click, btn_3.Click, btn_2.Click, btn_1x.Click, btn_1.Click, btn_res.Click, btn_0.Click

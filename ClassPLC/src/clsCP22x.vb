@@ -7,6 +7,22 @@
 ''' section, &amp;H15A offset of the TACCU table.
 ''' </summary>
 Public Class clsCP22x
+    ''' <summary>
+    ''' Parallel-bus expansion modules (ClsExp_P), numbered from 0 without gaps: none, outputs only,
+    ''' inputs only, inputs and outputs. The binary keeps the code less one.
+    ''' </summary>
+    Public Enum e_Modelo_P
+        Ninguno = 0
+        P1021 = 1
+        P2031 = 2
+        P2230 = 3
+    End Enum
+
+    ''' <summary>Serial-bus expansion modules; their models come from the expansion file (ClsExp_S).</summary>
+    Public Enum e_Modelo_S
+        Ninguno = 0
+    End Enum
+
     Structure S_Encabezado22x
         Public IsValidHead As Boolean
         Public Flags As Integer
