@@ -84,4 +84,33 @@ Partial Class FormSimbolos
     Friend WithEvents Button212 As System.Windows.Forms.Button
     Friend WithEvents Button23 As System.Windows.Forms.Button
     Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button37 As System.Windows.Forms.Button
+    Friend WithEvents Button174 As System.Windows.Forms.Button
+    Friend WithEvents Button228 As System.Windows.Forms.Button
+    Friend WithEvents Button229 As System.Windows.Forms.Button
+    Friend WithEvents Button243 As System.Windows.Forms.Button
+    Friend WithEvents Button258 As System.Windows.Forms.Button
+    Friend WithEvents Button276 As System.Windows.Forms.Button
+    Friend WithEvents Button277 As System.Windows.Forms.Button
+    Friend WithEvents Button278 As System.Windows.Forms.Button
+    Friend WithEvents Button286 As System.Windows.Forms.Button
+    Friend WithEvents Button287 As System.Windows.Forms.Button
+    Friend WithEvents Button288 As System.Windows.Forms.Button
+    Friend WithEvents Button410 As System.Windows.Forms.Button
+    Friend WithEvents Button411 As System.Windows.Forms.Button
+    Friend WithEvents Button412 As System.Windows.Forms.Button
+    Friend WithEvents Button413 As System.Windows.Forms.Button
+    Friend WithEvents Button414 As System.Windows.Forms.Button
+    Friend WithEvents Button415 As System.Windows.Forms.Button
+    Friend WithEvents Button416 As System.Windows.Forms.Button
+    Friend WithEvents Button417 As System.Windows.Forms.Button
+    Friend WithEvents Button418 As System.Windows.Forms.Button
+    Friend WithEvents Button419 As System.Windows.Forms.Button
+    Friend WithEvents Button804 As System.Windows.Forms.Button
+    Friend WithEvents Button806 As System.Windows.Forms.Button
+    Friend WithEvents Button814 As System.Windows.Forms.Button
+    Friend WithEvents Button815 As System.Windows.Forms.Button
+    Friend WithEvents Button875 As System.Windows.Forms.Button
+    Friend WithEvents Button876 As System.Windows.Forms.Button
 End Class

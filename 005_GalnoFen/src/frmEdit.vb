@@ -115,6 +115,8 @@ Partial Public Class frmEdit
     ''' handlers for all forms.
     ''' </summary>
     Friend Shared WithEvents RecentFiles As clsArchivosRecientes
+    ''' <summary>The program's settings file (WinEdit.ini), read and written by mdlGL.</summary>
+    Friend Shared FennoVik As New FennoVik.FennoVikCLS
     Public fBigM As FormBigMon
     ''' <summary>
     ''' fBigM holds a single FormBigMon and fBigMs a list of them. With no initializer, both are

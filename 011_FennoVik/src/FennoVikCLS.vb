@@ -10,6 +10,20 @@ Public Class FennoVikCLS
     Public Function FindNewPath(Optional ByVal RutaInicial As String = "", Optional ByVal Ancho As Integer = 470, Optional ByVal Alto As Integer = 470) As String
         Return Rutas.FindNewPath()
     End Function
+    Public Property IniFile() As String
+        Get
+            Return Ini.IniFile
+        End Get
+        Set(ByVal Value As String)
+            Ini.IniFile = Value
+        End Set
+    End Property
+    Public Function GetIni(ByVal Section As String, ByVal Item As String, ByVal Deflt As String) As String
+        Return Ini.GetIni(Section, Item, Deflt)
+    End Function
+    Public Sub PutIni(ByVal Section As String, ByVal Item As String, ByVal Value As String)
+        Ini.PutIni(Section, Item, Value)
+    End Sub
 
     Public Class IniConfig
         Private LC As Modelo_Locales

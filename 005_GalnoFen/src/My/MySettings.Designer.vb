@@ -57,3 +57,20 @@ Namespace My
         End Property
     End Class
 End Namespace
+
+Namespace My
+
+    ''' <summary>My.Settings, the program's user settings (key idioma).</summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>
+        Friend ReadOnly Property Settings() As Global.GalnoFen.My.MySettings
+            Get
+                Return Global.GalnoFen.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
