@@ -59,4 +59,20 @@ Public Class FormMsgTests
         Assert.Equal("mov.htm", Asked)
         Assert.True(F.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub InstructionInfo_ShowsTheDescriptorsInstructionInTheLanguageGiven()
+        Dim D As New ClassInstDesc.Descriptor
+        Assert.True(D.CargaDescriptor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")))
+        Dim I As New ClassInstInfo.ClassInsInf(D, "es-AR")
+        I.Show("ton")
+        Dim F = Application.OpenForms.OfType(Of ClassInstInfo.FormMsg).Single
+        Assert.Contains("Nombre instrucción: TON", F.rtfMsg.Text)
+        Assert.Contains("Descripción: Temporizador a la conexión", F.rtfMsg.Text)
+        Assert.Contains("TON Const. 16 bit, Const. 16 bit", F.rtfMsg.Text)
+        Assert.DoesNotContain("Admite paralelo", F.rtfMsg.Text)
+        F.Dispose()
+        Assert.Contains("Admite paralelo", I.Texto("AND"))
+        Assert.Equal("", I.Texto("XYZ"))
+    End Sub
 End Class
