@@ -294,9 +294,9 @@ Public Class FormDbg1
         With _AC.Cmpl
             Select Case EQU2.Area
                 Case ClassEQU.ClassEQU.Area_de_EQU.DIR
-                Case ClassEQU.ClassEQU.Area_de_EQU.MARCAS
+                Case ClassEQU.ClassEQU.Area_de_EQU.M
                     ' The address becomes absolute by adding the summed sizes of the areas listed
-                    ' before this one. For example, with TamañoAreaV = 100, a MARCAS variable at
+                    ' before this one. For example, with TamañoAreaV = 100, an M variable at
                     ' Direc 5 is sent as 105. DIR and DATOS_PLC keep Direc unchanged.
                     EQU2.Direc += .TamañoAreaV
                 Case ClassEQU.ClassEQU.Area_de_EQU.MARCADOR_SISTEMA

@@ -410,10 +410,10 @@ Public Class clsDescompliaCP121
             T = Split(T(1), ",")
             For I = 0 To T.Length - 1
                 Select Case T(I)
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoByte)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C8)).ToUpper
                         Ln = Ln + BN(PC).ToString + ", "
                         PC += 1
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoInt16)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C16)).ToUpper
                         If SbI.Flags And ClassSubInstruccion.E_Flags12x.RST Then '0x10--------
                             Select Case I
                                 Case 0
@@ -465,13 +465,13 @@ Public Class clsDescompliaCP121
                             End If
                         End If
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoInt32)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C32)).ToUpper
                         Ln = Ln + BitConverter.ToInt32(BN, PC).ToString + ", " : PC += 4
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoByteF)).ToUpper 'Byte flotante
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Bte)).ToUpper 'Byte flotante
                         ' Byte operands of this type are shown minus the argument's OffsetAdd.
                         ' CShort lets the result go negative.
                         Ln = Ln + CShort(BN(PC) - SbI.Argumentos(I).OffsetAdd).ToString + ", " : PC += 1
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoSingle)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Cf)).ToUpper
                         S = BitConverter.ToSingle(BN, PC).ToString
                         S = S.Replace(",", ".")
                         ' Float operands always carry a decimal point, so whole values read back
@@ -479,9 +479,9 @@ Public Class clsDescompliaCP121
                         If Not (S.Contains(".") Or S.Contains(",")) Then S += ".0" 'Siempre punto decimal
                         Ln = Ln + S + ", "
                         PC += 4
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEntero)).ToUpper 'VB
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Dig)).ToUpper 'VB
                         '-------------------------------------------------------------------------
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEntero, SbI, I)
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Dig, SbI, I)
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
                         Eq.Desc = ""
@@ -510,11 +510,11 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '-------------
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEntero16)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Int)).ToUpper
                         S = ""
                         ' A hidden operand prints as an empty item but still takes its two bytes.
                         If Not SbI.Argumentos(I).IsHide Then '--OVERWRITEVAL_VAF-----
-                            Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEntero16, SbI, I)
+                            Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Int, SbI, I)
                             '----
                             Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                             Eq.Area = Dr.Area
@@ -542,12 +542,12 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '---------------------------
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Etiq_Def)).ToUpper
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Etiq_Def, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Lbl)).ToUpper
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Lbl, SbI, I)
                         Ln = Ln + Dr.Var + ", "
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEnteroL)).ToUpper 'Integers de 32-bits (long)
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEnteroL, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Lng)).ToUpper 'Integers de 32-bits (long)
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Lng, SbI, I)
                         '----
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
@@ -574,10 +574,10 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '----
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNULL)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.No)).ToUpper
                         '---No va a imprimir nada. Es usado para sustituir variables que no existen-
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEnteroF)).ToUpper 'No entero flotante
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEnteroF, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Sng)).ToUpper 'No entero flotante
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Sng, SbI, I)
                         '----
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
@@ -604,7 +604,7 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '----
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.CHR_S)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Txt)).ToUpper
                         S = ""
                         ' The string operand is BytesNum bytes long. Trailing spaces are trimmed
                         ' before quoting.
@@ -801,11 +801,11 @@ Public Class clsDescompliaCP121
             For I = 0 To T.Length - 1
                 Select Case T(I)
                     '-------VARIABLES DE 8 BITS-------------
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoByte)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C8)).ToUpper
                         Ln = Ln + BN(PC).ToString + ", "
                         PC += 1
                         '----VARIABLES DE 16 BITS-------------
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoInt16)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C16)).ToUpper
                         If SbI.Flags And ClassSubInstruccion.E_Flags22x.RST Then '0x10--+++++++++++++++++++
                             Select Case I
                                 Case 0
@@ -890,11 +890,11 @@ Public Class clsDescompliaCP121
                             End If
                         End If
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoInt32)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.C32)).ToUpper
                         Ln = Ln + BitConverter.ToInt32(BN, PC).ToString + ", " : PC += 4
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoByteF)).ToUpper 'Byte flotante
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Bte)).ToUpper 'Byte flotante
                         Ln = Ln + CShort(BN(PC) - SbI.Argumentos(I).OffsetAdd).ToString + ", " : PC += 1
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoSingle)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Cf)).ToUpper
                         S = BitConverter.ToSingle(BN, PC).ToString
                         ' Both separators are checked before the replace, so the ".0" is only
                         ' added to whole values.
@@ -902,9 +902,9 @@ Public Class clsDescompliaCP121
                         S = S.Replace(",", ".")
                         Ln = Ln + S + ", "
                         PC += 4
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEntero)).ToUpper 'VB
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Dig)).ToUpper 'VB
                         '-------------------------------------------------------------------------
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEntero, SbI, I)
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Dig, SbI, I)
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
                         Eq.Desc = ""
@@ -937,10 +937,10 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '-------------
                         PC += Eq.NumBytes
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEntero16)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Int)).ToUpper
                         S = ""
                         If Not SbI.Argumentos(I).IsHide Then '--OVERWRITEVAL_VAF-----
-                            Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEntero16, SbI, I)
+                            Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Int, SbI, I)
                             Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                             Eq.Area = Dr.Area
                             Eq.Desc = ""
@@ -972,12 +972,12 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '---------------------------
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Etiq_Def)).ToUpper
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Etiq_Def, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Lbl)).ToUpper
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Lbl, SbI, I)
                         Ln = Ln + Dr.Var + ", "
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEnteroL)).ToUpper 'Integers de 32-bits (long)
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEnteroL, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Lng)).ToUpper 'Integers de 32-bits (long)
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Lng, SbI, I)
                         '----
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
@@ -1008,10 +1008,10 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '----
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNULL)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.No)).ToUpper
                         'No va a imprimir nada. Es usado para sustituir variables que no existen-
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.TipoNEnteroF)).ToUpper 'No entero flotante
-                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.TipoNEnteroF, SbI, I)
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Sng)).ToUpper 'No entero flotante
+                        Dr = Dir2Name(PC, ClassSubInstruccion.E_TipoVariable.Sng, SbI, I)
                         '----
                         Dim Eq As New ClassEQU.ClassEQU.Modelo_EQU '-Estos pertenecen al PLC----
                         Eq.Area = Dr.Area
@@ -1042,7 +1042,7 @@ Public Class clsDescompliaCP121
                         Ln = Ln + S + ", "
                         '----
                         PC += 2
-                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.CHR_S)).ToUpper
+                    Case LC.Descriptor.E_TipoVariable(CInt(ClassSubInstruccion.E_TipoVariable.Txt)).ToUpper
                         S = ""
                         ' On this model, string operands are always 6 bytes.
                         For J = 0 To 5
@@ -1108,7 +1108,7 @@ Public Class clsDescompliaCP121
         Dim ClsEQU As New ClassEQU.ClassEQU
         R.Bit = -1
         Select Case T
-            Case ClassSubInstruccion.E_TipoVariable.TipoNEntero '&H1 'Variable booleana(directa o indexada)
+            Case ClassSubInstruccion.E_TipoVariable.Dig '&H1 'Variable booleana(directa o indexada)
                 If SbI.Argumentos(nArg).BytesNum = 2 Then
                     Dim n As UInt16, x As UInt16
                     ' Two-byte boolean operand: the low nibble is the bit and the rest is the word
@@ -1146,7 +1146,7 @@ Public Class clsDescompliaCP121
                         End If
                     Next
                 End If
-            Case ClassSubInstruccion.E_TipoVariable.TipoNEntero16 ' = &H3 'Variable Integer de 16 bits
+            Case ClassSubInstruccion.E_TipoVariable.Int ' = &H3 'Variable Integer de 16 bits
                 I16 = BitConverter.ToUInt16(BN, D)
                 ' TACCU operands are an index into a table in the file, not a direct address.
                 If SbI.NombreRaiz = "TACCU" Then
@@ -1165,7 +1165,7 @@ Public Class clsDescompliaCP121
                         End If
                     Next
                 End If
-            Case ClassSubInstruccion.E_TipoVariable.Etiq_Def
+            Case ClassSubInstruccion.E_TipoVariable.Lbl
                 I16 = BitConverter.ToUInt16(BN, D)
                 LC.JmpAdr.Add(I16)
                 ' Labels are named from the target relative to the code start, in hex. Example:
@@ -1174,7 +1174,7 @@ Public Class clsDescompliaCP121
                 I16 -= LC.Descriptor.ParaCmpl.OffsetJumps
                 R.Var = "L_" + Hex(I16)
                 LC.JmpLbl.Add(R.Var)
-            Case ClassSubInstruccion.E_TipoVariable.TipoNEnteroL 'Variable integer de 32-bits------
+            Case ClassSubInstruccion.E_TipoVariable.Lng 'Variable integer de 32-bits------
                 I16 = BitConverter.ToUInt16(BN, D)
                 Pt = AreaDePertenencia(I16)
                 If Pt.Name = "tp" Or Pt.Name = "ct" Then
@@ -1196,7 +1196,7 @@ Public Class clsDescompliaCP121
                         End If
                     Next
                 End If
-            Case ClassSubInstruccion.E_TipoVariable.TipoNEnteroF 'Variable flotante de 32-bits---------
+            Case ClassSubInstruccion.E_TipoVariable.Sng 'Variable flotante de 32-bits---------
                 I16 = BitConverter.ToUInt16(BN, D)
                 Pt = AreaDePertenencia(I16)
                 '--------------------------------
@@ -1211,7 +1211,7 @@ Public Class clsDescompliaCP121
                         End If
                     Next
                 End If
-            Case ClassSubInstruccion.E_TipoVariable.TipoByte
+            Case ClassSubInstruccion.E_TipoVariable.C8
         End Select
         ' Pt is only filled by AreaDePertenencia. For TACCU operands and labels it keeps its
         ' default, so ComposeName is False and callers use Var without a type suffix.

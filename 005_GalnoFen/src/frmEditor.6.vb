@@ -528,7 +528,7 @@ Partial Public Class frmEditor
                 Return "int" 'int_16
             Case ClassEQU.ClassEQU.E_Talla.Bit
                 Return "bool"
-            Case ClassEQU.ClassEQU.E_Talla.Int
+            Case ClassEQU.ClassEQU.E_Talla.Largo
                 Return "lng" ' int_32 
             Case ClassEQU.ClassEQU.E_Talla.Flp
                 Return "sng" ' ? single
@@ -546,7 +546,7 @@ Partial Public Class frmEditor
                 Return "int_16"
             Case ClassEQU.ClassEQU.E_Talla.Bit
                 Return "bool"
-            Case ClassEQU.ClassEQU.E_Talla.Int
+            Case ClassEQU.ClassEQU.E_Talla.Largo
                 Return "int_32"
             Case ClassEQU.ClassEQU.E_Talla.Flp
                 Return "real" ' ? single

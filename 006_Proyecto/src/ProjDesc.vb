@@ -56,6 +56,13 @@ Public Class ProjDesc
     Enum E_ArchivoProyecto
         CarpetaProyecto
         ArchivoUnico
+        Indefinido = -1 'not saved yet
+        ' The program's names (005): a project in a folder of its own, or one file (.cp1).
+        ProyectosDentroDeOtro = CarpetaProyecto
+        UnaSolaCarpeta = ArchivoUnico
+        RegistrosWEC = ArchivoUnico
+        Programa = ArchivoUnico
+        Empaquetado = ArchivoUnico
     End Enum
 
     ''' <summary>
@@ -524,6 +531,13 @@ Public Class ProjDesc
         _int_e5 = &H2000
         _int_e6 = &H4000
         _int_e7 = &H8000
+        ' The program's names (005) for no interrupt and the encoder ones.
+        Ninguna = NoUse
+        Enc0 = _int_encoder1
+        Enc1 = _int_encoder2
+        Enc2 = _int_encoder3
+        Enc3 = _int_encoder4
+        Enc4 = _int_enc_z
     End Enum
     Structure s_INTs
         Dim int_EncCmp() As Integer

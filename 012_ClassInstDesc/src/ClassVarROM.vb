@@ -131,6 +131,13 @@ Public Class ClassVarROM
     UInt = 5'manejo en bytes, words, dwords y dato Temporizadores y Timpos de scan.
     ULng = 6'manejo en bytes, words, dwords y dato Temporizadores y Timpos de scan.
     Texto = 7'manejo en bytes, words, dwords  Temporizadores y Timpos de scan.
+    Time_ms = 8 'a time in milliseconds
+    ' The program's names (005).
+    [Long] = Largo
+    [uLong] = ULng
+    Sing = Real
+    Strs = Texto
+    [Byte] = Bte
   End Enum
 
 

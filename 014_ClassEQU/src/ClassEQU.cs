@@ -305,13 +305,28 @@ namespace ClassEQU
 			// The ladder editors' names, by the variable lists they build.
 			VariableHMI = V, Marcador_M = M, Entrada_status_I = I, marca_interna_de_entrada_al_PLC = I,
 			marca_interna_de_salida_al_proceso = Q, Temporizador = TP, Contador = CT,
+			// The program's names (005), by the prefixes, tables and lists it uses them for; the
+			// debugger's DATOS_* go by their place in the memory map (V, M, I, Q, AI, AQ, SM, TP, CT).
+			Voltil = V, Var = V, Mem_V = V, Area_V = V, DIR = V,
+			Memoria = M, Mem = M, Mem_M = M, Area_M = M,
+			Input = I, Ent = I, Ent_Dig = I, Area_I = I, mDigitalInputs = I, MARCADOR_SISTEMA = I,
+			Output = Q, Sal = Q, Sal_Dig = Q, Area_Q = Q, mDigitalOutputs = Q, DATOS_ANALOGICOS_IN = Q,
+			AnaInput = AI, EntA = AI, Ent_Ana = AI, Area_AI = AI, mAnalogInputs = AI, K_AreaAI = AI, DATOS_ANALOGICOS_Q = AI,
+			AnaOutput = AQ, SalA = AQ, Sal_Ana = AQ, Area_AQ = AQ, DATOS_ANALOGICOS_AI = AQ,
+			Area_SM = SM, AreaFunciones = SM, DATOS_ANALOGICOS_AQ = SM,
+			Timer = TP, TmpCnt = TP, Timer_pre = TP, Area_TP = TP, AreaTpModB = TP, DATOS_CONTADORES = TP,
+			Counter = CT, CntCnt = CT, Area_CT = CT, AreaCtModB = CT, DATOS_TIEMPOS = CT,
+			Dim = Cte, AreaCte = Cte, Cte_Float = Cte, Constant = Cte, DATOS_PLC = Cte,
+			none = Indefinido,
 		}
 		public enum e_Ver_como
 		{
 			Dec_,
 			Hex_,
 			Bin_,
-			Oct_
+			Oct_,
+			// The program's names (005).
+			Decimal = Dec_, Var = Dec_, Hex = Hex_, Binario = Bin_,
 		}
 		public enum E_Talla
 		{
@@ -346,6 +361,13 @@ namespace ClassEQU
 			UInt = 5,
 			ULng = 6,
 			Texto = 7,
+			Time = 9,	// a time in milliseconds (a ROM variable's format Time_ms)
+			// The program's names (005), by the types and byte counts it gives them.
+			_16 = Entero, T0 = Entero, T16bits = Entero, TIPO_16BIT = Entero, Word = Entero, Bty = Entero, K_Talla8 = Entero,
+			_Bit = Digital, T1 = Digital, T1bit = Digital, TIPO_DEBIT = Digital, any_Format = Digital,
+			_32 = Largo, T2 = Largo, T32bits = Largo, TIPO_32BIT = Largo, Dobleint = Largo, Dword = Largo, K_Talla32 = Largo, Long = Largo, UINT32 = Largo,
+			T3 = Real, TSingle = Real, FloatSng = Real, Flp = Real, Real32 = Real, K_TallaSng = Real,
+			T5 = UInt, T6 = ULng, ULong = ULng, Str = Texto,
 		}
 		public struct S_Resultado
 		{
@@ -730,6 +752,10 @@ namespace ClassEQU
             NoImporta = 255,
             // The compiler's names for the Modbus tables.
             COIL = x0, MW0 = x3, HOLDING = x4, Nulo = Cte,
+            // The program's names (005).
+            CoilStatus = x0, IsCoil = x0, Mixto = x0, BitStatus = x1, IsDiscrete = x1, SoloIO = x1,
+            inputRegister = x3, Input_Register = x3, IsInputRegister = x3,
+            Holding_Register = x4, IsHoldingRegister = x4, ModbusTypeRW = x4, IsConstant = Cte, Na = NoImporta,
         }
 
         #endregion
