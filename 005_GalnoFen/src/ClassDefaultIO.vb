@@ -48,7 +48,7 @@ Public Class ClassDefaultIO
     Private Sub AddDigitalInputs(AddOnlyNotUsed As Boolean)
         Dim CantIo, i, M, ib As Integer
         Dim Nombre As String, Desc As String
-        Dim mLst As List(Of Modelo_EQU)
+        Dim mLst As List(Of String)
 
         ' Digital inputs are added only when the area has no entries at all. One existing input
         ' skips the whole section, whatever AddOnlyNotUsed says.
@@ -107,7 +107,7 @@ Public Class ClassDefaultIO
     Private Sub AddDigitalOutputs(AddOnlyNotUsed As Boolean)
         Dim CantIo, i, M, ib As Integer
         Dim Nombre As String, Desc As String
-        Dim mLst As List(Of Modelo_EQU)
+        Dim mLst As List(Of String)
         ' As with inputs, outputs are added only when the area is empty.
         mLst = _CMPL.EQUsDelArea(Area_de_EQU.mDigitalOutputs)
         If mLst.Count = 0 Then
@@ -162,7 +162,7 @@ Public Class ClassDefaultIO
         Dim CantIo, i As Integer
         Dim m_io As Modelo_EQU
 
-        Dim mLst As List(Of Modelo_EQU)
+        Dim mLst As List(Of String)
         Dim AddressInstalled As New List(Of Integer)
         m_io = New Modelo_EQU
         ' Collects the addresses of analog inputs already in the table, so that only missing ones

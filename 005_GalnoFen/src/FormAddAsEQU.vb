@@ -215,11 +215,11 @@ Public Class FormAddAsEQU
             ' cbBit is only disabled for non-bool sizes, not reset, so its last index is still
             ' passed here.
             nmb = ComponeEquAdd(nmb, LocDir, Area, CType(nBit, Byte), Talla)
-            FrmMain.AC.Cmpl.EquAdd(nmb)
+            GL.FrmMain.AC.Cmpl.EquAdd(nmb)
         Next
 
-        Dim grd As DataGridView = FrmMain.AC.GetActive_VarGrd(CType(Area, Integer))
-        FrmMain.AC.Equs2Grid(CType(-1, frmEditor.e_VarArea))
+        Dim grd As DataGridView = GL.FrmMain.AC.GetActive_VarGrd(CType(Area, Integer))
+        GL.FrmMain.AC.Equs2Grid(CType(-1, frmEditor.e_VarArea))
 
     End Sub
 

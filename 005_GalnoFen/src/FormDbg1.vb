@@ -469,7 +469,7 @@ Public Class FormDbg1
         If _WrPnd Then Exit Sub
         txt = sender
         If txt.Text = "" Then Exit Sub
-        str = InputBox("Valor a enviar", txt.Text)
+        str = Interaction.InputBox("Valor a enviar", txt.Text)
         If str = "" Then Exit Sub
         If Not IsNumeric(str) Then Exit Sub
         EQU2 = CType(txt.Tag, ClassEQU.ClassEQU.Modelo_EQU)

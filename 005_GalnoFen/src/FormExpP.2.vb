@@ -440,7 +440,7 @@ Partial Public Class FormExpP
         LstIO_P(Index).Items.Clear()
         Dim mPara As New ClsExp_P
         ' Entradas Digitales
-        Dim tam As Integer = mPara.get_IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.I)
+        Dim tam As Integer = mPara.IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.I)
         Dim direccion As Integer
 
         If tam > 0 Then
@@ -454,7 +454,7 @@ Partial Public Class FormExpP
             End If
         End If
         ' Salidas Digitales
-        tam = mPara.get_IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.Q)
+        tam = mPara.IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.Q)
         If tam > 0 Then
             direccion = Offset_Q_P + Index * 2
             If tam > 1 Then
@@ -464,7 +464,7 @@ Partial Public Class FormExpP
             End If
         End If
         ' Entradas Analogicas
-        tam = mPara.get_IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.AI)
+        tam = mPara.IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.AI)
         If tam > 0 Then
             ' Analog addresses advance by one per slot index, not by the 8 channels reserved in
             ' SetCmpl.
@@ -476,7 +476,7 @@ Partial Public Class FormExpP
             End If
         End If
         ' Salidas Analogicas
-        tam = mPara.get_IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.AQ)
+        tam = mPara.IO_Size(cbExp(Index).SelectedIndex, ClsExp_P.e_Areas.AQ)
         If tam > 0 Then
             direccion = Offset_AQ_P + Index
             If tam > 1 Then

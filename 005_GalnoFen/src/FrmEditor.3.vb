@@ -87,7 +87,7 @@ Partial Public Class frmEditor
 
         ' Configuration windows skip everything below. Their lists stay empty, no highlighting
         ' provider is registered and tmrShowautoComplete stays Nothing.
-        If _MDI_Typ = MDI_TYP.Config Then
+        If _MDI_Typ = frmEdit.e_MDI.Config Then
             Exit Sub
         End If
 

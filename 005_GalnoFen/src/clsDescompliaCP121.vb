@@ -1254,9 +1254,9 @@ Public Class clsDescompliaCP121
     ''' </summary>
     Private Function Opc2SbI(ByVal Opc As UInt16) As ClassSubInstruccion
         '--Esta función barre el array de instrucciones Lib.SubInstr() hasta encontrar el opc correspondiente.
-        For Each Inst In LC.Descriptor.Inst.Values
-            For Each SubInstr In Inst.SubInstr.Values
-                If SubInstr.OpC = Opc Then Return SubInstr
+        For Each Ins As ClassInstruccion In LC.Descriptor.Inst.Values
+            For Each SI As ClassSubInstruccion In Ins.SubInstr.Values
+                If SI.OpC = Opc Then Return SI
             Next
         Next
         Return Nothing

@@ -397,7 +397,7 @@ Partial Public Class frmEdit
             mnDescripciónPrj.Enabled = True
             mnExportarIOAPlanilla.Enabled = True
             ' Reading registers is enabled only for devices with internal storage.
-            mnLeerRegistrosDelPLC.Enabled = AC.Cmpl.Desc.ParaCmpl.Almacenamiento_Interno
+            mnLeerRegistrosDelPLC.Enabled = AC.Cmpl.Desc.ParaCmpl.Almacenamiento_Interno <> 0
         End If
     End Sub
 

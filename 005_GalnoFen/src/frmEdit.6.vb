@@ -412,7 +412,7 @@ Partial Public Class frmEdit
         mnExportarIOAPlanilla.Enabled = True
         mnLeerRegistrosDelPLC.Enabled = True
 
-        If AC.MDI_Typ = clsEditorMenu.e_MDIType.HLP Then
+        If AC.MDI_Typ = frmEdit.e_MDI.IsHlp Then
             tsHlp.Visible = True
             tsEditor.Visible = False
             tsDoc.Visible = False
@@ -430,12 +430,12 @@ Partial Public Class frmEdit
             mnExportarIOAPlanilla.Enabled = False
             mnLeerRegistrosDelPLC.Enabled = False
         Else
-            If AC.MDI_Typ = clsEditorMenu.e_MDIType.CppCode Or AC.MDI_Typ = clsEditorMenu.e_MDIType.LadderCode Then
+            If AC.MDI_Typ = frmEdit.e_MDI.IsCod Or AC.MDI_Typ = frmEdit.e_MDI.IsLdr Then
                 tsHlp.Visible = False
                 tsEditor.Visible = True
                 tsDoc.Visible = False
             End If
-            If AC.MDI_Typ = clsEditorMenu.e_MDIType.doc Then
+            If AC.MDI_Typ = frmEdit.e_MDI.IsTxt Then
                 tsHlp.Visible = False
                 tsEditor.Visible = False
                 tsDoc.Visible = True

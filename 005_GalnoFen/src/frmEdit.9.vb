@@ -32,6 +32,7 @@ Partial Public Class frmEdit
         IsLdr
         IsTxt
         IsHlp
+        Config 'a configuration window (no editing lists)
     End Enum
 
     Friend Enum e_Step As Integer

@@ -258,7 +258,7 @@ Partial Public Class frmEditor
 
                 ' Changing function is enabled only when one of the interrupt flags or the encoder
                 ' setting is active. Otherwise the item stays visible but disabled.
-                If .Int_E0 Or .Int_E1 Or .Int_E2 Or .Int_E3 Or .Int_E4 Or .Int_E5 Or .Int_E6 Or .Int_E7 Or .Int_Encoder > 0 Then
+                If (.Int_E0 Or .Int_E1 Or .Int_E2 Or .Int_E3 Or .Int_E4 Or .Int_E5 Or .Int_E6 Or .Int_E7) <> 0 OrElse .Int_Encoder > 0 Then
 
                     Dim x As s_TabCodeTag = CType(Me.tabCode.TabPages(CurrTabSel).Tag, s_TabCodeTag)
 

@@ -352,8 +352,8 @@ Partial Public Class frmEditor
             Exit Sub
         End If
 
-        Dim dranedor As New FennoVikCLS()
-        Dim Valido As Boolean = dranedor.IsValidForFilename(Nom)
+        Dim dranedor As New FennoVik.FennoVikCLS()
+        Dim Valido As Boolean = dranedor.Rutas.IsValidForFilename(Nom)
         dranedor = Nothing
 
         If Not Valido Then

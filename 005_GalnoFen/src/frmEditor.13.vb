@@ -8,6 +8,7 @@ Imports ICSharpCode.TextEditor.Document
 Imports ICSharpCode.TextEditor
 Imports CompilaCPx
 Imports CompilaCPx.Compila
+Imports ClassEQU.ClassEQU
 Imports Ladder
 
 Imports WEdit.EquName
@@ -57,7 +58,7 @@ Partial Public Class frmEditor
             ' The item becomes visible if any AI variable has editable scaling, not only the row
             ' under the mouse.
             For Each item In Cmpl.Desc.AI_Vars
-                If (item.Flags And e_OffLineVarFlags.BIT_VARS_CON_ESCALADO_EDITABLE) <> 0 Then
+                If (item.Flags And ClassInstDesc.ClassVarROM.e_Flags.Scalable) <> 0 Then
                     mnModificarEscalado.Visible = True
                 End If
             Next

@@ -808,7 +808,7 @@ Partial Public Class frmEditor
         ' "mov.htm".
         Dim pole As String = _TVI_Node.Text.ToLower() + ".htm"
 
-        FrmMain.ShowHelp(pole)
+        GL.FrmMain.ShowHelp(pole)
 
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class frmEdit
     Private WithEvents tmrMon As Timers.Timer
     Private WithEvents tmrMonWD As Timers.Timer
 
-    Private WithEvents CP12x As ClassPLC.clsCP121
+    Private WithEvents CP12x As ClassPLC.CpuModule
 
     Private WithEvents CP22x As ClassPLC.clsCP22x
 

@@ -1,0 +1,785 @@
+Imports System.IO
+Imports System.Text
+Imports ICSharpCode.TextEditor
+Imports ICSharpCode.TextEditor.Document
+Imports ClassEQU.ClassEQU
+Imports Proyecto
+
+''' <summary>
+''' The editor window's members its own code and the main window call: messages, the variable
+''' tables (filled from the compiler's variables and back), the code pages, the project's file
+''' (.cp1, the format LoadSngFile reads), the compiler's input (cmpl.tmp, the format
+''' Compila.LoadFuente reads) and the editing commands of the current page.
+''' </summary>
+Partial Public Class frmEditor
+
+#Region "Messages"
+
+    ''' <summary>Adds a line to the message list (optionally emptied first) and shows it.</summary>
+    Public Sub AddCmpMsg(ByVal Msg As String, ByVal Clear As Boolean)
+        If lstCmpl.InvokeRequired Then
+            lstCmpl.Invoke(New PasaArg(AddressOf AddCmpMsg), Msg, Clear)
+            Exit Sub
+        End If
+        If Clear Then lstCmpl.Items.Clear()
+        lstCmpl.Items.Add(Msg)
+        lstCmpl.TopIndex = lstCmpl.Items.Count - 1
+    End Sub
+
+    Private Sub Cmpl_MsgCmpl(ByVal Msg As String) Handles Cmpl.MsgCmpl
+        AddCmpMsg(Msg, False)
+    End Sub
+
+#End Region
+
+#Region "Variable tables"
+
+    ''' <summary>The tabs of tabVars that renumbering (ReasignarDirecciones) treats apart.</summary>
+    Private Enum e_GridSel
+        BIT_TM = 0
+        EXTERN = 1
+        REMOTE = 2
+        BUS = 3
+        GLOBAL_GRID = 4
+        LOCAL = 5
+        CADENAS = 6
+        PLC = 9
+        DATE_TIME = 10
+    End Enum
+
+    Private Function Dgv_RowIsValidFor(ByVal Grd As DataGridView, ByVal Row As Integer) As Boolean
+        Return Grd IsNot Nothing AndAlso Row >= 0 AndAlso Row < Grd.Rows.Count AndAlso Not Grd.Rows(Row).IsNewRow
+    End Function
+
+    ''' <summary>The rows that have a selected cell, in order; whether they are whole rows.</summary>
+    Friend Function Dgv_IsMultiSelect(ByVal Grd As DataGridView) As s_IsMultiSelect
+        Dim R As New s_IsMultiSelect With {.Rows = New List(Of Integer)}
+        If Grd Is Nothing Then Return R
+        For Each C As DataGridViewCell In Grd.SelectedCells
+            If Not Grd.Rows(C.RowIndex).IsNewRow AndAlso Not R.Rows.Contains(C.RowIndex) Then R.Rows.Add(C.RowIndex)
+        Next
+        R.Rows.Sort()
+        R.Count = R.Rows.Count
+        R.IsMulti = R.Count > 1
+        R.IsFullRows = R.Count > 0 AndAlso R.Rows.All(Function(i) Grd.Rows(i).Cells.Cast(Of DataGridViewCell).All(Function(C) C.Selected Or Not C.Visible))
+        Return R
+    End Function
+
+    Private Shared ReadOnly AreaLetras As String() = {"v", "m", "i", "q", "ai", "aq", "sm", "tp", "ct", "#"}
+
+    Private Function DgvInfo(ByVal DG As DataGridView) As s_DgvInf
+        Dim A As Integer = Array.IndexOf({"grdV", "grdM", "grdI", "grdQ", "grdAI", "grdAQ", "grdSM", "grdTP", "grdCT", "grdCte"}, DG.Name)
+        Dim R As New s_DgvInf With {.cEQU = 3, .cBit = 2, .cTalla = 4, .AllowDig = A <= 3 Or A = 6}
+        If A < 0 Then Return R
+        R.Area = CType(A, Area_de_EQU)
+        R.AreaName = AreaLetras(A)
+        R.OffsetArea = Cmpl.Desc.OffsetOfArea(R.Area)
+        Dim Sizes As Integer() = {Cmpl.Desc.ParaCmpl.AreaV, Cmpl.Desc.ParaCmpl.AreaM, Cmpl.Desc.ParaCmpl.AreaI, Cmpl.Desc.ParaCmpl.AreaQ,
+            Cmpl.Desc.ParaCmpl.AreaAI, Cmpl.Desc.ParaCmpl.AreaAQ, Cmpl.Desc.ParaCmpl.AreaSM, Cmpl.Desc.ParaCmpl.AreaTP, Cmpl.Desc.ParaCmpl.AreaCT, 0}
+        R.AreaSize = Sizes(A)
+        Return R
+    End Function
+
+    ''' <summary>
+    ''' Fills the tables of the areas given (flags; -1 all) from the compiler's variables, one row
+    ''' each in the order of the list; the inverse of Grid2EQU. 64 refills the SM table from the
+    ''' ROM's fixed variables.
+    ''' </summary>
+    Public Sub Equs2Grid(ByVal Areas As e_VarArea)
+        LockGrd = True
+        Dim Grids As DataGridView() = {grdV, grdM, grdI, grdQ, grdAI, grdAQ, grdSM, grdTP, grdCT, grdCte}
+        For A As Integer = 0 To 9
+            If (CInt(Areas) And (1 << A)) = 0 Then Continue For
+            Dim G As DataGridView = Grids(A)
+            G.Rows.Clear()
+            If A = 6 Then
+                For i As Integer = 0 To Cmpl.EQU.CountF - 1
+                    FilaDeEqu(G, Cmpl.EQU.NombreEQUF(i), Cmpl.EQU.ValorEQUF(i), i)
+                Next
+                Continue For
+            End If
+            For i As Integer = 0 To Cmpl.EQU.Count - 1
+                If CInt(Cmpl.EQU.ValorEQU(i).Area) = A Then FilaDeEqu(G, Cmpl.EQU.NombreEQU(i), Cmpl.EQU.ValorEQU(i), i)
+            Next
+        Next
+        LockGrd = False
+    End Sub
+
+    Private Sub FilaDeEqu(ByVal G As DataGridView, ByVal Nombre As String, ByVal E As Modelo_EQU, ByVal Ix As Integer)
+        Dim R As DataGridViewRow = G.Rows(G.Rows.Add())
+        Dim Celda = Sub(Col As Integer, V As Object)
+                        If Col < G.ColumnCount Then R.Cells(Col).Value = V
+                    End Sub
+        Celda(0, Nombre)
+        Celda(1, If(E.Area = Area_de_EQU.Cte, CObj(E.Valor), CObj(E.Direc)))
+        If E.Area <= Area_de_EQU.Q Or E.Area = Area_de_EQU.SM Then Celda(2, If(E.IsBool, E.nBit.ToString, "NO"))
+        Celda(3, Ix)
+        Select Case E.Area
+            Case Area_de_EQU.V, Area_de_EQU.M : Celda(4, If(E.IsBool, "bool", NombreRepersentativoVariable(E.Talla)))
+            Case Area_de_EQU.AI : Celda(4, NombreRepersentativoVariable(E.Talla))
+            Case Area_de_EQU.Cte : Celda(4, If(E.Talla = E_Talla.Largo, "int32", If(E.Talla = E_Talla.Real, "float", "int16")))
+        End Select
+        If G.ColumnCount > 5 Then
+            R.Cells(5).Style.BackColor = Color.FromArgb(E.Ver_B_color)
+            R.Cells(5).Style.ForeColor = Color.FromArgb(E.Ver_F_color)
+        End If
+        Celda(6, E.Desc)
+        Celda(7, If(E.Ver_como = e_Ver_como.Hex_, "H", If(E.Ver_como = e_Ver_como.Bin_, "B", "D")))
+        Celda(8, E.DecFlt)
+        Celda(9, E.KS.Sng0) : Celda(10, E.KM.Sng0) : Celda(11, E.ZS.Sng0)
+        Celda(12, E.Sensor)
+    End Sub
+
+    ''' <summary>
+    ''' The variable i as a line of [SECTION EQU] ("Name = addr¨type¨description¨view¨back¨fore¨
+    ''' decimals¨", as Compila.GetEQU reads it; spaces in the description travel as "&amp;").
+    ''' </summary>
+    Private Function ComposeEquForSave(ByVal i As Integer) As String
+        Dim E As Modelo_EQU = Cmpl.EQU.ValorEQU(i)
+        Dim A As Integer = CInt(E.Area)
+        Dim Addr As String = If(A >= 0 And A <= 9, AreaLetras(A), "") & If(E.Area = Area_de_EQU.Cte, E.Valor.ToString, E.Direc.ToString)
+        If E.IsBool Then Addr &= "." & E.nBit
+        Dim Tipo As String = If(E.IsBool, "bool", If(E.Talla = E_Talla.Largo, "lng", If(E.Talla = E_Talla.Real, "sng", "int")))
+        Dim Desc As String = If(E.Desc, "").Replace(" ", "&")
+        For Each Bad As String In {vbCr, vbLf, "¨", "=", "[", "]"}
+            Desc = Desc.Replace(Bad, "")
+        Next
+        Return Cmpl.EQU.NombreEQU(i) & " = " & Addr & "¨" & Tipo & "¨" & Desc & "¨" & CInt(E.Ver_como) & "¨" & E.Ver_B_color & "¨" & E.Ver_F_color & "¨" & E.DecFlt & "¨"
+    End Function
+
+    ''' <summary>The project's variables to a file, one [SECTION EQU] line each.</summary>
+    Private Sub SaveEqu(ByVal FileName As String, ByVal Append As Boolean)
+        Grid2EQU()
+        Dim S As New StringBuilder
+        For i As Integer = 0 To Cmpl.EQU.Count - 1
+            S.Append(ComposeEquForSave(i)).Append(vbCrLf)
+        Next
+        If Append Then File.AppendAllText(FileName, S.ToString, Encoding.UTF8) Else File.WriteAllText(FileName, S.ToString, Encoding.UTF8)
+    End Sub
+
+    ''' <summary>
+    ''' Places an imported variable (aEQU: name, address, type, …) in an area's map of words
+    ''' (&amp;HFF taken): a bit may share its word; a taken address moves to the first free one
+    ''' when Relocate allows it.
+    ''' </summary>
+    Private Function AddEQtoMap(ByVal aEQU() As String, ByRef Map() As Byte, ByVal Relocate As Boolean) As sAddEQqtoMap
+        Dim R As New sAddEQqtoMap With {.Rtdo = rAddEQqtoMap.NoAdd}
+        Dim Dir As String = OnlyAddresEQU(aEQU(1))
+        Dim Tipo As String = If(aEQU.Length > 2, aEQU(2).ToLower, "int")
+        R.Size = If(Tipo = "lng" Or Tipo = "sng", 2, 1)
+        If Not IsNumeric(Dir) Then R.Msg = Language.GetString("vb_noDireccion") : Return R
+        R.Address = CInt(Dir)
+        If R.Address >= Map.Length Then R.Msg = String.Format(Language.GetString("vb_areaMemoria"), Map.Length) : Return R
+        If R.Address + R.Size > Map.Length Then R.Msg = String.Format(Language.GetString("vb_areaMemoria2"), Map.Length) : Return R
+        Dim M() As Byte = Map
+        Dim Libre = Function(A As Integer) Enumerable.Range(A, R.Size).All(Function(k) k < M.Length AndAlso M(k) <> &HFF)
+        If Not Libre(R.Address) And Not (Tipo = "bool" And R.Size = 1) Then
+            If Not Relocate Then R.Rtdo = rAddEQqtoMap.Reloc : Return R
+            Dim Nuevo As Integer = -1
+            For A As Integer = 0 To M.Length - 1
+                If Libre(A) Then Nuevo = A : Exit For
+            Next
+            If Nuevo < 0 Then R.Msg = Language.GetString("vb_noHayLugar") : Return R
+            R.Address = Nuevo
+        End If
+        For k As Integer = R.Address To R.Address + R.Size - 1
+            Map(k) = &HFF
+        Next
+        R.Rtdo = rAddEQqtoMap.OK
+        Return R
+    End Function
+
+    ''' <summary>The imported variable as the compiler keeps it, at the address the map gave it.</summary>
+    Private Function MakeAddEquImp(ByVal aEQU() As String, ByVal aBase() As String, ByVal Map As sAddEQqtoMap) As Modelo_EQU
+        Dim Campo = Function(i As Integer) If(i < aEQU.Length, aEQU(i), "")
+        Dim Letras As String = New String(aBase(0).TakeWhile(Function(C) Char.IsLetter(C)).ToArray).ToLower
+        Dim E As New Modelo_EQU With {.Nombre = Campo(0), .Direc = Map.Address, .Desc = Campo(3).Replace("&", " ")}
+        E.Area = CType(Math.Max(0, Array.IndexOf(AreaLetras, Letras)), Area_de_EQU)
+        E.IsBool = aBase.Length > 1 AndAlso IsNumeric(aBase(1))
+        If E.IsBool Then E.nBit = CByte(aBase(1)) : E.Talla = E_Talla.Digital : E.NumBytes = 2
+        If Not E.IsBool Then
+            Select Case Campo(2).ToLower
+                Case "lng" : E.Talla = E_Talla.Largo : E.NumBytes = 4
+                Case "sng" : E.Talla = E_Talla.Real : E.NumBytes = 4
+                Case Else : E.Talla = E_Talla.Entero : E.NumBytes = 2
+            End Select
+        End If
+        E.IEC_Name = Letras & E.Direc & If(E.IsBool, "." & E.nBit, "")
+        E.DirecAbs = Cmpl.Desc.OffsetOfArea(E.Area) + E.Direc
+        E.Valor = E.Direc
+        If IsNumeric(Campo(4)) Then E.Ver_como = CType(CInt(Campo(4)), e_Ver_como)
+        If IsNumeric(Campo(5)) Then E.Ver_B_color = CInt(Campo(5))
+        If IsNumeric(Campo(6)) Then E.Ver_F_color = CInt(Campo(6))
+        If IsNumeric(Campo(7)) Then E.DecFlt = CShort(Campo(7))
+        Return E
+    End Function
+
+#End Region
+
+#Region "Code pages"
+
+    ''' <summary>
+    ''' Adds a code page at the end: a text editor (IL), a ladder (LD) or a document (Txt), with
+    ''' its handlers. Without a name the user is asked for one, which must be a valid, new name
+    ''' that is not an instruction.
+    ''' </summary>
+    Public Sub AddTab(ByVal Name As String, ByVal Codif As e_TipoCodigo, ByVal Modificado As Boolean, ByVal Int As ProjDesc.e_int_prg)
+        Do While String.IsNullOrEmpty(Name)
+            Dim Q As String = Interaction.InputBox(Language.GetString("vb_addTabMessage"), Language.GetString("vb_addTabTitle")).Trim
+            If Q = "" Then Exit Sub
+            Dim Err As String = ""
+            If Not CheckValidSubName(Q) Then
+                Err = "vb_addTabEspaciosError"
+            ElseIf {"com", "lpt"}.Contains(Q.ToLower) Then
+                Err = "vb_addTabCOMdLPTerror"
+            ElseIf System.Text.RegularExpressions.Regex.IsMatch(Q, "^(com|lpt)\d+$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                Err = "vb_addTabCOMxdLPTxerror"
+            ElseIf Cmpl IsNot Nothing AndAlso Cmpl.Desc IsNot Nothing AndAlso Cmpl.Desc.Inst.ContainsKey(Q.ToUpper) Then
+                Err = "vb_NoUsarInstComoNombre"
+            ElseIf tabCode.TabPages.Cast(Of TabPage).Any(Function(T) T.Text.ToLower = Q.ToLower) Then
+                Err = "vb_addTabNombreExiste"
+            End If
+            If Err = "" Then Name = Q Else MessageBox.Show(Language.GetString(Err), Language.GetString("vb_addTabTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Loop
+        Dim Page As New TabPage(Name) With {.Name = Name, .ImageKey = If(Int <> ProjDesc.e_int_prg.Ninguna, "lightning.png", "Control_Panel.bmp")}
+        Page.Tag = New s_TabCodeTag With {.Codif = Codif, .Func = If(Int <> ProjDesc.e_int_prg.Ninguna, e_TipoSub.Interr, e_TipoSub.Normal), .Int = Int, .Nombre = Name, .Modificado = Modificado}
+        Dim Rtf As TextEditorControl = Nothing, Ldr As ClassLadder.LadderControl = Nothing, Doc As RichTextBox = Nothing
+        Select Case Codif
+            Case e_TipoCodigo.LD
+                Ldr = New ClassLadder.LadderControl With {.Dock = DockStyle.Fill, .Name = Name}
+                Ldr.SetCompila(Cmpl)
+                AddHandler Ldr.Modificado, AddressOf LdrModificado
+                AddHandler Ldr.BucarEquGrid, AddressOf LdrBuscaEquGrid
+                AddHandler Ldr.Ldr_RefreshEquFromGrid, AddressOf Ldr_RefreshEquFromGrid
+                AddHandler Ldr.DameListaLadders, AddressOf DameListaLadders
+                AddHandler Ldr.LdrAddEQU, AddressOf LDR_AddEqu
+                AddHandler Ldr.MonitorUnderCursor, AddressOf LDR_MonitorUnderCursor
+                AddHandler Ldr.CodingWarning, AddressOf CodingWarning
+                AddHandler Ldr.CodingError, AddressOf CodingError
+                AddHandler Ldr.InfoOfCell, AddressOf LDR_InfoOfCell
+                AddHandler Ldr.ShowIntoIntegratedHelp, AddressOf LDR_ShowIntoIntegratedHelp
+                AddHandler Ldr.MouseEnter, AddressOf Rtf1_MouseEnter
+                Page.Controls.Add(Ldr)
+            Case e_TipoCodigo.Txt
+                Doc = New RichTextBox With {.Dock = DockStyle.Fill, .AcceptsTab = True}
+                AddHndlr2(Doc)
+                Page.Controls.Add(Doc)
+            Case Else
+                Rtf = New TextEditorControl With {.Dock = DockStyle.Fill, .Font = New Font("Courier New", GL.SizeOfFont)}
+                If GL.DescriptorFile <> "" Then SetyntaxFile(GL.DescriptorFile)
+                Rtf.Document.FoldingManager.FoldingStrategy = New RegionFoldingStrategy()
+                AddHndlr(Rtf)
+                Page.Controls.Add(Rtf)
+        End Select
+        tabCode.TabPages.Add(Page)
+        Rtf1.Add(Rtf) : Ldr1.Add(Ldr) : Doc1.Add(Doc)
+        If Rtf IsNot Nothing AndAlso GL.DescriptorFile <> "" Then Rtf.SetHighlighting(GetSyntaxName(GL.DescriptorFile))
+        Prj.SUBs.Add(Name)
+        Prj.SubInt.Add(Int)
+    End Sub
+
+    ''' <summary>Removes a code page and its editor; UpdatePrj also removes it from the project's subroutines.</summary>
+    Public Sub RemoveTab(ByVal nTab As Integer, ByVal UpdatePrj As Boolean)
+        If nTab < 0 Or nTab >= tabCode.TabPages.Count Then Exit Sub
+        Dim Page As TabPage = tabCode.TabPages(nTab)
+        If UpdatePrj AndAlso nTab > 0 AndAlso nTab - 1 < Prj.SUBs.Count Then
+            Prj.SUBs.RemoveAt(nTab - 1)
+            If nTab - 1 < Prj.SubInt.Count Then Prj.SubInt.RemoveAt(nTab - 1)
+        End If
+        tabCode.TabPages.RemoveAt(nTab)
+        Rtf1.RemoveAt(nTab) : Ldr1.RemoveAt(nTab) : Doc1.RemoveAt(nTab)
+        Page.Dispose()
+    End Sub
+
+    ''' <summary>The interrupt a subroutine serves (an input's or an encoder's), or none.</summary>
+    Private Function DetectInt(ByVal SubName As String) As ProjDesc.e_int_prg
+        With Prj.Interrupciones
+            Dim k As Integer = Array.IndexOf(.int_In_Sub, SubName)
+            If k >= 0 Then Return .int_In_Enabled(k)
+            k = Array.IndexOf(.int_EncSub, SubName)
+            If k >= 0 Then Return {ProjDesc.e_int_prg.Enc0, ProjDesc.e_int_prg.Enc1, ProjDesc.e_int_prg.Enc2, ProjDesc.e_int_prg.Enc3, ProjDesc.e_int_prg.Enc4}(k)
+        End With
+        Return ProjDesc.e_int_prg.Ninguna
+    End Function
+
+    Private Function GotoSubIndex(ByVal Name As String) As Integer
+        For i As Integer = 0 To tabCode.TabPages.Count - 1
+            If tabCode.TabPages(i).Text.ToLower = Name.ToLower Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>Goes to the page of a subroutine (F12 on its name).</summary>
+    Private Sub GotoSub(ByVal Name As String)
+        Dim i As Integer = GotoSubIndex(Name)
+        If i < 0 Then Exit Sub
+        tabCode.SelectedIndex = i
+        If Rtf1(i) IsNot Nothing Then Rtf1(i).Focus() Else If Ldr1(i) IsNot Nothing Then Ldr1(i).Focus()
+    End Sub
+
+#End Region
+
+#Region "Project"
+
+    ''' <summary>
+    ''' Takes the project's PLC (CPU, ROM, ID, channels, delays, password) into the configuration
+    ''' tab and loads the descriptor, before the variables are read. 0 when done.
+    ''' </summary>
+    Private Function AsumePrjCfg() As Integer
+        Dim Dsc As String = GL.RutaApp & Prj.CPU & "_ROM_" & Prj.ROM & ".dsc"
+        If Not File.Exists(Dsc) Then
+            lstCmpl.Items.Add("(X) " & String.Format(Language.GetString("vb_noEncuentraRom"), Prj.ROM, Prj.CPU))
+            Return 1
+        End If
+        If Not Cmpl.LoadDescriptor(Dsc) Then
+            lstCmpl.Items.Add("(X) " & String.Format(Language.GetString("vb_noReconoce"), Prj.CPU))
+            Return 2
+        End If
+        GL.DescriptorFile = Dsc
+        SetPLC(Prj.CPU, Prj.ROM)
+        If Prj.IdPLC >= 1 And Prj.IdPLC <= cbIdPLC.Items.Count Then cbIdPLC.SelectedIndex = Prj.IdPLC - 1
+        cbBaudiosCom2.Text = Prj.BuadCom2.ToString : cbBaudiosCom3.Text = Prj.BuadCom3.ToString : cbBaudiosCom4.Text = Prj.BuadCom4.ToString
+        txtDemCom1.Text = Prj.DEMCOM1.ToString : txtDemCom2.Text = Prj.DEMCOM2.ToString
+        txtDemCom3.Text = Prj.DEMCOM3.ToString : txtDemCom4.Text = Prj.DEMCOM4.ToString
+        Return 0
+    End Function
+
+    ''' <summary>Shows the PLC (CPU and ROM) in the configuration tab and takes its descriptor.</summary>
+    Public Sub SetPLC(ByVal CPU As String, ByVal ROM As String)
+        If Not cbCPU.Items.Contains(CPU) Then cbCPU.Items.Add(CPU)
+        cbCPU.Text = CPU
+        If Not cbROMPLC.Items.Contains(ROM) Then cbROMPLC.Items.Add(ROM)
+        cbROMPLC.Text = ROM
+        SetyntaxFile(GL.RutaApp & CPU & "_ROM_" & ROM & ".dsc")
+        ExpM.SetDescriptor(Cmpl.Desc) : ExpP.SetDescriptor(Cmpl.Desc) : ExpS.SetDescriptor(Cmpl.Desc)
+    End Sub
+
+    ''' <summary>The end of a load: tables filled, every page unmodified, the first page shown.</summary>
+    Private Sub FinLoad()
+        Equs2Grid(CType(-1, e_VarArea))
+        If MenuEdit IsNot Nothing Then MenuEdit.EQUs = Cmpl.EQU : MenuEdit.CMPL = Cmpl
+        For Each Page As TabPage In tabCode.TabPages
+            Dim T As s_TabCodeTag = CType(Page.Tag, s_TabCodeTag)
+            T.Modificado = False
+            Page.Tag = T
+            Page.ImageKey = If(T.Int <> ProjDesc.e_int_prg.Ninguna, "lightning.png", "Control_Panel.bmp")
+        Next
+        If tabCode.TabPages.Count > 0 Then tabCode.SelectedIndex = 0 : tabCode_SelectedIndexChanged(tabCode, Nothing)
+        _Cargando = False
+        LockRtf = False
+        _Modificado = False
+        _Compilado = False
+        Cmpl.EstaCompilado = False
+    End Sub
+
+    ''' <summary>Saves the project: 1 saved, 0 not, 2 its folder is gone (the caller asks where).</summary>
+    Public Function SaveFile(ByVal ChF As Boolean) As Integer
+        If Not Directory.Exists(Prj.RutaProyecto) Then Return 2
+        If ChF Then Prj.NombreProyecto = Path.GetFileNameWithoutExtension(Prj.NombreProyecto) & ".cp1"
+        If Not SaveSngFile("", False) Then Return 0
+        Return 1
+    End Function
+
+    ''' <summary>
+    ''' Writes the project as one .cp1 file, in the sections LoadSngFile reads ([PROYECTO], [EQU],
+    ''' [MENU], [BMK], [GSM2], [EXPS], [EXP_P], [EXP_S], [Principal], then [SUBS] and one section per
+    ''' subroutine page). A copy (Copia) leaves the window's modified state as it is.
+    ''' </summary>
+    Public Function SaveSngFile(ByVal FileName As String, ByVal Copia As Boolean) As Boolean
+        If FileName = "" Then FileName = Prj.RutaProyecto & Prj.NombreProyecto
+        Grid2EQU()
+        Dim S As New StringBuilder
+        Dim Key = Sub(K As String, V As Object) S.Append(K).Append("=").Append(V).Append(vbCrLf)
+        S.Append("[PROYECTO]").Append(vbCrLf)
+        Key("CPU", Prj.CPU) : Key("ROM", Prj.ROM) : Key("ID", Prj.IdPLC)
+        Key("Descripcion", If(Prj.Description, "").Replace(vbCrLf, Chr(255)))
+        Key("BudCom2", Prj.BuadCom2) : Key("BudCom3", Prj.BuadCom3) : Key("BudCom4", Prj.BuadCom4)
+        Key("ParCOM2", Prj.ParCOM2) : Key("ParCOM3", Prj.ParCOM3) : Key("ParCOM4", Prj.ParCOM4)
+        Key("StpCOM2", Prj.StpCOM2) : Key("StpCOM3", Prj.StpCOM3) : Key("StpCOM4", Prj.StpCOM4)
+        Key("DEMCOM1", Prj.DEMCOM1) : Key("DEMCOM2", Prj.DEMCOM2) : Key("DEMCOM3", Prj.DEMCOM3) : Key("DEMCOM4", Prj.DEMCOM4)
+        Key("MstEspCOM1", Prj.Master_EsperaRtaCom1) : Key("MstEspCOM2", Prj.Master_EsperaRtaCom2)
+        Key("MstEspCOM3", Prj.Master_EsperaRtaCom3) : Key("MstEspCOM4", Prj.Master_EsperaRtaCom4)
+        Key("PassProgCod", Prj.ProgPassCod)
+        For i As Integer = 0 To 15
+            Key("AltInp" & i, Prj.AlternateInputs(i)) : Key("AltOut" & i, Prj.AlternateOutputs(i))
+        Next
+        With Prj.Interrupciones
+            For i As Integer = 0 To 7
+                Key("IntI" & i, CInt(.int_In_Enabled(i))) : Key("IntIN" & i, .int_In_Sub(i))
+            Next
+            For i As Integer = 0 To 3
+                Key("IntEC" & i, .int_EncCmp(i)) : Key("IntEV" & i, .int_EncVarName(i))
+            Next
+            For i As Integer = 0 To 4
+                Key("IntEN" & i, .int_EncSub(i))
+            Next
+        End With
+        S.Append("[EQU]").Append(vbCrLf)
+        For i As Integer = 0 To Cmpl.EQU.Count - 1
+            S.Append(ComposeEquForSave(i)).Append(vbCrLf)
+        Next
+        S.Append("[MENU]").Append(vbCrLf)
+        If MenuEdit IsNot Nothing Then
+            S.Append(MenuEdit.PassSuper).Append(vbTab).Append(MenuEdit.PassAdmin).Append(vbTab).Append(MenuEdit.VarPnt.Nombre).Append(vbCrLf)
+            For i As Integer = 0 To MenuEdit.Itemscount - 1
+                With MenuEdit(i)
+                    S.Append(.Msg).Append(vbTab).Append(.Level).Append(vbTab).Append(.Var).Append(vbTab).Append(.MaxVal).Append(vbTab).Append(.Punto).Append(vbCrLf)
+                End With
+            Next
+        Else
+            S.Append("0" & vbTab & "0" & vbTab).Append(vbCrLf)
+        End If
+        S.Append("[BMK]").Append(vbCrLf)
+        For t As Integer = 0 To tabCode.TabPages.Count - 1
+            If Rtf1(t) IsNot Nothing Then
+                For Each B As Bookmark In Rtf1(t).Document.BookmarkManager.Marks
+                    S.Append(t).Append(vbTab).Append(B.LineNumber).Append(vbTab).Append(B.Location.Column).Append(vbCrLf)
+                Next
+            ElseIf Ldr1(t) IsNot Nothing Then
+                For k As Integer = 0 To Ldr1(t).BookmarkCout - 1
+                    S.Append(t).Append(vbTab).Append(Ldr1(t).BookmarkGet(k).Y).Append(vbTab).Append(Ldr1(t).BookmarkGet(k).X).Append(vbCrLf)
+                Next
+            End If
+        Next
+        If GSM2 IsNot Nothing AndAlso GSM2.Prg_Sec <> "" Then S.Append("[").Append(GSM2.Prg_Sec)
+        S.Append("[EXPS]").Append(vbCrLf).Append(ExpM.PackForSave())
+        S.Append("[EXP_P]").Append(ExpP.PackForSave())
+        S.Append("[EXP_S]").Append(vbCrLf).Append(ExpS.PackForSave())
+        For t As Integer = 0 To tabCode.TabPages.Count - 1
+            If t = 0 Then S.Append("[Principal]").Append(vbCrLf) Else S.Append("[").Append(tabCode.TabPages(t).Text).Append("]").Append(vbCrLf)
+            S.Append(TextoDePagina(t))
+            If t = 0 Then S.Append("[SUBS]").Append(vbCrLf)
+        Next
+        Try
+            File.WriteAllText(FileName, S.ToString, New UTF8Encoding(True))
+        Catch ex As Exception
+            AddCmpMsg("(X) " & Language.GetString("vb_noPuedeGuardar") & " " & ex.Message, False)
+            Return False
+        End Try
+        If Not Copia Then
+            _Modificado = False
+            For Each Page As TabPage In tabCode.TabPages
+                Dim T As s_TabCodeTag = CType(Page.Tag, s_TabCodeTag)
+                T.Modificado = False
+                Page.Tag = T
+            Next
+        End If
+        Return True
+    End Function
+
+    ''' <summary>The text a page saves: its code, its ladder's text or its document.</summary>
+    Private Function TextoDePagina(ByVal t As Integer) As String
+        If Ldr1(t) IsNot Nothing Then Return Ldr1(t).EmpaquetarLDR()
+        If Doc1(t) IsNot Nothing Then Return Doc1(t).Rtf
+        Dim Txt As String = Rtf1(t).Text
+        If Not Txt.EndsWith(vbCrLf) Then Txt &= vbCrLf
+        Return Txt
+    End Function
+
+    ' The (page, line) of each line of [SECTION PROGRAM], for GotoLine.
+    Private LineasCompiladas As New List(Of Point)
+
+    ''' <summary>
+    ''' Writes the compiler's input, cmpl.tmp in the project's folder, as Compila.LoadFuente reads
+    ''' it: [DESCRIPTION] (PLC, channels, password, alternate functions), the variables, the
+    ''' expansions, the HMI menu, the interrupts, the page names, the GSM section and last the
+    ''' program, each line "line(5) page(3) text".
+    ''' </summary>
+    Public Function SaveForCompiler() As Boolean
+        Dim S As New StringBuilder
+        Dim Key = Sub(K As String, V As Object) S.Append(K).Append("=").Append(V).Append(vbCrLf)
+        S.Append("[DESCRIPTION]").Append(vbCrLf)
+        Key("CPU", Prj.CPU) : Key("ROM", Prj.ROM) : Key("ID", Prj.IdPLC)
+        Key("DEMCOM1", Prj.DEMCOM1) : Key("DEMCOM2", Prj.DEMCOM2) : Key("DEMCOM3", Prj.DEMCOM3) : Key("DEMCOM4", Prj.DEMCOM4)
+        Key("BUDCOM2", Prj.BuadCom2) : Key("BUDCOM3", Prj.BuadCom3) : Key("BUDCOM4", Prj.BuadCom4)
+        Key("STPCOM2", Prj.StpCOM2) : Key("STPCOM3", Prj.StpCOM3) : Key("STPCOM4", Prj.StpCOM4)
+        Key("PARCOM2", Prj.ParCOM2) : Key("PARCOM3", Prj.ParCOM3) : Key("PARCOM4", Prj.ParCOM4)
+        Key("PassProg", CInt(Prj.ProgPass))
+        For i As Integer = 0 To 15
+            Key("AltInp" & i, Prj.AlternateInputs(i)) : Key("AltOut" & i, Prj.AlternateOutputs(i))
+        Next
+        S.Append(vbCrLf).Append("[SECTION EQU]").Append(vbCrLf)
+        For i As Integer = 0 To Cmpl.EQU.Count - 1
+            If Cmpl.EQU.ValorEQU(i).Area <> Area_de_EQU.Cte Then S.Append(ComposeEquForSave(i)).Append(vbCrLf)
+        Next
+        S.Append("[SECTION IO]").Append(vbCrLf).Append(ExpM.PackForSave())
+        Dim IOP As String = ExpP.CompileIOHex(), IOS As String = ExpS.CompileIOHex()
+        If IOP <> "" Then S.Append("[SECTION IOP]").Append(vbCrLf).Append(IOP).Append(vbCrLf)
+        If IOS <> "" Then S.Append("[SECTION IOS]").Append(vbCrLf).Append(IOS).Append(vbCrLf)
+        If MenuEdit IsNot Nothing Then
+            S.Append("[SECTION MENU]").Append(vbCrLf).Append(MenuEdit.PassSuper).Append(vbTab).Append(MenuEdit.PassAdmin).Append(vbTab).Append(MenuEdit.VarPnt.Nombre).Append(vbCrLf)
+            S.Append("[SECTION MENUITEMS]").Append(vbCrLf)
+            For i As Integer = 0 To MenuEdit.Itemscount - 1
+                With MenuEdit(i)
+                    S.Append(.Msg).Append(vbTab).Append(.Level).Append(vbTab).Append(.Var).Append(vbTab).Append(.MaxVal).Append(vbTab).Append(.Punto).Append(vbCrLf)
+                End With
+            Next
+        End If
+        S.Append("[SECTION INTERRUPT]").Append(vbCrLf)
+        With Prj.Interrupciones
+            Dim Niveles As ProjDesc.e_int_prg() = {ProjDesc.e_int_prg.Enc0, ProjDesc.e_int_prg.Enc1, ProjDesc.e_int_prg.Enc2, ProjDesc.e_int_prg.Enc3, ProjDesc.e_int_prg.Enc4}
+            For k As Integer = 0 To 4
+                If .int_EncSub(k) <> "" Then S.Append(.int_EncSub(k)).Append(vbTab).Append(CInt(Niveles(k))).Append(vbTab).Append(If(k < 4, .int_EncVarName(k), "")).Append(vbTab).Append(If(k < 4, .int_EncCmp(k), 0)).Append(vbCrLf)
+            Next
+            For k As Integer = 0 To 7
+                If .int_In_Sub(k) <> "" AndAlso .int_In_Enabled(k) <> ProjDesc.e_int_prg.NoUse Then S.Append(.int_In_Sub(k)).Append(vbTab).Append(CInt(.int_In_Enabled(k))).Append(vbTab).Append(vbTab).Append("0").Append(vbCrLf)
+            Next
+        End With
+        S.Append("[SECTION TABNAMES]").Append(vbCrLf)
+        For Each Page As TabPage In tabCode.TabPages
+            S.Append(Page.Text).Append(vbCrLf)
+        Next
+        If GSM2 IsNot Nothing AndAlso GSM2.Prg_Sec <> "" Then
+            S.Append("[SECTION GSM2]").Append(vbCrLf).Append(BitConverter.ToString(GSM2.Bin).Replace("-", "")).Append(vbCrLf)
+        End If
+        S.Append("[SECTION PROGRAM]").Append(vbCrLf)
+        LineasCompiladas.Clear()
+        For t As Integer = 0 To tabCode.TabPages.Count - 1
+            Dim Lineas As String()
+            If Rtf1(t) IsNot Nothing Then
+                Lineas = Split(Rtf1(t).Text, vbCrLf)
+            ElseIf Ldr1(t) IsNot Nothing Then
+                Dim IL As String = Ldr1(t).BlocksToIL(t)
+                If IL.StartsWith("/E\") Then Cmpl.UltimoError.Msg = IL : Return False
+                Lineas = Split(IL, vbCrLf)
+            Else
+                Continue For
+            End If
+            For y As Integer = 0 To Lineas.Length - 1
+                S.Append(y.ToString("00000")).Append(t.ToString("000")).Append(" ").Append(Lineas(y)).Append(vbCrLf)
+                LineasCompiladas.Add(New Point(t, y))
+            Next
+        Next
+        Try
+            File.WriteAllText(Prj.RutaProyecto & "cmpl.tmp", S.ToString, Encoding.Default)
+        Catch ex As Exception
+            Cmpl.UltimoError.Msg = "(X) " & Language.GetString("vb_noSePudoCrear") & " " & ex.Message
+            Return False
+        End Try
+        Return True
+    End Function
+
+    ''' <summary>Goes to a line of the compiled program (0-based over all pages, as the compiler counts).</summary>
+    Public Sub GotoLine(ByVal n As Integer)
+        If n < 0 Or n >= LineasCompiladas.Count Then Exit Sub
+        Dim P As Point = LineasCompiladas(n)
+        If P.X >= tabCode.TabPages.Count Then Exit Sub
+        tabCode.SelectedIndex = P.X
+        If Rtf1(P.X) IsNot Nothing Then Rtf1(P.X).ActiveTextAreaControl.JumpTo(P.Y)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a program that is not a project: a compiler source ([DESCRIPTION] CPU= and [SECTION
+    ''' PROGRAM], its variables and pages) or plain text in the main page.
+    ''' </summary>
+    Public Function LoadFile(ByVal NM As String) As Boolean
+        If Not File.Exists(NM) Then Return False
+        Dim Txt As String
+        Try
+            Txt = File.ReadAllText(NM, Encoding.Default)
+        Catch ex As Exception
+            Return False
+        End Try
+        _Cargando = True
+        LockRtf = True
+        Me.Text = Path.GetFileName(NM)
+        Prj.RutaProyecto = Path.GetDirectoryName(NM) & Path.DirectorySeparatorChar
+        Prj.NombreProyecto = Path.GetFileNameWithoutExtension(NM) & ".cp1"
+        Prj.TipoArchivoProyecto = ProjDesc.E_ArchivoProyecto.Programa
+        Do While tabCode.TabPages.Count > 0
+            RemoveTab(0, False)
+        Loop
+        Prj.SUBs.Clear() : Prj.SubInt.Clear()
+        Dim Pags As New SortedDictionary(Of Integer, StringBuilder)
+        Dim Nombres As New List(Of String)
+        If DetectaTipoArchivo(NM).Formato = E_TipoFormatoArchivo.CP12x Then
+            Dim Sec As String = ""
+            For Each L As String In Split(Txt.Replace(vbCrLf, vbLf), vbLf)
+                If L.StartsWith("[") Then Sec = L.Trim.ToUpper : Continue For
+                Select Case Sec
+                    Case "[DESCRIPTION]"
+                        Dim k As Integer = L.IndexOf("=")
+                        If k > 0 AndAlso L.Substring(0, k).Trim.ToUpper = "CPU" Then Prj.CPU = L.Substring(k + 1).Trim
+                        If k > 0 AndAlso L.Substring(0, k).Trim.ToUpper = "ROM" Then Prj.ROM = L.Substring(k + 1).Trim
+                    Case "[SECTION EQU]"
+                        If L.Trim <> "" Then Cmpl.EquAdd(L)
+                    Case "[SECTION TABNAMES]"
+                        If L.Trim <> "" Then Nombres.Add(L.Trim)
+                    Case "[SECTION PROGRAM]"
+                        If L.Length < 8 OrElse Not IsNumeric(L.Substring(5, 3)) Then Continue For
+                        Dim t As Integer = CInt(L.Substring(5, 3))
+                        If Not Pags.ContainsKey(t) Then Pags(t) = New StringBuilder
+                        Pags(t).Append(If(L.Length > 9, L.Substring(9), "")).Append(vbCrLf)
+                End Select
+            Next
+            AsumePrjCfg()
+        Else
+            Pags(0) = New StringBuilder(Txt)
+        End If
+        If Not Pags.ContainsKey(0) Then Pags(0) = New StringBuilder
+        For Each P In Pags
+            AddTab(If(P.Key = 0, "Main", If(P.Key < Nombres.Count, Nombres(P.Key), "Sub" & P.Key)), e_TipoCodigo.IL, False, ProjDesc.e_int_prg.Ninguna)
+            Rtf1(Rtf1.Count - 1).Text = P.Value.ToString
+        Next
+        Prj.SUBs.RemoveAt(0) : Prj.SubInt.RemoveAt(0)
+        FinLoad()
+        Return True
+    End Function
+
+    ''' <summary>A summary of the project: its file, PLC, variables by area, subroutines and menu.</summary>
+    Public Sub InfoProyecto()
+        Grid2EQU()
+        Dim Cuenta = Function(A As Area_de_EQU) Enumerable.Range(0, Cmpl.EQU.Count).Count(Function(i) Cmpl.EQU.ValorEQU(i).Area = A)
+        Dim S As New StringBuilder
+        S.AppendLine(Language.GetString("vb_ruta") & " " & Prj.RutaProyecto & Prj.NombreProyecto)
+        S.AppendLine(Language.GetString("vb_tipoCPU") & " " & Prj.CPU)
+        S.AppendLine(Language.GetString("vb_verROM") & " " & Prj.ROM)
+        S.AppendLine(Language.GetString("vb_totalVariables") & " " & Cuenta(Area_de_EQU.V))
+        S.AppendLine(Language.GetString("vb_totalMemRetentiva") & " " & Cuenta(Area_de_EQU.M))
+        S.AppendLine(Language.GetString("vb_totalEntradas") & " " & Cuenta(Area_de_EQU.I))
+        S.AppendLine(Language.GetString("vb_totalSalidas") & " " & Cuenta(Area_de_EQU.Q))
+        S.AppendLine(Language.GetString("vb_totalEntradasAnalog") & " " & Cuenta(Area_de_EQU.AI))
+        S.AppendLine(Language.GetString("vb_totalSalidasAnalog") & " " & Cuenta(Area_de_EQU.AQ))
+        S.AppendLine(Language.GetString("vb_totalTimers") & " " & Cuenta(Area_de_EQU.TP))
+        S.AppendLine(Language.GetString("vb_totalContadores") & " " & Cuenta(Area_de_EQU.CT))
+        S.AppendLine(Language.GetString("vb_totalConstantes") & " " & Cuenta(Area_de_EQU.Cte))
+        S.AppendLine(Language.GetString("vb_totalEstados") & " " & Cmpl.EQU.CountF)
+        S.AppendLine(Language.GetString("vb_subrutinas") & " " & String.Join(", ", Prj.SUBs))
+        If MenuEdit IsNot Nothing Then S.AppendLine(Language.GetString("vb_menu") & " " & MenuEdit.Itemscount)
+        MessageBox.Show(S.ToString, Language.GetString("vb_infomacionProyecto"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+#End Region
+
+#Region "Editing"
+
+    Private Function PaginaTexto() As TextEditorControl
+        If CurrTabSel < 0 Or CurrTabSel >= Rtf1.Count Then Return Nothing
+        Return Rtf1(CurrTabSel)
+    End Function
+
+    ''' <summary>Finds text in a page (the current one by default), forward or back, whole words with Match.</summary>
+    Public Function BuscaTexto(ByVal Fwr As Boolean, ByVal Match As Boolean, Optional ByVal FndT As String = "", Optional ByVal nTab As Integer = -1) As Boolean
+        If nTab < 0 Then nTab = CurrTabSel
+        If nTab < 0 Or nTab >= tabCode.TabPages.Count Then Return False
+        If Doc1(nTab) IsNot Nothing Then
+            Dim D As RichTextBox = Doc1(nTab)
+            If FndT <> "" Then TextoBusca = FndT Else If D.SelectedText <> "" Then TextoBusca = D.SelectedText
+            If String.IsNullOrEmpty(TextoBusca) Then Return False
+            Dim Opc As RichTextBoxFinds = If(Match, RichTextBoxFinds.WholeWord, RichTextBoxFinds.None)
+            Return If(Fwr, D.Find(TextoBusca, Math.Min(D.SelectionStart + D.SelectionLength, D.TextLength), Opc), D.Find(TextoBusca, 0, D.SelectionStart, Opc Or RichTextBoxFinds.Reverse)) >= 0
+        End If
+        Dim TE As TextEditorControl = Rtf1(nTab)
+        If TE Is Nothing Then Return False
+        If FndT <> "" Then TextoBusca = FndT Else If TE.ActiveTextAreaControl.SelectionManager.SelectedText <> "" Then TextoBusca = TE.ActiveTextAreaControl.SelectionManager.SelectedText.Trim
+        If String.IsNullOrEmpty(TextoBusca) Then Return False
+        Dim Texto As String = TE.Document.TextContent.ToUpper
+        Dim Buscar As String = TextoBusca.ToUpper
+        Dim Desde As Integer = TE.ActiveTextAreaControl.Caret.Offset
+        Dim Es = Function(i As Integer) i >= 0 AndAlso (Not Match OrElse ((i = 0 OrElse Not (Char.IsLetterOrDigit(Texto(i - 1)) Or Texto(i - 1) = "_"c)) AndAlso (i + Buscar.Length >= Texto.Length OrElse Not (Char.IsLetterOrDigit(Texto(i + Buscar.Length)) Or Texto(i + Buscar.Length) = "_"c))))
+        Dim At As Integer = -1
+        If Fwr Then
+            At = Texto.IndexOf(Buscar, Math.Min(Desde + 1, Texto.Length))
+            Do While At >= 0 AndAlso Not Es(At)
+                At = Texto.IndexOf(Buscar, At + 1)
+            Loop
+            If At < 0 Then At = Texto.IndexOf(Buscar)
+        Else
+            At = If(Desde > 0, Texto.LastIndexOf(Buscar, Desde - 1), -1)
+            Do While At >= 0 AndAlso Not Es(At)
+                At = If(At > 0, Texto.LastIndexOf(Buscar, At - 1), -1)
+            Loop
+            If At < 0 Then At = Texto.LastIndexOf(Buscar)
+        End If
+        If At < 0 OrElse Not Es(At) Then Return False
+        TE.ActiveTextAreaControl.Caret.Position = TE.Document.OffsetToPosition(At)
+        TE.ActiveTextAreaControl.SelectionManager.SetSelection(TE.Document.OffsetToPosition(At), TE.Document.OffsetToPosition(At + Buscar.Length))
+        Return True
+    End Function
+
+    ' The lines of the selection, or the caret's line.
+    Private Function LineasSelectas(ByVal TE As TextEditorControl) As IEnumerable(Of Integer)
+        Dim SM As SelectionManager = TE.ActiveTextAreaControl.SelectionManager
+        If Not SM.HasSomethingSelected Then Return {TE.ActiveTextAreaControl.Caret.Line}
+        Dim S As ISelection = SM.SelectionCollection(0)
+        Return Enumerable.Range(S.StartPosition.Line, S.EndPosition.Line - S.StartPosition.Line + 1)
+    End Function
+
+    ''' <summary>Comments out the selected lines (";" at their start).</summary>
+    Private Sub SelectoComentar()
+        Dim TE As TextEditorControl = PaginaTexto()
+        If TE Is Nothing Then Exit Sub
+        TE.BeginUpdate()
+        For Each L As Integer In LineasSelectas(TE).Reverse
+            TE.Document.Insert(TE.Document.GetLineSegment(L).Offset, ";")
+        Next
+        TE.EndUpdate()
+    End Sub
+
+    ''' <summary>Takes the leading ";" (after any blanks) off the selected lines.</summary>
+    Private Sub SelectoDescomentar()
+        Dim TE As TextEditorControl = PaginaTexto()
+        If TE Is Nothing Then Exit Sub
+        TE.BeginUpdate()
+        For Each L As Integer In LineasSelectas(TE).Reverse
+            Dim Seg As LineSegment = TE.Document.GetLineSegment(L)
+            Dim Txt As String = TE.Document.GetText(Seg.Offset, Seg.Length)
+            Dim k As Integer = Txt.Length - Txt.TrimStart.Length
+            If Txt.TrimStart.StartsWith(";") Then TE.Document.Remove(Seg.Offset + k, 1)
+        Next
+        TE.EndUpdate()
+    End Sub
+
+    ''' <summary>Copy, cut, paste, undo and redo act on the current page, whichever kind it is.</summary>
+    Public Sub Copiar()
+        If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub
+        If Rtf1(CurrTabSel) IsNot Nothing Then
+            Dim T As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText
+            If T <> "" Then Clipboard.SetText(T)
+        ElseIf Ldr1(CurrTabSel) IsNot Nothing Then
+            Ldr1(CurrTabSel)._Copiar()
+        ElseIf Doc1(CurrTabSel) IsNot Nothing Then
+            Doc1(CurrTabSel).Copy()
+        End If
+    End Sub
+
+    Public Sub Cortar()
+        If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub
+        If Rtf1(CurrTabSel) IsNot Nothing Then
+            Copiar()
+            Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.RemoveSelectedText()
+        ElseIf Ldr1(CurrTabSel) IsNot Nothing Then
+            Ldr1(CurrTabSel)._Cortar()
+        ElseIf Doc1(CurrTabSel) IsNot Nothing Then
+            Doc1(CurrTabSel).Cut()
+        End If
+    End Sub
+
+    Public Sub Pegar()
+        If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub
+        If Rtf1(CurrTabSel) IsNot Nothing Then
+            If Clipboard.ContainsText Then PasteReplace(Clipboard.GetText)
+        ElseIf Ldr1(CurrTabSel) IsNot Nothing Then
+            Ldr1(CurrTabSel)._Pegar()
+        ElseIf Doc1(CurrTabSel) IsNot Nothing Then
+            Doc1(CurrTabSel).Paste()
+        End If
+    End Sub
+
+    Public Sub Undo()
+        If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub
+        If Rtf1(CurrTabSel) IsNot Nothing Then Rtf1(CurrTabSel).Undo()
+        If Ldr1(CurrTabSel) IsNot Nothing Then Ldr1(CurrTabSel)._Undo()
+        If Doc1(CurrTabSel) IsNot Nothing Then Doc1(CurrTabSel).Undo()
+    End Sub
+
+    Public Sub Redo()
+        If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub
+        If Rtf1(CurrTabSel) IsNot Nothing Then Rtf1(CurrTabSel).Redo()
+        If Ldr1(CurrTabSel) IsNot Nothing Then Ldr1(CurrTabSel)._Redo()
+        If Doc1(CurrTabSel) IsNot Nothing Then Doc1(CurrTabSel).Redo()
+    End Sub
+
+#End Region
+
+End Class
