@@ -76,9 +76,9 @@ Partial Public Class frmEdit
         ' This relies on NuevoFormMDI leaving the new window as the active child.
         Nmdi = Me.ActiveMdiChild
 
-        If fle.Tipo = clsFolderExplorer.e_Tipo.ArchivoProyecto Then
+        If fle.Tipo = FolderProject.clsFolderExplorer.e_Tipo.ArchivoProyecto Then
             OK = Nmdi.LoadSngFile(fle.Ruta & fle.NombreArchivo, Nothing)
-        ElseIf fle.Tipo = clsFolderExplorer.e_Tipo.ProgramaAddressof Then
+        ElseIf fle.Tipo = FolderProject.clsFolderExplorer.e_Tipo.ProgramaAddressof Then
             OK = Nmdi.LoadFile(fle.Ruta & fle.NombreArchivo)
         Else
             MessageBox.Show("Not ISafeSerializationData AddressOf program", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
