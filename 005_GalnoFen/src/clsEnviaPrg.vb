@@ -1,8 +1,9 @@
 ''' <summary>
-''' The program's transfer of programs and sources to and from the PLC (sends them through the
-''' channel the user chose: serial or Ethernet). Parent is the main window, which shows its
-''' messages; Baudios the speed of the serial channel. The transfer requests belong to the PLC
-''' work of the main window (Enviar, Recibir_Del_PLC).
+''' The program's transfer of programs to and from the PLC, through the main window's channel
+''' (COM, serial or Ethernet) and over Modbus (the descriptor's ProtocoloProg): the PLC is stopped
+''' (RegRun = 0), the image's length in bytes goes to RegLargo and the image, two bytes a register,
+''' from RegImagen; receiving reads them back. Parent is the main window, which shows the
+''' messages; Baudios the speed of the serial channel.
 ''' </summary>
 Public Class clsEnviaPrg
     Public Enum e_Canal
@@ -28,4 +29,95 @@ Public Class clsEnviaPrg
 
     Public Property Parent As Form
     Public Property Baudios As Integer = 9600
+    Public WithEvents COM As ClassComMB.ComMB
+
+    Public Const RegRun As UShort = &HFF00
+    Public Const RegLargo As UShort = &HFF01
+    Public Const RegImagen As UShort = &H8000
+    Private Const Bloque As Integer = 100
+
+    Private Escrito, Fallo As Boolean
+    Private Leido As Short()
+    Private ReadOnly Language As New frmeditLang(My.Settings.idioma)
+
+    Private Function Esperar(ByVal Hecho As Func(Of Boolean)) As Boolean
+        Dim T = Stopwatch.StartNew
+        Do Until Hecho() Or Fallo
+            If T.ElapsedMilliseconds > 3000 Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+        Return Not Fallo
+    End Function
+
+    Private Function Escribir(ByVal ID As Byte, ByVal Dir As UShort, ByVal Datos() As Short) As Boolean
+        Escrito = False : Fallo = False
+        If COM.Wr4x(ID, Dir, Datos) <> ClassComMB.ComMB.e_Sts_Conexion.Escribiendo Then Return False
+        Return Esperar(Function() Escrito And Not COM.EstaEnUso)
+    End Function
+
+    Private Function Leer(ByVal ID As Byte, ByVal Dir As UShort, ByVal Cant As Integer) As Short()
+        Leido = Nothing : Fallo = False
+        COM.Leer(ID, Dir, CUShort(Cant), ClassComMB.ComMB.AreasModBus.x4)
+        If Not Esperar(Function() Leido IsNot Nothing And Not COM.EstaEnUso) Then Return Nothing
+        Return Leido
+    End Function
+
+    Private Sub COM_WriteSuccess(ByVal Area As ClassComMB.ComMB.AreasModBus) Handles COM.WriteSuccess
+        Escrito = True
+    End Sub
+
+    Private Sub COM_Recibido4x(ByVal data() As Short, ByVal nRxBytes As Integer) Handles COM.Recibido4x
+        Leido = data
+    End Sub
+
+    Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication
+        Fallo = True
+    End Sub
+
+    ''' <summary>Puts the PLC in RUN or in STOP (programming mode).</summary>
+    Public Function RunStop(ByVal ID As Byte, ByVal Run As Boolean) As Boolean
+        If COM Is Nothing Then Return False
+        Return Escribir(ID, RegRun, {CShort(If(Run, 1, 0))})
+    End Function
+
+    ''' <summary>Sends a compiled program (the image the compiler wrote) to the PLC, stopped.</summary>
+    Public Sub EnviarPrograma(ByVal ID As Byte, ByVal Bin() As Byte)
+        If Bin Is Nothing OrElse Bin.Length = 0 Then RaiseEvent TransaccionConcluida(Language.GetString("vb_noHayPrograma"), e_situaciones.SinArchivo) : Exit Sub
+        If COM Is Nothing OrElse COM.EstaEnUso Then RaiseEvent TransaccionConcluida(Language.GetString("vb_NoHayCOMs"), e_situaciones.PuertoOcupado) : Exit Sub
+        RaiseEvent MensajeNuevo(Language.GetString("vb_enviandoPrograma"))
+        Dim Palabras(Bin.Length \ 2 + (Bin.Length Mod 2) - 1) As Short
+        For i As Integer = 0 To Bin.Length - 1 Step 2
+            Palabras(i \ 2) = CShort((CInt(Bin(i)) Or If(i + 1 < Bin.Length, CInt(Bin(i + 1)) << 8, 0)) - If(i + 1 < Bin.Length AndAlso Bin(i + 1) >= 128, 65536, 0))
+        Next
+        Dim Ok As Boolean = RunStop(ID, False) AndAlso Escribir(ID, RegLargo, {CShort(Bin.Length - If(Bin.Length >= 32768, 65536, 0))})
+        For k As Integer = 0 To Palabras.Length - 1 Step Bloque
+            If Not Ok Then Exit For
+            Ok = Escribir(ID, CUShort(RegImagen + k), Palabras.Skip(k).Take(Bloque).ToArray)
+        Next
+        If Ok Then
+            RaiseEvent TransaccionConcluida(Language.GetString("vb_Enviado"), e_situaciones.Enviado_Modbus_Ok)
+        Else
+            RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom)
+        End If
+    End Sub
+
+    ''' <summary>Reads the program the PLC holds back (ProgRecibido), or says why it can't.</summary>
+    Public Sub RecibirPrograma(ByVal ID As Byte)
+        If COM Is Nothing OrElse COM.EstaEnUso Then RaiseEvent TransaccionConcluida(Language.GetString("vb_NoHayCOMs"), e_situaciones.PuertoOcupado) : Exit Sub
+        RaiseEvent MensajeNuevo(Language.GetString("vb_Esperando_del_PLC"))
+        Dim L As Short() = Leer(ID, RegLargo, 1)
+        If L Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.SinRta) : Exit Sub
+        Dim Largo As Integer = L(0) And &HFFFF
+        If Largo = 0 Then RaiseEvent TransaccionConcluida(Language.GetString("vb_noPrograma"), e_situaciones.SinArchivo) : Exit Sub
+        Dim Bin As New List(Of Byte)
+        For k As Integer = 0 To (Largo + 1) \ 2 - 1 Step Bloque
+            Dim D As Short() = Leer(ID, CUShort(RegImagen + k), Math.Min(Bloque, (Largo + 1) \ 2 - k))
+            If D Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom) : Exit Sub
+            For Each W As Short In D
+                Bin.Add(CByte(W And &HFF)) : Bin.Add(CByte((W >> 8) And &HFF))
+            Next
+        Next
+        RaiseEvent ProgRecibido(Bin.Take(Largo).ToArray)
+    End Sub
 End Class

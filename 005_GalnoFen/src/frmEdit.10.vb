@@ -1,0 +1,179 @@
+Imports System.IO
+Imports ClassComMB
+
+''' <summary>
+''' The main window's work with the PLC: its channel (COM, opened from the program's settings),
+''' sending and receiving the program through Envia, RUN and STOP, the one-click sends and
+''' receives the task queue runs, identification, writing a monitored value, the debug monitor,
+''' the expansion buses, and the recent-files list.
+''' </summary>
+Partial Public Class frmEdit
+
+    ''' <summary>Adds a file to the recent list and saves the list.</summary>
+    Private Sub PushUltimo(ByVal FullPath As String)
+        RecentFiles.AddFile(FullPath)
+        RecentFiles.SaveRecent()
+    End Sub
+
+    ''' <summary>The channel to the PLC, as the settings give it (serial port, or IP and port).</summary>
+    Private Function AbrirCOM(ByVal Baudios As Integer) As ComMB
+        If COM Is Nothing Then COM = New ComMB(Me)
+        If GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Ethernet Then
+            COM.Medio = ComMB.e_Medios.Ethernet
+            COM.IP_Direccion = GL.COM.IP
+            COM.IP_Puerto = GL.COM.IpPort
+        Else
+            COM.Medio = ComMB.e_Medios.Serie
+            COM.Puerto = GL.COM.PuertoSerie
+            If Baudios > 0 Then COM.Baudios = Baudios
+        End If
+        Envia.COM = COM
+        Envia.Baudios = Baudios
+        Return COM
+    End Function
+
+    Private Function IdDelPLC() As Byte
+        If AC Is Nothing Then Return 1
+        Return CByte(Math.Max(1, Math.Min(255, AC.Prj.IdPLC)))
+    End Function
+
+    ''' <summary>Sends the active project's compiled program (cmpl.bin) to its PLC.</summary>
+    Private Sub Enviar(ByVal Baudios As Integer, Optional ByVal ID As Integer = -1)
+        If AC Is Nothing Then Exit Sub
+        Dim Bin As String = AC.Prj.RutaProyecto & "cmpl.bin"
+        If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Bin) Then
+            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+            Exit Sub
+        End If
+        AbrirCOM(Baudios)
+        Cursor = Cursors.WaitCursor
+        Envia.EnviarPrograma(CByte(If(ID < 0, IdDelPLC(), ID)), File.ReadAllBytes(Bin))
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>Reads the program back from the PLC (Envia_ProgRecibido saves and decompiles it).</summary>
+    Private Sub Recibir_Del_PLC(ByVal Baudios As Integer)
+        AbrirCOM(Baudios)
+        Cursor = Cursors.WaitCursor
+        Envia.RecibirPrograma(IdDelPLC())
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>Compiles the active project and, when it compiled, sends it (ID 0 broadcasts).</summary>
+    Private Sub Enviar_En_Un_Solo_Click(ByVal Baudios As Integer, ByVal ID As Integer)
+        If AC Is Nothing Then Exit Sub
+        CompilarToolStripMenuItem_Click(CompilarToolStripMenuItem, Nothing)
+        If AC.Cmpl.EstaCompilado Then Enviar(Baudios, If(ID = 0, IdDelPLC(), ID))
+    End Sub
+
+    Private Sub Recibir_En_Un_Solo_Click(ByVal Baudios As Integer)
+        Recibir_Del_PLC(Baudios)
+    End Sub
+
+    ''' <summary>Puts the PLC in RUN.</summary>
+    Public Sub PLC_RUN(ByVal Baudios As Integer, ByVal ID As Integer)
+        AbrirCOM(Baudios)
+        If Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), True) AndAlso AC IsNot Nothing Then AC.AddCmpMsg(Language.GetString("vb_modoRunEnviado"), False)
+    End Sub
+
+    ''' <summary>Stops the PLC (programming mode).</summary>
+    Private Sub PLC_Stop(ByVal ID As Integer)
+        AbrirCOM(If(AC Is Nothing, 0, AC.Cmpl.BaudiosProg))
+        Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False)
+    End Sub
+
+    Private Sub cmdModoRUN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdModoRUN.Click
+        PLC_RUN(If(AC Is Nothing, 0, AC.Cmpl.BaudiosProg), 0)
+    End Sub
+
+    Private Sub mnPasarAModoProgramar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnPasarAModoProgramar.Click, cmdModoProg.Click
+        PLC_Stop(0)
+    End Sub
+
+    ''' <summary>Ends a transfer that waits: the channel is freed and the cursor given back.</summary>
+    Public Sub mnAbortarEnvioYEspera_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAbortarEnvioYEspera.Click
+        If COM IsNot Nothing Then COM.Abort()
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub mnEnviarEnUnSoloClic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEnviarEnUnSoloClic.Click, mnEnvia1soloclic.Click
+        If AC Is Nothing Then Exit Sub
+        Enviar_En_Un_Solo_Click(AC.Cmpl.BaudiosProg, IdDelPLC())
+    End Sub
+
+    Private Sub mnEnviarEnUnSoloClicModoBroadcast_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEnviarEnUnSoloClicModoBroadcast.Click
+        If AC Is Nothing Then Exit Sub
+        CompilarToolStripMenuItem_Click(CompilarToolStripMenuItem, Nothing)
+        If AC.Cmpl.EstaCompilado Then Enviar(AC.Cmpl.BaudiosProg, 0)
+    End Sub
+
+    Private Sub CmdRecibirUnSoloClic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdRecibirUnSoloClic.Click
+        Recibir_Del_PLC(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg))
+    End Sub
+
+    ''' <summary>Asks the PLC who it is (device identification, object 1: the model).</summary>
+    Private Sub mnInterrogarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInterrogarToolStripMenuItem.Click
+        AbrirCOM(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg)).DeviceIdentification(IdDelPLC(), 1)
+    End Sub
+
+    ''' <summary>The monitor's speed on the serial channel.</summary>
+    Public Sub Mon_CfgMonModbus(ByVal Baudios As Integer)
+        If COM IsNot Nothing AndAlso COM.Medio = ComMB.e_Medios.Serie Then COM.Baudios = Baudios
+    End Sub
+
+    ''' <summary>
+    ''' Writes a value to the PLC for the variable of the selected row, the typed key first in
+    ''' the box that asks for it.
+    ''' </summary>
+    Private Sub Mon_EnviarMon(ByVal Grd As DataGridView, ByVal FirstKey As Object)
+        If AC Is Nothing OrElse Grd Is Nothing OrElse Grd.CurrentRow Is Nothing Then Exit Sub
+        Dim Ix As Object = Grd.CurrentRow.Cells(3).Value
+        If Ix Is Nothing OrElse Not IsNumeric(Ix) Then Exit Sub
+        Dim E As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.ValorEQU(CInt(Ix))
+        Dim V As String = Interaction.InputBox(AC.Cmpl.EQU.NombreEQU(CInt(Ix)), Text, CStr(FirstKey))
+        If Not IsNumeric(V) Then Exit Sub
+        AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
+        If E.IsBool Then
+            COM.Wr4xBit(IdDelPLC(), CUShort(E.DirecAbs), E.nBit, CDbl(V) <> 0)
+        Else
+            COM.Wr4x(IdDelPLC(), CUShort(E.DirecAbs), CShort(CDbl(V)))
+        End If
+    End Sub
+
+    ''' <summary>Turns the variables' monitor on or off.</summary>
+    Private Sub cmdMonitor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdMonitor.Click, mnMonitorVariables.Click
+        cmdMonitor.Checked = Not cmdMonitor.Checked
+        mnMonitorVariables.Checked = cmdMonitor.Checked
+        If cmdMonitor.Checked AndAlso AC IsNot Nothing Then AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
+    End Sub
+
+    ''' <summary>Follows the compiled program line by line (FormDbg1, fed from cmpl.dbg).</summary>
+    Private Sub mnMonitorDepuración_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnMonitorDepuración.Click
+        If AC Is Nothing Then Exit Sub
+        Dim Dbg As String = AC.Prj.RutaProyecto & "cmpl.dbg"
+        If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Dbg) Then
+            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+            Exit Sub
+        End If
+        frmDbg = New FormDbg1 With {.ActiveChild = AC}
+        frmDbg._Dep = File.ReadAllLines(Dbg)
+        AC._DbgMon = True
+        frmDbg.Show(Me)
+    End Sub
+
+    ''' <summary>The parallel and serial expansion buses of the active project (FormExpP).</summary>
+    Private Sub cmdExpP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdExpP.Click
+        If AC Is Nothing Then Exit Sub
+        Using F As New FormExpP
+            F.SetCmpl(AC.Cmpl)
+            F.ExpAsDesc = AC.ExpS.IO_Exps
+            If F.ShowDialog() <> DialogResult.OK Then Exit Sub
+            Dim P As Short() = F.GetExpAsInt16()
+            For i As Integer = 0 To P.Length - 1
+                AC.ExpP(i) = CType(P(i), ClassPLC.clsCP22x.e_Modelo_P)
+            Next
+            AC.ExpS.IO_Exps = F.GetExpAsDesc()
+            AC.MekeChanged(0)
+        End Using
+    End Sub
+End Class
