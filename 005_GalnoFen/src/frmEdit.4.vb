@@ -308,7 +308,9 @@ Partial Public Class frmEdit
     End Function
 
     Public Sub New()
-        System.Threading.Thread.CurrentThread.SetApartmentState(System.Threading.ApartmentState.STA)
+        ' The program's thread runs as a single-threaded apartment (Main is STAThread); a running
+        ' thread's state can't be set again (Mono refuses even the same state).
+        If System.Threading.Thread.CurrentThread.GetApartmentState <> System.Threading.ApartmentState.STA Then System.Threading.Thread.CurrentThread.SetApartmentState(System.Threading.ApartmentState.STA)
 
         ' Llamada necesaria para el Diseñador.
         InitializeComponent()
