@@ -30,16 +30,16 @@ Partial Public Class frmEdit
         LockF = True
         GL.RutaApp = My.Application.Info.DirectoryPath
         ' Later code builds paths by joining strings directly (GL.RutaApp & GL.DescriptorFile), so
-        ' this folder must end in a backslash.
-        If Not GL.RutaApp.EndsWith("\") Then GL.RutaApp += "\"
+        ' this folder must end in a separator.
+        If Not GL.RutaApp.EndsWith(Path.DirectorySeparatorChar) Then GL.RutaApp += Path.DirectorySeparatorChar
         GL.RutaAppData = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         ' Cuts the last folder off the per-user application data path and keeps the trailing
-        ' backslash, so "A\B\C" becomes "A\B\". If the path has no backslash, LastIndexOf gives -1
+        ' separator, so "A\B\C" becomes "A\B\". If the path has no separator, LastIndexOf gives -1
         ' and the result is an empty string.
-        i = GL.RutaAppData.LastIndexOf("\")
+        i = GL.RutaAppData.LastIndexOf(Path.DirectorySeparatorChar)
         GL.RutaAppData = GL.RutaAppData.Substring(0, i + 1)
         GL.RutaTmp = My.Computer.FileSystem.SpecialDirectories.Temp
-        If Not GL.RutaTmp.EndsWith("\") Then GL.RutaTmp += "\"
+        If Not GL.RutaTmp.EndsWith(Path.DirectorySeparatorChar) Then GL.RutaTmp += Path.DirectorySeparatorChar
         GL.DirOfLastAccessFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         GetIni()
 
