@@ -176,4 +176,50 @@ Partial Public Class frmEdit
             AC.MekeChanged(0)
         End Using
     End Sub
+    ''' <summary>The File menu's recent list: the newest file in mnLastFile1 (the list keeps it last), its path in Tag, unused slots hidden.</summary>
+    Private Shared Sub RecentFiles_HasChanged() Handles RecentFiles.HasChanged
+        Dim LastFile As List(Of ToolStripMenuItem) = GL.FrmMain.LastFile
+        For i As Integer = 0 To LastFile.Count - 1
+            Dim Pos As Integer = RecentFiles.ItemsCount - 1 - i
+            LastFile(i).Visible = Pos >= 0
+            If Pos >= 0 Then
+                LastFile(i).Text = Path.GetFileName(RecentFiles(Pos).Archivo)
+                LastFile(i).Tag = RecentFiles(Pos).Archivo
+                LastFile(i).ToolTipText = RecentFiles(Pos).Archivo
+            End If
+        Next
+    End Sub
+
+    Private Sub mnEspañol_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEspañol.Click
+        SetIdioma("es-AR")
+    End Sub
+
+    Private Sub mnEnglish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEnglish.Click
+        SetIdioma("en-US")
+    End Sub
+
+    Private Sub mnPortuguês_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnPortuguês.Click
+        SetIdioma("pt-PT")
+    End Sub
+
+    ''' <summary>Keeps the language in the settings, shows its flag, and gives the window's messages in it.</summary>
+    Private Sub SetIdioma(ByVal Idioma As String)
+        My.Settings.idioma = Idioma
+        My.Settings.Save()
+        HotSetLang()
+        Language.SetCulture(Idioma)
+    End Sub
+
+    Private Sub mnIniciarMaximizadoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIniciarMaximizadoToolStripMenuItem.Click
+        GL.IniciarMaximizado = mnIniciarMaximizadoToolStripMenuItem.Checked
+    End Sub
+
+    ''' <summary>Turns the active editor's code and variable panels from one over the other to side by side, and back.</summary>
+    Private Sub mnRotarPosiciónPaneles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnRotarPosiciónPaneles.Click
+        If AC Is Nothing Then Exit Sub
+        With AC.SplitContainer1
+            If .Orientation = Orientation.Horizontal Then .Orientation = Orientation.Vertical Else .Orientation = Orientation.Horizontal
+        End With
+    End Sub
+
 End Class

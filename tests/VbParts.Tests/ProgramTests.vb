@@ -1,0 +1,79 @@
+Imports System.IO
+Imports GalnoFen
+
+''' <summary>The program (005): its main window as the program starts it.</summary>
+<Collection("Forms")>
+Public Class ProgramTests
+
+    ' The folder frmEdit_Load takes for its INI and recent list: the user's application data less its last folder.
+    Private Shared ReadOnly AppData As String = Path.GetDirectoryName(Microsoft.VisualBasic.FileIO.SpecialDirectories.CurrentUserApplicationData) & Path.DirectorySeparatorChar
+
+    ' The program's thread is STA (its Main's); the window's constructor asks for it.
+    Private Shared Sub OnSta(Body As Action)
+        Dim Err As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Dim T As New Threading.Thread(Sub()
+                                          Try
+                                              Body()
+                                          Catch ex As Exception
+                                              Err = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                          End Try
+                                      End Sub)
+        T.SetApartmentState(Threading.ApartmentState.STA)
+        T.Start()
+        T.Join()
+        If Err IsNot Nothing Then Err.Throw()
+    End Sub
+
+    Private Shared Function Start() As frmEdit
+        Dim F As New frmEdit
+        F.Show()
+        Application.DoEvents()
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub TheMainWindowStartsWithItsIniAndRecentListAndSavesThemOnClose()
+        OnSta(AddressOf StartsWithItsIni)
+    End Sub
+
+    Private Sub StartsWithItsIni()
+        Dim Ini As String = AppData & "WinEdit.ini"
+        Dim Recent As String = Path.GetTempFileName()
+        File.WriteAllText(Ini, "[Cfg]" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "CanalProg=1" & vbCrLf & "IniciarMaximizado=1" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        File.WriteAllText(AppData & "Recientes.ini", Recent & vbTab & "01/01/2026" & vbTab & "10:00" & vbCrLf)
+
+        Dim F As frmEdit = Start()
+        Assert.Same(F, GL.FrmMain)
+        Assert.Equal("127.0.0.1", GL.COM.IP)
+        Assert.Equal("Ethernet", F.ddCom.Text)
+        Assert.True(F.mnIniciarMaximizadoToolStripMenuItem.Checked)
+        Assert.Equal(Recent, F.mnLastFile1.Tag)
+        Assert.False(F.mnLastFile2.Visible)
+
+        F.mnIniciarMaximizadoToolStripMenuItem.PerformClick()
+        F.Close()
+        Dim Saved As String = File.ReadAllText(Ini)
+        Assert.Contains("IniciarMaximizado=0", Saved)
+        Assert.Contains("IP=127.0.0.1", Saved)
+        Assert.StartsWith(Recent & vbTab, File.ReadAllText(AppData & "Recientes.ini"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLanguageMenuChangesTheSettingAndTheMessages()
+        OnSta(AddressOf LanguageMenu)
+    End Sub
+
+    Private Sub LanguageMenu()
+        Dim F As frmEdit = Start()
+        Dim Lang = Function() CType(GetType(frmEdit).GetField("Language", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F), frmeditLang)
+        F.mnEspañol.PerformClick()
+        Assert.Equal("es-AR", GalnoFen.My.MySettings.Default.idioma)
+        Assert.Equal("Si", Lang().GetString("vb_Si"))
+        F.mnPortuguês.PerformClick()
+        Assert.Equal("Sim", Lang().GetString("vb_Si"))
+        F.mnEnglish.PerformClick()
+        Assert.Equal("en-US", GalnoFen.My.MySettings.Default.idioma)
+        Assert.Equal("Yes", Lang().GetString("vb_Si"))
+        F.Close()
+    End Sub
+End Class
