@@ -686,6 +686,12 @@ Partial Public Class frmEditor
         Me.ClientSize = New System.Drawing.Size(900, 600)
         Me.KeyPreview = True
         Me.MenuStrip1.Visible = False
+        ' The icons the code shows by key (blank placeholders): page saved/changed, message kinds, the panel pin.
+        For Each K As String In {"Save.bmp", "SaveInt.png", "searchDocuments.bmp", "Critical.bmp", "Warning.bmp", "information.png", "No.bmp", "OK.bmp", "comment.png", "eye.png", "FillRightHS.png", "PushpinHS.png"}
+            Me.imlTabs.Images.Add(K, New System.Drawing.Bitmap(16, 16))
+        Next
+        Me.tabCode.ImageList = Me.imlTabs
+        Me.chkLckPnl.ImageList = Me.imlTabs
         Me.scEditor.Dock = DockStyle.Fill
         Me.scEditor.SplitterDistance = 680
         Me.scEditor.Panel1.Controls.Add(Me.SplitContainer1)
