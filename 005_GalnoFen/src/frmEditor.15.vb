@@ -354,6 +354,34 @@ Partial Public Class frmEditor
         ExpM.SetDescriptor(Cmpl.Desc) : ExpP.SetDescriptor(Cmpl.Desc) : ExpS.SetDescriptor(Cmpl.Desc)
     End Sub
 
+    ''' <summary>A model chosen in the configuration tab lists its ROMs (the descriptors <model>_ROM_<rom>.dsc beside the program) and takes the last.</summary>
+    Private Sub cbCPU_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbCPU.SelectedIndexChanged
+        Dim CPU As String = cbCPU.Text
+        If CPU = "" Then Exit Sub
+        cbROMPLC.Items.Clear()
+        For Each F As String In Directory.GetFiles(GL.RutaApp, CPU & "_ROM_*.dsc")
+            cbROMPLC.Items.Add(Path.GetFileNameWithoutExtension(F).Substring(CPU.Length + 5))
+        Next
+        If cbROMPLC.Items.Count > 0 Then cbROMPLC.SelectedIndex = cbROMPLC.Items.Count - 1
+    End Sub
+
+    ''' <summary>A ROM chosen in the configuration tab loads its descriptor and becomes the project's PLC.</summary>
+    Private Sub cbROMPLC_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbROMPLC.SelectedIndexChanged
+        Dim Dsc As String = GL.RutaApp & cbCPU.Text & "_ROM_" & cbROMPLC.Text & ".dsc"
+        If Not File.Exists(Dsc) OrElse Not Cmpl.LoadDescriptor(Dsc) Then Exit Sub
+        Prj.CPU = cbCPU.Text
+        Prj.ROM = cbROMPLC.Text
+        SetPLC(Prj.CPU, Prj.ROM)
+    End Sub
+
+    ''' <summary>The PLC's ID: one-based in the project, zero-based in the compiler and the list.</summary>
+    Private Sub cbIdPLC_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbIdPLC.SelectedIndexChanged
+        If cbIdPLC.SelectedIndex < 0 Then Exit Sub
+        Prj.IdPLC = cbIdPLC.SelectedIndex + 1
+        Cmpl.IdPLC = CByte(cbIdPLC.SelectedIndex)
+        MekeChanged(0)
+    End Sub
+
     ''' <summary>The end of a load: tables filled, every page unmodified, the first page shown.</summary>
     Private Sub FinLoad()
         Equs2Grid(CType(-1, e_VarArea))

@@ -18,6 +18,13 @@ Partial Public Class frmEditor
         Ldr1 = New List(Of ClassLadder.LadderControl) From {Nothing}
         Doc1 = New List(Of RichTextBox) From {Nothing}
         ExpM = New ClsExp() : ExpP = New ClsExp_P() : ExpS = New ClsExp_S()
+        ' The PLC models (as FormNewProject lists them) and the IDs 1 to 255 of the configuration tab.
+        For Each M As String In [Enum].GetNames(GetType(ClassInstDesc.Descriptor.Modelo_Modelos_PLC))
+            If M <> "NoEs" And M <> "GSM101" Then cbCPU.Items.Add(M)
+        Next
+        For i As Integer = 1 To 255
+            cbIdPLC.Items.Add(i.ToString)
+        Next
         TabPage13.Tag = New s_TabCodeTag With {.Codif = e_TipoCodigo.IL, .Func = e_TipoSub.Normal, .Int = ProjDesc.e_int_prg.Ninguna, .Nombre = "Main"}
         AddHandler Load, AddressOf frmEditor_Load
         AddHandler Activated, AddressOf frmEditor_Activated
@@ -692,14 +699,22 @@ Partial Public Class frmEditor
         Next
         Me.tabCode.ImageList = Me.imlTabs
         Me.chkLckPnl.ImageList = Me.imlTabs
+        ' The side panel floats over the editor's first 28 px: collapsed to that strip, it widens to 220 over
+        ' the code when the mouse enters its tabs (RightPanel_Expand), or stays open when pinned (chkLckPnl).
         Me.scEditor.Dock = DockStyle.Fill
-        Me.scEditor.SplitterDistance = 680
-        Me.scEditor.Panel1.Controls.Add(Me.SplitContainer1)
-        Me.scEditor.Panel2.Controls.Add(Me.pnlRightPanel)
-        Me.pnlRightPanel.Dock = DockStyle.Fill
-        Me.pnlRightPanel.Controls.Add(Me.tabPanel)
+        Me.scEditor.SplitterDistance = 28
+        Me.scEditor.IsSplitterFixed = True
+        Me.scEditor.Panel2.Controls.Add(Me.SplitContainer1)
+        Me.pnlRightPanel.SetBounds(0, 0, 28, 600)
+        Me.pnlRightPanel.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom
+        Me.pnlRightPanel.Controls.Add(Me.splRightPanel)
         Me.pnlRightPanel.Controls.Add(Me.chkLckPnl)
         Me.chkLckPnl.Dock = DockStyle.Top
+        Me.chkLckPnl.Appearance = Appearance.Button
+        Me.splRightPanel.Dock = DockStyle.Fill
+        Me.splRightPanel.Orientation = Orientation.Horizontal
+        Me.splRightPanel.Panel2Collapsed = True
+        Me.splRightPanel.Panel1.Controls.Add(Me.tabPanel)
         Me.tabPanel.Dock = DockStyle.Fill
         Me.tabPanel.TabPages.AddRange({Me.tpInstrucciones, Me.tpSnipet})
         Me.tpInstrucciones.Text = "Instrucciones" : Me.tpSnipet.Text = "Snippets"
@@ -760,6 +775,7 @@ Partial Public Class frmEditor
         Me.nmPassPrg.Maximum = 65535
         Me.wbHlp.Dock = DockStyle.Fill
         Me.wbHlp.Visible = False
+        Me.Controls.Add(Me.pnlRightPanel)
         Me.Controls.Add(Me.scEditor)
         Me.Controls.Add(Me.wbHlp)
         Me.Controls.Add(Me.MenuStrip1)

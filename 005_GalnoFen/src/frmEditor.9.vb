@@ -464,6 +464,8 @@ Partial Public Class frmEditor
             ' from the tab control and from Rtf1, Ldr1 and Doc1 together. These lists are indexed
             ' in parallel with tabCode.TabPages, and the code below depends on that.
             If tabCode.TabPages.Count > 1 Then
+                ' The page that stays is shown first (Mono leaves it hidden when the shown one is removed).
+                tabCode.SelectTab(1)
                 tabCode.TabPages.RemoveAt(0)
                 tabCode.SelectTab(0)
 

@@ -76,4 +76,36 @@ Public Class ProgramTests
         Assert.Equal("Yes", Lang().GetString("vb_Si"))
         F.Close()
     End Sub
+    <Fact>
+    Public Sub ANewProjectIsSavedAndOpensAgainFromTheRecentList()
+        OnSta(AddressOf NewSaveOpen)
+    End Sub
+
+    Private Sub NewSaveOpen()
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(Dir)
+        Dim F As frmEdit = Start()
+        Answer(Of FormNewProject)(Sub(D)
+                                      D.txtNombre.Text = "P1"
+                                      D.txtRuta.Text = Dir
+                                      D.RadioButton2.Checked = True
+                                      D.cmdOK.PerformClick()
+                                  End Sub)
+        F.mnNewWin.PerformClick()
+        F.AC.Rtf1(0).Text = "LD X" & vbCrLf & "OUT Y"
+        F.AC.MekeChanged(0)
+        F.mnSave.PerformClick()
+        Dim Saved As String = Path.Combine(Dir, "P1.cp1")
+        Assert.Contains("[Principal]" & vbCrLf & "LD X" & vbCrLf & "OUT Y", File.ReadAllText(Saved))
+        F.AC.Close()
+        Assert.Empty(F.MdiChildren)
+
+        F.mnLastFile1.PerformClick()
+        Assert.Equal("P1.cp1", F.AC.Text)
+        Assert.Equal("CP121", F.AC.Prj.CPU)
+        Assert.Equal("LD X" & vbCrLf & "OUT Y" & vbCrLf, F.AC.Rtf1(0).Text)
+        Assert.Same(F.AC.Rtf1(0), F.AC.tabCode.SelectedTab.Controls(0))
+        Assert.True(F.AC.tabCode.SelectedTab.Visible)
+        F.Close()
+    End Sub
 End Class
