@@ -81,18 +81,24 @@ Public Class ProgramTests
         OnSta(AddressOf NewSaveOpen)
     End Sub
 
-    Private Sub NewSaveOpen()
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+    ' File > New as the user fills it: an instruction-list project P1 in a new folder, with its program text.
+    Private Shared Function NewProject(F As frmEdit, Code As String) As String
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
         IO.Directory.CreateDirectory(Dir)
-        Dim F As frmEdit = Start()
         Answer(Of FormNewProject)(Sub(D)
                                       D.txtNombre.Text = "P1"
-                                      D.txtRuta.Text = Dir
+                                      D.txtRuta.Text = Dir.TrimEnd(Path.DirectorySeparatorChar)
                                       D.RadioButton2.Checked = True
                                       D.cmdOK.PerformClick()
                                   End Sub)
         F.mnNewWin.PerformClick()
-        F.AC.Rtf1(0).Text = "LD X" & vbCrLf & "OUT Y"
+        F.AC.Rtf1(0).Text = Code
+        Return Dir
+    End Function
+
+    Private Sub NewSaveOpen()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "LD X" & vbCrLf & "OUT Y")
         F.AC.MekeChanged(0)
         F.mnSave.PerformClick()
         Dim Saved As String = Path.Combine(Dir, "P1.cp1")
@@ -106,6 +112,25 @@ Public Class ProgramTests
         Assert.Equal("LD X" & vbCrLf & "OUT Y" & vbCrLf, F.AC.Rtf1(0).Text)
         Assert.Same(F.AC.Rtf1(0), F.AC.tabCode.SelectedTab.Controls(0))
         Assert.True(F.AC.tabCode.SelectedTab.Visible)
+        F.Close()
+    End Sub
+    <Fact>
+    Public Sub CompileMakesTheBinaryAndListsItsMessages()
+        OnSta(AddressOf Compile)
+    End Sub
+
+    Private Sub Compile()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
+        Assert.True(File.Exists(Dir & "cmpl.bin"))
+        Assert.NotEmpty(F.AC.lstCmpl.Items)
+        F.AC.Rtf1(0).Text = "LD Digital_Input_0.0" & vbCrLf & "FOO 1"
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.False(F.AC._Compilado)
+        Assert.Contains(F.AC.lstCmpl.Items.Cast(Of Object), Function(M) M.ToString.Contains("FOO"))
+        F.AC._Modificado = False
         F.Close()
     End Sub
 End Class
