@@ -467,7 +467,7 @@ Partial Public Class frmEdit
 
     End Sub
 
-    Public Shared Sub Envia_ProgRecibido(ByVal Recibido() As Byte)
+    Public Shared Sub Envia_ProgRecibido(ByVal Recibido() As Byte) Handles Envia.ProgRecibido
         Dim Msg As String
         Dim WC As frmEditor = Nothing
         Dim SaveThread As Thread
@@ -522,7 +522,7 @@ Partial Public Class frmEdit
         GL.FrmMain.Invoke(Invoker)
     End Sub
 
-    Public Shared Sub Envia_FuenteBajada(ByVal Recibido() As Byte, ByVal FileName As String, ByVal FilePath As String)
+    Public Shared Sub Envia_FuenteBajada(ByVal Recibido() As Byte, ByVal FileName As String, ByVal FilePath As String) Handles Envia.FuenteBajada
         Dim Msg As String
 
 
@@ -568,7 +568,7 @@ Partial Public Class frmEdit
 
     End Sub
 
-    Private Shared Sub Envia_TransaccionConcluida1(ByVal Msg As String, ByVal Sts As e_situaciones)
+    Private Shared Sub Envia_TransaccionConcluida1(ByVal Msg As String, ByVal Sts As e_situaciones) Handles Envia.TransaccionConcluida
         Cursor.Current = Cursors.Default
         ' With no active editor nothing runs, not even the abort handler for error states.
         If IsNothing(GL.FrmMain.AC) Then Exit Sub
@@ -588,7 +588,7 @@ Partial Public Class frmEdit
         End If
     End Sub
 
-    Private Shared Sub Envia_MensajeNuevo(ByVal Msg As String)
+    Private Shared Sub Envia_MensajeNuevo(ByVal Msg As String) Handles Envia.MensajeNuevo
         If IsNothing(GL.FrmMain.AC) Then Exit Sub
         GL.FrmMain.AC.AddCmpMsg(Msg, False)
     End Sub

@@ -160,7 +160,7 @@ Partial Public Class frmEdit
     Friend _ShowDevTool As Boolean
     Friend _EraseFlash As Integer
     Private resources As System.ComponentModel.ComponentResourceManager
-    Private Language As frmeditLang
+    Friend Language As frmeditLang
     ''' <summary>
     ''' The same Queue rules apply here as for MonWrQueue: there is no built-in locking, and Dequeue
     ''' on an empty queue throws.

@@ -271,8 +271,9 @@ Partial Public Class frmEditor
                 AddHndlr(Rtf)
                 Page.Controls.Add(Rtf)
         End Select
-        tabCode.TabPages.Add(Page)
+        ' The lists first: the first page added to an empty tab control is selected at once.
         Rtf1.Add(Rtf) : Ldr1.Add(Ldr) : Doc1.Add(Doc)
+        tabCode.TabPages.Add(Page)
         If Rtf IsNot Nothing AndAlso GL.DescriptorFile <> "" Then Rtf.SetHighlighting(GetSyntaxName(GL.DescriptorFile))
         Prj.SUBs.Add(Name)
         Prj.SubInt.Add(Int)

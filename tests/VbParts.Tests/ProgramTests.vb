@@ -133,4 +133,24 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheProgramIsSentToThePlcAndReceivedBack()
+        OnSta(AddressOf SendReceive)
+    End Sub
+
+    Private Sub SendReceive()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
+        F.CompilarToolStripMenuItem.PerformClick()
+        F.EnviarAlPLCToolStripMenuItem.PerformClick()
+        Dim Msgs = Function() String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
+        Assert.True(WaitFor(Function() Msgs().Contains(F.Language.GetString("vb_Enviado"))), Msgs())
+        F.mnRecibirDelPLC.PerformClick()
+        Assert.True(WaitFor(Function() File.Exists(Dir & "P1.bin")), Msgs())
+        Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Dir & "P1.bin"))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
