@@ -153,4 +153,45 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheEditMenuSelectsCutsPastesUndoesAndRedoesInThePage()
+        OnSta(AddressOf EditMenu)
+    End Sub
+
+    Private Sub EditMenu()
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD X")
+        Dim Page = F.AC.Rtf1(0)
+        F.SelectAllToolStripMenuItem.PerformClick()
+        F.CutToolStripMenuItem.PerformClick()
+        Assert.Equal("", Page.Text)
+        F.PasteToolStripMenuItem.PerformClick()
+        F.PasteToolStripMenuItem.PerformClick()
+        Assert.Equal("LD XLD X", Page.Text)
+        F.UndoToolStripMenuItem.PerformClick()
+        Assert.Equal("LD X", Page.Text)
+        F.RedoToolStripMenuItem.PerformClick()
+        Assert.Equal("LD XLD X", Page.Text)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+    <Fact>
+    Public Sub ASubroutinePageIsAddedByNameAndSavedInItsSection()
+        OnSta(AddressOf SubroutinePage)
+    End Sub
+
+    Private Sub SubroutinePage()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "CAL Motor" & vbCrLf & "END")
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "Motor"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.AC.mnAñadirPestaña.PerformClick()
+        Assert.Equal({"Main", "Motor"}, F.AC.tabCode.TabPages.Cast(Of TabPage).Select(Function(T) T.Text))
+        F.AC.Rtf1(1).Text = "RET"
+        F.mnSave.PerformClick()
+        Assert.Contains("[SUBS]" & vbCrLf & "[Motor]" & vbCrLf & "RET", File.ReadAllText(Dir & "P1.cp1"))
+        F.Close()
+    End Sub
 End Class
