@@ -18,12 +18,9 @@ Partial Public Class frmEditor
         Ldr1 = New List(Of ClassLadder.LadderControl) From {Nothing}
         Doc1 = New List(Of RichTextBox) From {Nothing}
         ExpM = New ClsExp() : ExpP = New ClsExp_P() : ExpS = New ClsExp_S()
-        ' The PLC models (as FormNewProject lists them) and the IDs 1 to 255 of the configuration tab.
+        ' The PLC models of the configuration tab, as FormNewProject lists them.
         For Each M As String In [Enum].GetNames(GetType(ClassInstDesc.Descriptor.Modelo_Modelos_PLC))
             If M <> "NoEs" And M <> "GSM101" Then cbCPU.Items.Add(M)
-        Next
-        For i As Integer = 1 To 255
-            cbIdPLC.Items.Add(i.ToString)
         Next
         TabPage13.Tag = New s_TabCodeTag With {.Codif = e_TipoCodigo.IL, .Func = e_TipoSub.Normal, .Int = ProjDesc.e_int_prg.Ninguna, .Nombre = "Main"}
         AddHandler Load, AddressOf frmEditor_Load
@@ -31,6 +28,12 @@ Partial Public Class frmEditor
         AddHandler FormClosing, AddressOf frmEditor_FormClosing
         AddHandler KeyUp, AddressOf frmEditor_KeyUp
         AddHandler Resize, AddressOf frmEditor_Resize
+        ' A ladder window (a new project made with the ladder wizard) has a ladder main page instead of the text one.
+        If MDI_Is = frmEdit.e_MDI.IsLdr Then
+            AddTab("Main", e_TipoCodigo.LD, False, ProjDesc.e_int_prg.Ninguna)
+            tabCode.SelectTab(1)
+            tabCode.TabPages.RemoveAt(0) : Rtf1.RemoveAt(0) : Ldr1.RemoveAt(0) : Doc1.RemoveAt(0)
+        End If
     End Sub
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

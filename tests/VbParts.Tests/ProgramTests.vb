@@ -82,17 +82,18 @@ Public Class ProgramTests
     End Sub
 
     ' File > New as the user fills it: an instruction-list project P1 in a new folder, with its program text.
-    Private Shared Function NewProject(F As frmEdit, Code As String) As String
+    Private Shared Function NewProject(F As frmEdit, Code As String, Optional Ladder As Boolean = False) As String
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
         IO.Directory.CreateDirectory(Dir)
         Answer(Of FormNewProject)(Sub(D)
                                       D.txtNombre.Text = "P1"
                                       D.txtRuta.Text = Dir.TrimEnd(Path.DirectorySeparatorChar)
-                                      D.RadioButton2.Checked = True
+                                      D.opLadderWizard.Checked = Ladder
+                                      D.RadioButton2.Checked = Not Ladder
                                       D.cmdOK.PerformClick()
                                   End Sub)
         F.mnNewWin.PerformClick()
-        F.AC.Rtf1(0).Text = Code
+        If Not Ladder Then F.AC.Rtf1(0).Text = Code
         Return Dir
     End Function
 
@@ -192,6 +193,29 @@ Public Class ProgramTests
         F.AC.Rtf1(1).Text = "RET"
         F.mnSave.PerformClick()
         Assert.Contains("[SUBS]" & vbCrLf & "[Motor]" & vbCrLf & "RET", File.ReadAllText(Dir & "P1.cp1"))
+        F.Close()
+    End Sub
+    <Fact>
+    Public Sub ALadderProjectIsSavedReopenedAndCompiled()
+        OnSta(AddressOf LadderProject)
+    End Sub
+
+    Private Sub LadderProject()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, Nothing, True)
+        Dim L As ClassLadder.LadderControl = F.AC.Ldr1(0)
+        Assert.Same(L, F.AC.tabCode.TabPages(0).Controls(0))
+        F.mnSave.PerformClick()
+        Assert.Contains("<type:ldr2>", File.ReadAllText(Dir & "P1.cp1"))
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        Assert.NotNull(F.AC.Ldr1(0))
+        ' The new network's contact and coil (v0, v1) reach the compiler as instruction list, which refuses their word operands.
+        F.CompilarToolStripMenuItem.PerformClick()
+        Dim Msgs As String = String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
+        Assert.Contains("LD - v0", Msgs)
+        Assert.Contains("ST - v1", Msgs)
+        F.AC._Modificado = False
         F.Close()
     End Sub
 End Class
