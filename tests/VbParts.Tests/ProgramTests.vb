@@ -218,4 +218,37 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub AMissingRecentFileAndANamelessProjectAreRefusedWithAMessage()
+        OnSta(AddressOf Refusals)
+    End Sub
+
+    Private Sub Refusals()
+        Dim Gone As String = Path.GetTempFileName()
+        File.WriteAllText(AppData & "Recientes.ini", Gone & vbTab & "01/01/2026" & vbTab & "10:00" & vbCrLf)
+        Dim F As frmEdit = Start()
+        File.Delete(Gone)
+        Dim Shown As New List(Of String)
+        Dim Said = Sub(M As Form)
+                       Shown.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
+                       M.Close()
+                   End Sub
+        Answer(Of Form)(Said, "MessageBoxForm")
+        F.mnLastFile1.PerformClick()
+        Assert.Contains(Path.GetFileName(Gone), Shown.Single)
+        Assert.False(F.mnLastFile1.Visible)
+        Assert.Empty(F.MdiChildren)
+
+        Answer(Of FormNewProject)(Sub(D)
+                                      D.txtNombre.Text = " "
+                                      Answer(Of Form)(Said, "MessageBoxForm")
+                                      D.cmdOK.PerformClick()
+                                      Assert.True(D.Visible)
+                                      D.cmdCancel.PerformClick()
+                                  End Sub)
+        F.mnNewWin.PerformClick()
+        Assert.Equal(2, Shown.Count)
+        Assert.Empty(F.MdiChildren)
+        F.Close()
+    End Sub
 End Class
