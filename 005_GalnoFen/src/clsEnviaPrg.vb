@@ -56,7 +56,7 @@ Public Class clsEnviaPrg
         Return Esperar(Function() Escrito And Not COM.EstaEnUso)
     End Function
 
-    Private Function Leer(ByVal ID As Byte, ByVal Dir As UShort, ByVal Cant As Integer) As Short()
+    Friend Function Leer(ByVal ID As Byte, ByVal Dir As UShort, ByVal Cant As Integer) As Short()
         Leido = Nothing : Fallo = False
         COM.Leer(ID, Dir, CUShort(Cant), ClassComMB.ComMB.AreasModBus.x4)
         If Not Esperar(Function() Leido IsNot Nothing And Not COM.EstaEnUso) Then Return Nothing

@@ -144,7 +144,57 @@ Partial Public Class frmEdit
     Private Sub cmdMonitor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdMonitor.Click, mnMonitorVariables.Click
         cmdMonitor.Checked = Not cmdMonitor.Checked
         mnMonitorVariables.Checked = cmdMonitor.Checked
-        If cmdMonitor.Checked AndAlso AC IsNot Nothing Then AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
+        If cmdMonitor.Checked AndAlso AC IsNot Nothing Then
+            AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
+            If tmrMon Is Nothing Then tmrMon = New Timers.Timer(500) With {.SynchronizingObject = Me}
+            tmrMon.Start()
+        ElseIf tmrMon IsNot Nothing Then
+            tmrMon.Stop()
+        End If
+    End Sub
+
+    Private MonLeyendo As Boolean
+
+    ''' <summary>
+    ''' One poll of the monitor: the shown table's variables are grouped into blocks of registers
+    ''' (clsMonitor.Grouping; a variable's register is its address plus its area's offset in the
+    ''' descriptor), each block is read from the PLC and each value goes to its row's monitor column.
+    ''' </summary>
+    Private Sub tmrMon_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles tmrMon.Elapsed
+        If MonLeyendo OrElse AC Is Nothing OrElse COM Is Nothing OrElse COM.EstaEnUso Then Exit Sub
+        Dim G As DataGridView = AC.GetActive_VarGrd()
+        If G Is Nothing Then Exit Sub
+        MonLeyendo = True
+        Dim Mon As New clsMonitor
+        For Each R As DataGridViewRow In G.Rows
+            If R.IsNewRow Then Continue For
+            Dim Eq As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.BuscaEQU(CStr(R.Cells(0).Value))
+            If Eq.Nombre Is Nothing Then Continue For
+            Dim Tipo As clsMonitor.E_Tipo_a_leer = If(Eq.IsBool, clsMonitor.E_Tipo_a_leer.Bit, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Largo, clsMonitor.E_Tipo_a_leer.DWord, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Real, clsMonitor.E_Tipo_a_leer.Flt, clsMonitor.E_Tipo_a_leer.Word)))
+            Mon.AddItem(New clsMonitor.S_ItemLeer With {.Address = CUShort(Eq.Direc + AC.Cmpl.Desc.OffsetOfArea(Eq.Area)), .Tipo = Tipo, .nBit = Eq.nBit, .Cell_Y = R.Index})
+        Next
+        Mon.Grouping()
+        Try
+            For Each Grp As clsMonitor.s_Group In Mon.Groups
+            Dim D As Short() = Envia.Leer(IdDelPLC(), Grp.Address, Grp.Quantity)
+            If D Is Nothing Then Exit For
+            For Each It As clsMonitor.S_ItemLeer In Grp.Items
+                Dim k As Integer = It.Address - Grp.Address
+                Dim W As Integer = D(k) And &HFFFF
+                Dim L As Integer = If(k + 1 < D.Length, W Or (CInt(D(k + 1)) << 16), W)
+                Dim Txt As String
+                Select Case It.Tipo
+                    Case clsMonitor.E_Tipo_a_leer.Bit : Txt = ((W >> It.nBit) And 1).ToString
+                    Case clsMonitor.E_Tipo_a_leer.DWord : Txt = L.ToString
+                    Case clsMonitor.E_Tipo_a_leer.Flt : Txt = BitConverter.ToSingle(BitConverter.GetBytes(L), 0).ToString
+                    Case Else : Txt = CShort(D(k)).ToString
+                End Select
+                G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
+            Next
+            Next
+        Finally
+            MonLeyendo = False
+        End Try
     End Sub
 
     ''' <summary>Follows the compiled program line by line (FormDbg1, fed from cmpl.dbg).</summary>

@@ -251,4 +251,29 @@ Public Class ProgramTests
         Assert.Empty(F.MdiChildren)
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheMonitorShowsThePlcsValuesInTheShownTable()
+        OnSta(AddressOf Monitor)
+    End Sub
+
+    Private Sub Monitor()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        ' The PLC's inputs 0.0 and 0.2 on (a Modbus write of the register, function 6).
+        Dim Reg As Integer = F.AC.Cmpl.Desc.OffsetAreaI
+        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, CByte(Reg >> 8), CByte(Reg And 255), 0, 5}, 0, 12)
+            C.GetStream().Read(New Byte(11) {}, 0, 12)
+        End Using
+        F.AC.tabVars.SelectedIndex = 2
+        F.cmdMonitor.PerformClick()
+        Dim Mon = Function(Row As Integer) CStr(F.AC.grdI.Rows(Row).Cells(5).Value)
+        Assert.True(WaitFor(Function() Mon(2) = "1"), Mon(0) & Mon(1) & Mon(2))
+        Assert.Equal({"1", "0", "1", "0"}, {Mon(0), Mon(1), Mon(2), Mon(3)})
+        F.cmdMonitor.PerformClick()
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
