@@ -272,4 +272,27 @@ Partial Public Class frmEdit
         End With
     End Sub
 
+    ''' <summary>Find in the active editor's page: the text asked in DialogFind, then the next or the previous match.</summary>
+    Private Sub mnBuscar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscar.Click
+        If AC Is Nothing Then Exit Sub
+        Using D As New DialogFind
+            If D.ShowDialog(Me) <> DialogResult.OK OrElse D.txtSrch.Text = "" Then Exit Sub
+            AC.BuscaTexto(Not D.chkBackward.Checked, D.chkMach.Checked, D.txtSrch.Text, -1)
+        End Using
+    End Sub
+
+    Private Sub mnBuscarSiguiente_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarSiguiente.Click
+        If AC IsNot Nothing Then AC.BuscaTexto(True, False, "", -1)
+    End Sub
+
+    Private Sub mnBuscarAnterior_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarAnterior.Click
+        If AC IsNot Nothing Then AC.BuscaTexto(False, False, "", -1)
+    End Sub
+
+    ''' <summary>Puts the caret on the line asked for (counted from 1) of the active code page.</summary>
+    Private Sub mnIrALaLínea_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIrALaLínea.Click
+        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
+        Dim N As Integer
+        If Integer.TryParse(Interaction.InputBox(mnIrALaLínea.Text, mnIrALaLínea.Text), N) AndAlso N > 0 Then AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.JumpTo(N - 1)
+    End Sub
 End Class

@@ -276,4 +276,30 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub FindAndGoToLineMoveThroughThePage()
+        OnSta(AddressOf FindAndGoTo)
+    End Sub
+
+    Private Sub FindAndGoTo()
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD X" & vbCrLf & "OUT Y" & vbCrLf & "OUT Z")
+        Dim Area = F.AC.Rtf1(0).ActiveTextAreaControl
+        Answer(Of DialogFind)(Sub(D)
+                                  D.txtSrch.Text = "OUT"
+                                  D.OK_Button.PerformClick()
+                              End Sub)
+        F.mnBuscar.PerformClick()
+        Assert.Equal(1, Area.Caret.Line)
+        F.mnBuscarSiguiente.PerformClick()
+        Assert.Equal(2, Area.Caret.Line)
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "1"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.mnIrALaLínea.PerformClick()
+        Assert.Equal(0, Area.Caret.Line)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
