@@ -130,13 +130,22 @@ Partial Public Class frmEdit
         Dim Ix As Object = Grd.CurrentRow.Cells(3).Value
         If Ix Is Nothing OrElse Not IsNumeric(Ix) Then Exit Sub
         Dim E As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.ValorEQU(CInt(Ix))
-        Dim V As String = Interaction.InputBox(AC.Cmpl.EQU.NombreEQU(CInt(Ix)), Text, CStr(FirstKey))
-        If Not IsNumeric(V) Then Exit Sub
+        Dim V As Decimal
+        ' The key typed in the cell is the value's first digit (or its sign).
+        Using F As New frmInputMonVal
+            F.Text = E.Nombre
+            If IsNumeric(FirstKey) Then F.nmValor.Value = CDec(FirstKey) : F._Select = False
+            If E.IsBool Then F.nmValor.Minimum = 0 : F.nmValor.Maximum = 1
+            If F.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            V = F.nmValor.Value
+        End Using
         AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
+        ' The same register the monitor reads: the address plus the area's offset.
+        Dim Reg As UShort = CUShort(E.Direc + AC.Cmpl.Desc.OffsetOfArea(E.Area))
         If E.IsBool Then
-            COM.Wr4xBit(IdDelPLC(), CUShort(E.DirecAbs), E.nBit, CDbl(V) <> 0)
+            COM.Wr4xBit(IdDelPLC(), Reg, E.nBit, V <> 0)
         Else
-            COM.Wr4x(IdDelPLC(), CUShort(E.DirecAbs), CShort(CDbl(V)))
+            COM.Wr4x(IdDelPLC(), Reg, {CShort(V)})
         End If
     End Sub
 

@@ -272,6 +272,11 @@ Public Class ProgramTests
         Dim Mon = Function(Row As Integer) CStr(F.AC.grdI.Rows(Row).Cells(5).Value)
         Assert.True(WaitFor(Function() Mon(2) = "1"), Mon(0) & Mon(1) & Mon(2))
         Assert.Equal({"1", "0", "1", "0"}, {Mon(0), Mon(1), Mon(2), Mon(3)})
+        ' A digit typed on a monitored row writes that value to the PLC through frmInputMonVal.
+        F.AC.grdI.CurrentCell = F.AC.grdI.Rows(1).Cells(0)
+        Answer(Of frmInputMonVal)(Sub(D) D.cmdOK.PerformClick())
+        GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyPressEventArgs("1"c)})
+        Assert.True(WaitFor(Function() Mon(1) = "1"), Mon(1))
         F.cmdMonitor.PerformClick()
         F.AC._Modificado = False
         F.Close()
