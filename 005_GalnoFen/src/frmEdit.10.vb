@@ -201,9 +201,39 @@ Partial Public Class frmEdit
                 G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
             Next
             Next
+            BigMon(G)
         Finally
             MonLeyendo = False
         End Try
+    End Sub
+
+    ''' <summary>A big display of one monitored variable (FormBigMon), on the selected row; the monitor's polls feed it.</summary>
+    Private Sub mnDisplayGrande_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnDisplayGrande.Click
+        If AC Is Nothing OrElse AC.GetActive_VarGrd() Is Nothing Then Exit Sub
+        Dim G As DataGridView = AC.GetActive_VarGrd()
+        If fBigMs Is Nothing Then fBigMs = New List(Of FormBigMon)
+        fBigM = New FormBigMon
+        fBigM.nmRow.Minimum = 1
+        fBigM.nmRow.Maximum = Math.Max(1, G.RowCount)
+        fBigM.nmRow.Value = If(G.CurrentRow Is Nothing, 1, G.CurrentRow.Index + 1)
+        fBigMs.Add(fBigM)
+        fBigM.Show(Me)
+    End Sub
+
+    ''' <summary>Each open big display shows its row's name, address, description and monitored value (in hex, 16 or 32 bits, when asked).</summary>
+    Private Sub BigMon(ByVal G As DataGridView)
+        If fBigMs Is Nothing Then Exit Sub
+        fBigMs.RemoveAll(Function(B) B.IsDisposed)
+        For Each B As FormBigMon In fBigMs
+            Dim r As Integer = CInt(B.nmRow.Value) - 1
+            If r < 0 OrElse r >= G.RowCount OrElse G.Rows(r).IsNewRow Then Continue For
+            Dim C As DataGridViewCellCollection = G.Rows(r).Cells
+            B.lbVarName.Text = CStr(C(0).Value) : B.lbVarDir.Text = CStr(C(1).Value) : B.lbVarDesc.Text = CStr(C(6).Value)
+            Dim V As String = CStr(C(frmEditor.e_ColsVars.Mon).Value)
+            Dim N As Long
+            If B.chkHex.Checked AndAlso Long.TryParse(V, N) Then V = If(B.op32.Checked, (N And &HFFFFFFFFL).ToString("X8"), (N And &HFFFFL).ToString("X4"))
+            B.lbDisp.Text = V
+        Next
     End Sub
 
     ''' <summary>Follows the compiled program line by line (FormDbg1, fed from cmpl.dbg).</summary>

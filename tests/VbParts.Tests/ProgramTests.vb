@@ -277,6 +277,9 @@ Public Class ProgramTests
         Answer(Of frmInputMonVal)(Sub(D) D.cmdOK.PerformClick())
         GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyPressEventArgs("1"c)})
         Assert.True(WaitFor(Function() Mon(1) = "1"), Mon(1))
+        ' The big display follows the selected row.
+        F.mnDisplayGrande.PerformClick()
+        Assert.True(WaitFor(Function() F.fBigM.lbDisp.Text = "1" And F.fBigM.lbVarName.Text = "Digital_Input_0.1"), F.fBigM.lbDisp.Text)
         F.cmdMonitor.PerformClick()
         F.AC._Modificado = False
         F.Close()
