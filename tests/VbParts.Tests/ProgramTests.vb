@@ -310,4 +310,22 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub ASerialBusExpansionFromTheShippedListIsPlacedInTheProject()
+        OnSta(AddressOf SerialExpansion)
+    End Sub
+
+    Private Sub SerialExpansion()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Answer(Of FormExpP)(Sub(D)
+                                Assert.Equal({"No", "SE8E8S", "SE4EA"}, D.cbSbusExp1.Items.Cast(Of String))
+                                D.cbSbusExp1.SelectedItem = "SE8E8S"
+                                D.cmdOK.PerformClick()
+                            End Sub)
+        F.cmdExpP.PerformClick()
+        Assert.Equal("SE8E8S", F.AC.ExpS.IO_Exps(0).Name)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
