@@ -56,7 +56,7 @@ Public Class CompilaTests
         Dim D As New ClassInstDesc.Descriptor
         D.CargaDescriptor(Dsc)
         Assert.Equal(D.Inst("LD").SubInstr("LD__DIG,").OpC, BitConverter.ToUInt16(Bin, &H80))
-        Assert.Equal(D.OffsetAreaI * 8, BitConverter.ToUInt16(Bin, &H82))
+        Assert.Equal(D.OffsetAreaI * 16, BitConverter.ToUInt16(Bin, &H82))
         ' TON tp2, 12.5: the timer number and the time in tenths.
         Assert.Equal({2, 125}, {BitConverter.ToUInt16(Bin, &H8A), BitConverter.ToUInt16(Bin, &H8C)})
         ' JMP bucle goes back to INC at &H8E; CAL Sub1 to the first line of page Sub1.

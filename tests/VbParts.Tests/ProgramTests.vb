@@ -151,6 +151,8 @@ Public Class ProgramTests
         F.mnRecibirDelPLC.PerformClick()
         Assert.True(WaitFor(Function() File.Exists(Dir & "P1.bin")), Msgs())
         Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Dir & "P1.bin"))
+        ' The received program is decompiled into the editor, its operands named by area, address and bit.
+        Assert.True(WaitFor(Function() F.AC.Rtf1.Any(Function(R) R IsNot Nothing AndAlso R.Text.Contains("LD i0.0_0_dig") And R.Text.Contains("ST q0_0_dig"))), String.Join("|", F.AC.Rtf1.Select(Function(R) If(R Is Nothing, "-", R.Text))) & Msgs())
         F.AC._Modificado = False
         F.Close()
     End Sub
