@@ -330,4 +330,22 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub AVariableTypedInItsTableIsCompiledAndSaved()
+        OnSta(AddressOf VariableInTable)
+    End Sub
+
+    Private Sub VariableInTable()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "INC Cuenta" & vbCrLf & "END")
+        Dim G As DataGridView = F.AC.grdV
+        Dim R As DataGridViewRow = G.Rows(G.Rows.Add())
+        R.Cells(0).Value = "Cuenta"
+        R.Cells(1).Value = "3"
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
+        F.mnSave.PerformClick()
+        Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
+        F.Close()
+    End Sub
 End Class
