@@ -383,6 +383,54 @@ Partial Public Class frmEditor
         MekeChanged(0)
     End Sub
 
+    ''' <summary>An edit in a variable table starts: its old value and name are kept, unless the table is locked.</summary>
+    Private Sub Grids_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles grdV.CellBeginEdit, grdM.CellBeginEdit, grdI.CellBeginEdit, grdQ.CellBeginEdit, grdAI.CellBeginEdit, grdAQ.CellBeginEdit, grdSM.CellBeginEdit, grdTP.CellBeginEdit, grdCT.CellBeginEdit, grdCte.CellBeginEdit
+        If LockGrd Then e.Cancel = True : Exit Sub
+        Dim G As DataGridView = CType(sender, DataGridView)
+        _dgv_LastAction = e_dgv_LastAction.BeginEdit
+        _CellOldVal = CStr(G.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        EQU_OldName = CStr(G.Rows(e.RowIndex).Cells(e_ColsVars.Nombre).Value)
+    End Sub
+
+    ''' <summary>
+    ''' An edit in a variable table ends: a name must be valid, not used in another row and not an
+    ''' instruction, else the old one comes back with the program's message; a new row takes the next
+    ''' free address, bit and size; the project is marked changed.
+    ''' </summary>
+    Private Sub Grids_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdV.CellEndEdit, grdM.CellEndEdit, grdI.CellEndEdit, grdQ.CellEndEdit, grdAI.CellEndEdit, grdAQ.CellEndEdit, grdSM.CellEndEdit, grdTP.CellEndEdit, grdCT.CellEndEdit, grdCte.CellEndEdit
+        _dgv_LastAction = e_dgv_LastAction.EndEdit
+        ' Checked once the edited value is in the cell (Mono raises this event before it puts it there).
+        BeginInvoke(New Action(Of DataGridView, Integer, Integer)(AddressOf FinDeEdicion), sender, e.RowIndex, e.ColumnIndex)
+    End Sub
+
+    Private Sub FinDeEdicion(ByVal G As DataGridView, ByVal Fila As Integer, ByVal Col As Integer)
+        If Fila >= G.RowCount Then Exit Sub
+        Dim R As DataGridViewRow = G.Rows(Fila)
+        If Col = e_ColsVars.Nombre Then
+            Dim N As String = Trim(CStr(R.Cells(Col).Value))
+            If N = "" Then Exit Sub
+            Dim Err As String = ""
+            If Not ValidaNombreParaEQU(N) Then
+                Err = "-"
+            ElseIf Cmpl.Desc.Inst.ContainsKey(N.ToUpper) Then
+                Err = Language.GetString("vb_NoUsarInstComoNombre")
+            ElseIf BuscaNombreEquUsado(N, G, Fila) Then
+                Err = String.Format(Language.GetString("vb_yaExisteEQU"), N)
+            End If
+            If Err <> "" Then
+                If Err <> "-" Then MessageBox.Show(Err, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                R.Cells(Col).Value = _CellOldVal
+                Exit Sub
+            End If
+            If CStr(R.Cells(e_ColsVars.Direc).Value) = "" Then
+                R.Cells(e_ColsVars.Direc).Value = NextAddressFromGrid(G, Fila).ToString
+                R.Cells(e_ColsVars.Bit).Value = NextBitFromGrid(G, Fila)
+                R.Cells(e_ColsVars.Talla).Value = NextSizeFromGrid(G, Fila)
+            End If
+        End If
+        MekeChanged(0)
+    End Sub
+
     ''' <summary>The end of a load: tables filled, every page unmodified, the first page shown.</summary>
     Private Sub FinLoad()
         Equs2Grid(CType(-1, e_VarArea))

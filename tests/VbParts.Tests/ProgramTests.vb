@@ -348,4 +348,38 @@ Public Class ProgramTests
         Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
+    <Fact>
+    Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
+        OnSta(AddressOf NamesInTable)
+    End Sub
+
+    Private Sub NamesInTable()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        F.AC.tabVars.SelectedIndex = 0
+        Dim G As DataGridView = F.AC.grdV
+        Dim Said As New List(Of String)
+        Dim Type = Sub(Row As Integer, Name As String)
+                       G.CurrentCell = G.Rows(Row).Cells(0)
+                       G.BeginEdit(True)
+                       G.EditingControl.Text = Name
+                       G.EndEdit()
+                       Application.DoEvents()
+                   End Sub
+        Type(0, "Cuenta")
+        Assert.Equal("0", CStr(G.Rows(0).Cells(1).Value))
+        Type(1, "Total")
+        Assert.Equal("1", CStr(G.Rows(1).Cells(1).Value))
+        For Each Bad As String In {"LD", "Digital_Input_0.0", "Cuenta"}
+            Answer(Of Form)(Sub(M)
+                                Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
+                                M.Close()
+                            End Sub, "MessageBoxForm")
+            Type(1, Bad)
+            Assert.Equal("Total", CStr(G.Rows(1).Cells(0).Value))
+        Next
+        Assert.Equal(3, Said.Count)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
