@@ -159,6 +159,11 @@ Partial Public Class frmEdit
             tmrMon.Start()
         ElseIf tmrMon IsNot Nothing Then
             tmrMon.Stop()
+            If AC IsNot Nothing Then
+                For Each L As ClassLadder.LadderControl In AC.Ldr1
+                    If L IsNot Nothing Then L.MonitorOn = False
+                Next
+            End If
         End If
     End Sub
 
@@ -172,16 +177,40 @@ Partial Public Class frmEdit
     Private Sub tmrMon_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles tmrMon.Elapsed
         If MonLeyendo OrElse AC Is Nothing OrElse COM Is Nothing OrElse COM.EstaEnUso Then Exit Sub
         Dim G As DataGridView = AC.GetActive_VarGrd()
-        If G Is Nothing Then Exit Sub
+        Dim Ldr As ClassLadder.LadderControl = If(AC.CurrTabSel >= 0 AndAlso AC.CurrTabSel < AC.Ldr1.Count, AC.Ldr1(AC.CurrTabSel), Nothing)
+        If G Is Nothing AndAlso Ldr Is Nothing Then Exit Sub
         MonLeyendo = True
         Dim Mon As New clsMonitor
-        For Each R As DataGridViewRow In G.Rows
-            If R.IsNewRow Then Continue For
-            Dim Eq As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.BuscaEQU(CStr(R.Cells(0).Value))
-            If Eq.Nombre Is Nothing Then Continue For
-            Dim Tipo As clsMonitor.E_Tipo_a_leer = If(Eq.IsBool, clsMonitor.E_Tipo_a_leer.Bit, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Largo, clsMonitor.E_Tipo_a_leer.DWord, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Real, clsMonitor.E_Tipo_a_leer.Flt, clsMonitor.E_Tipo_a_leer.Word)))
-            Mon.AddItem(New clsMonitor.S_ItemLeer With {.Address = CUShort(Eq.Direc + AC.Cmpl.Desc.OffsetOfArea(Eq.Area)), .Tipo = Tipo, .nBit = Eq.nBit, .Cell_Y = R.Index})
-        Next
+        ' A variable (by name, or a direct address such as i0.3) of a table row or a ladder cell.
+        Dim Agregar = Sub(Nombre As String, X As Integer, Y As Integer, EnLadder As Boolean)
+                          Dim Eq As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.BuscaEQU(Nombre)
+                          If Eq.Nombre Is Nothing Then
+                              Eq = AC.Cmpl.AnalArg(Nombre)
+                              If CInt(Eq.ModbusArea) = 255 Then Exit Sub
+                          End If
+                          Dim Tipo As clsMonitor.E_Tipo_a_leer = If(Eq.IsBool, clsMonitor.E_Tipo_a_leer.Bit, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Largo, clsMonitor.E_Tipo_a_leer.DWord, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Real, clsMonitor.E_Tipo_a_leer.Flt, clsMonitor.E_Tipo_a_leer.Word)))
+                          Mon.AddItem(New clsMonitor.S_ItemLeer With {.Address = CUShort(Eq.Direc + AC.Cmpl.Desc.OffsetOfArea(Eq.Area)), .Tipo = Tipo, .nBit = Eq.nBit, .Cell_X = X, .Cell_Y = Y, .IsLadder = EnLadder})
+                      End Sub
+        If G IsNot Nothing Then
+            For Each R As DataGridViewRow In G.Rows
+                If Not R.IsNewRow AndAlso CStr(R.Cells(0).Value) <> "" Then Agregar(CStr(R.Cells(0).Value), 0, R.Index, False)
+            Next
+        End If
+        ' The shown cells of a ladder page, by their first argument.
+        If Ldr IsNot Nothing Then
+            Ldr.MonitorOn = True
+            Dim V As New ClassLadder.LadderControl.S_DrawFromTo With {.RowEnd = 59, .ColEnd = 19}
+            ' Mono marks no cell as displayed, and VisibleCells needs the first one: then the first rows are read.
+            Try : V = Ldr.VisibleCells : Catch ex As NullReferenceException : End Try
+            For y As Integer = V.RowIni To V.RowEnd
+                For x As Integer = V.ColIni To V.ColEnd
+                    Dim A As List(Of String) = Nothing
+                    ' A network's header row has no object (LdrItmArgs throws for it).
+                    Try : A = Ldr.LdrItmArgs(y, x) : Catch ex As IndexOutOfRangeException : End Try
+                    If A IsNot Nothing AndAlso A.Count > 0 AndAlso A(0) <> "" Then Agregar(A(0), x, y, True)
+                Next
+            Next
+        End If
         Mon.Grouping()
         Try
             For Each Grp As clsMonitor.s_Group In Mon.Groups
@@ -198,10 +227,14 @@ Partial Public Class frmEdit
                     Case clsMonitor.E_Tipo_a_leer.Flt : Txt = BitConverter.ToSingle(BitConverter.GetBytes(L), 0).ToString
                     Case Else : Txt = CShort(D(k)).ToString
                 End Select
-                G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
+                If It.IsLadder Then
+                    Ldr.CellMon(It.Cell_Y, It.Cell_X) = New ClassLadder.LadderControl.MonitorData With {.Value = Txt, .IsGood = True}
+                Else
+                    G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
+                End If
             Next
             Next
-            BigMon(G)
+            If G IsNot Nothing Then BigMon(G)
         Finally
             MonLeyendo = False
         End Try

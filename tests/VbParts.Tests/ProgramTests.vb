@@ -382,4 +382,29 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheMonitorShowsValuesInTheLadderCells()
+        OnSta(AddressOf LadderMonitor)
+    End Sub
+
+    Private Sub LadderMonitor()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        NewProject(F, Nothing, True)
+        ' v0, the new network's contact, holds 7 in the PLC (register 0).
+        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, 0, 0, 0, 7}, 0, 12)
+            C.GetStream().Read(New Byte(11) {}, 0, 12)
+        End Using
+        Dim L As ClassLadder.LadderControl = F.AC.Ldr1(0)
+        F.cmdMonitor.PerformClick()
+        Dim Shown = Function() Enumerable.Range(0, 12).Any(Function(y) Enumerable.Range(0, 16).Any(Function(x) CStr(L.CellMon(y, x).Value) = "7"))
+        Assert.True(WaitFor(Shown))
+        Assert.True(L.MonitorOn)
+        F.cmdMonitor.PerformClick()
+        Assert.False(L.MonitorOn)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
