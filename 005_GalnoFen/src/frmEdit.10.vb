@@ -367,4 +367,31 @@ Partial Public Class frmEdit
         Dim N As Integer
         If Integer.TryParse(Interaction.InputBox(mnIrALaLínea.Text, mnIrALaLínea.Text), N) AndAlso N > 0 Then AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.JumpTo(N - 1)
     End Sub
+    ''' <summary>The toolbar's bookmark buttons do what the active editor's bookmark menu does.</summary>
+    Private Sub cmdBookMark_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBookMark.Click
+        If AC IsNot Nothing Then AC.mnAlternarMarcador.PerformClick()
+    End Sub
+
+    Private Sub cmdNextBM_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdNextBM.Click
+        If AC IsNot Nothing Then AC.mnBMSiguiente.PerformClick()
+    End Sub
+
+    Private Sub cmdPrevBM_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPrevBM.Click
+        If AC IsNot Nothing Then AC.mnBMAnterior.PerformClick()
+    End Sub
+
+    Private Sub cmdDelBM_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdDelBM.Click
+        If AC IsNot Nothing Then AC.mnBMBorrarTodos.PerformClick()
+    End Sub
+
+    ''' <summary>Automatic sizing of the variables (AutoIdent) on or off for the active editor; the button shows which.</summary>
+    Private Sub cmdIdent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdIdent.Click
+        If AC Is Nothing Then Exit Sub
+        AC.AutoIdent = Not AC.AutoIdent
+        cmdIdent.Image = ImageList1.Images(If(AC.AutoIdent, "AutoIdent.bmp", "NoAutoIdent.bmp"))
+    End Sub
+
+    Private Sub mnSímbolos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSímbolos.Click
+        mnDocSymbol_Click(sender, e)
+    End Sub
 End Class

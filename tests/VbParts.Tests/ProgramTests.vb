@@ -407,4 +407,32 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheToolbarBookmarksAndTheSymbolTableWorkOnThePage()
+        OnSta(AddressOf BookmarksAndSymbols)
+    End Sub
+
+    Private Sub BookmarksAndSymbols()
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD X" & vbCrLf & "OUT Y" & vbCrLf & "END")
+        Dim Page = F.AC.Rtf1(0)
+        Page.ActiveTextAreaControl.JumpTo(1)
+        F.cmdBookMark.PerformClick()
+        Assert.Equal(1, Page.Document.BookmarkManager.Marks.Count)
+        Page.ActiveTextAreaControl.JumpTo(2)
+        F.cmdPrevBM.PerformClick()
+        Assert.Equal(1, Page.ActiveTextAreaControl.Caret.Line)
+        F.cmdDelBM.PerformClick()
+        Assert.Equal(0, Page.Document.BookmarkManager.Marks.Count)
+
+        F.mnSímbolos.PerformClick()
+        Dim S As FormSimbolos = Application.OpenForms.OfType(Of FormSimbolos).Single
+        Dim B As Button = S.tabSym.TabPages(0).Controls.OfType(Of Button).First(Function(X) X.Text.Length = 1)
+        B.PerformClick()
+        Assert.Equal(B.Text, S.txtText.Text)
+        S.cmdOK.PerformClick()
+        Assert.True(S.IsDisposed)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
