@@ -394,4 +394,25 @@ Partial Public Class frmEdit
     Private Sub mnSímbolos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSímbolos.Click
         mnDocSymbol_Click(sender, e)
     End Sub
+    ''' <summary>Upper case, lower case, capitals and indent of the selected text of the active page (the editor's actions).</summary>
+    Private Sub mnAMayúsculas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAMayúsculas.Click
+        EnPagina(New ICSharpCode.TextEditor.Actions.ToUpperCase)
+    End Sub
+
+    Private Sub mnAMinúsculas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAMinúsculas.Click
+        EnPagina(New ICSharpCode.TextEditor.Actions.ToLowerCase)
+    End Sub
+
+    Private Sub mnCapitalizar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnCapitalizar.Click
+        EnPagina(New ICSharpCode.TextEditor.Actions.CapitalizeAction)
+    End Sub
+
+    Private Sub mnIdentar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIdentar.Click
+        EnPagina(New ICSharpCode.TextEditor.Actions.IndentSelection)
+    End Sub
+
+    Private Sub EnPagina(ByVal Accion As ICSharpCode.TextEditor.Actions.IEditAction)
+        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
+        Accion.Execute(AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.TextArea)
+    End Sub
 End Class

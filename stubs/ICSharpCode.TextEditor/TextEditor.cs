@@ -361,4 +361,47 @@ namespace ICSharpCode.TextEditor.Actions
     {
         public void Execute(TextArea textArea) => textArea.SelectAll();
     }
+
+    /// <summary>Rewrites the selected text by a rule and leaves the result selected.</summary>
+    public abstract class AbstractSelectionFormatAction : IEditAction
+    {
+        protected abstract string Convert(string text);
+
+        public void Execute(TextArea textArea)
+        {
+            if (textArea.ReadOnly || textArea.SelectionLength == 0) return;
+            int start = textArea.SelectionStart;
+            string text = Convert(textArea.SelectedText);
+            textArea.SelectedText = text;
+            textArea.Select(start, text.Length);
+        }
+    }
+
+    public class ToUpperCase : AbstractSelectionFormatAction
+    {
+        protected override string Convert(string text) => text.ToUpperInvariant();
+    }
+
+    public class ToLowerCase : AbstractSelectionFormatAction
+    {
+        protected override string Convert(string text) => text.ToLowerInvariant();
+    }
+
+    /// <summary>The first letter of each word in capitals.</summary>
+    public class CapitalizeAction : AbstractSelectionFormatAction
+    {
+        protected override string Convert(string text)
+        {
+            var c = text.ToCharArray();
+            for (int i = 0; i < c.Length; i++)
+                if (char.IsLetter(c[i]) && (i == 0 || !char.IsLetterOrDigit(c[i - 1]))) c[i] = char.ToUpperInvariant(c[i]);
+            return new string(c);
+        }
+    }
+
+    /// <summary>A tab before each selected line.</summary>
+    public class IndentSelection : AbstractSelectionFormatAction
+    {
+        protected override string Convert(string text) => "\t" + text.TrimEnd('\n').Replace("\n", "\n\t") + text.Substring(text.TrimEnd('\n').Length);
+    }
 }

@@ -157,7 +157,7 @@ Public Class ProgramTests
         F.Close()
     End Sub
     <Fact>
-    Public Sub TheEditMenuSelectsCutsPastesUndoesAndRedoesInThePage()
+    Public Sub TheEditMenuSelectsCutsPastesUndoesRedoesAndChangesCaseInThePage()
         OnSta(AddressOf EditMenu)
     End Sub
 
@@ -175,6 +175,16 @@ Public Class ProgramTests
         Assert.Equal("LD X", Page.Text)
         F.RedoToolStripMenuItem.PerformClick()
         Assert.Equal("LD XLD X", Page.Text)
+        ' Case and indent of the selection.
+        Page.Text = "ld x" & vbCrLf & "st y"
+        F.SelectAllToolStripMenuItem.PerformClick()
+        F.mnAMayúsculas.PerformClick()
+        Assert.Equal("LD X" & vbCrLf & "ST Y", Page.Text)
+        F.mnAMinúsculas.PerformClick()
+        F.mnCapitalizar.PerformClick()
+        Assert.Equal("Ld X" & vbCrLf & "St Y", Page.Text)
+        F.mnIdentar.PerformClick()
+        Assert.Equal(vbTab & "Ld X" & vbCrLf & vbTab & "St Y", Page.Text)
         F.AC._Modificado = False
         F.Close()
     End Sub
