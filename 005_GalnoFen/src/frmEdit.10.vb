@@ -113,7 +113,21 @@ Partial Public Class frmEdit
 
     ''' <summary>Asks the PLC who it is (device identification, object 1: the model).</summary>
     Private Sub mnInterrogarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInterrogarToolStripMenuItem.Click
+        IdentObjeto = 1
         AbrirCOM(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg)).DeviceIdentification(IdDelPLC(), 1)
+    End Sub
+
+    Private IdentObjeto As Integer
+
+    ''' <summary>The PLC's answer to identification: each object's text in the messages, then the next object while the PLC names one.</summary>
+    Private Sub COM_Identific(ByVal Msg As String, ByVal NextMsg As Integer) Handles COM.Identific
+        If InvokeRequired Then BeginInvoke(New Action(Of String, Integer)(AddressOf COM_Identific), Msg, NextMsg) : Exit Sub
+        If AC IsNot Nothing Then AC.AddCmpMsg("(i) " & Msg, False) Else lbSts.Text = Msg
+        If NextMsg > IdentObjeto Then
+            IdentObjeto = NextMsg
+            ' Asked once the channel has finished with this answer.
+            BeginInvoke(New Action(Sub() COM.DeviceIdentification(IdDelPLC(), CUShort(NextMsg))))
+        End If
     End Sub
 
     ''' <summary>The monitor's speed on the serial channel.</summary>

@@ -135,7 +135,7 @@ Public Class ProgramTests
         F.Close()
     End Sub
     <Fact>
-    Public Sub TheProgramIsSentToThePlcAndReceivedBack()
+    Public Sub TheProgramIsSentToThePlcItIsIdentifiedAndTheProgramReceivedBack()
         OnSta(AddressOf SendReceive)
     End Sub
 
@@ -148,6 +148,10 @@ Public Class ProgramTests
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Dim Msgs = Function() String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
         Assert.True(WaitFor(Function() Msgs().Contains(F.Language.GetString("vb_Enviado"))), Msgs())
+        ' PLC > Interrogate lists what the PLC says of itself.
+        F.mnInterrogarToolStripMenuItem.PerformClick()
+        Assert.True(WaitFor(Function() Msgs().Contains("(i) CP121") And Msgs().Contains("(i) 01/01/2020"), 10000), Msgs())
+        Assert.True(WaitFor(Function() Not F.COM.EstaEnUso, 5000))
         F.mnRecibirDelPLC.PerformClick()
         Assert.True(WaitFor(Function() File.Exists(Dir & "P1.bin")), Msgs())
         Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Dir & "P1.bin"))
