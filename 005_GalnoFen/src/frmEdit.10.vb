@@ -429,4 +429,10 @@ Partial Public Class frmEdit
         If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
         Accion.Execute(AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.TextArea)
     End Sub
+    ''' <summary>Help > About: the program's title, version and copyright (FormLic).</summary>
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
+        Using F As New FormLic
+            F.ShowDialog(Me)
+        End Using
+    End Sub
 End Class

@@ -50,6 +50,14 @@ Public Class ProgramTests
         Assert.Equal(Recent, F.mnLastFile1.Tag)
         Assert.False(F.mnLastFile2.Visible)
 
+        ' Help > About shows the program's title and version.
+        Dim About As String = Nothing
+        Answer(Of FormLic)(Sub(D)
+                               About = D.ApplicationTitle.Text & " " & D.Version.Text
+                               D.Close()
+                           End Sub)
+        F.AboutToolStripMenuItem.PerformClick()
+        Assert.Equal("WinEdit Version 3.0.0.0", About)
         F.mnIniciarMaximizadoToolStripMenuItem.PerformClick()
         F.Close()
         Dim Saved As String = File.ReadAllText(Ini)
