@@ -149,8 +149,17 @@ Public Class ProgramTests
 
     Private Sub SendReceive()
         Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
         Dim F As frmEdit = Start()
+        ' The programming channel chosen in its dialog: Ethernet to the stand-in.
+        Answer(Of FormCanalProg)(Sub(D)
+                                     D.opEthernet.Checked = True
+                                     D.IP = "127.0.0.1"
+                                     D.IpPort = CUShort(Port)
+                                     D.cmdOK.PerformClick()
+                                 End Sub)
+        F.mnCanalProgramación.PerformClick()
+        Assert.Equal("Ethernet", F.ddCom.Text)
         Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
         F.CompilarToolStripMenuItem.PerformClick()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
