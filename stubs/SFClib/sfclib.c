@@ -10,7 +10,8 @@
  * TB with that number), HL (a plain wire) or 0 / empty. Column 0 is the left rail, the last
  * column the right rail and the one before it the outputs.
  * TB, the instructions: "n\tNAME\tARGS\tPRELOAD\tBITARET\tSLPSZE\t#@;..." lines, where NAME is NA,
- * NC, T or CO for contacts and the instruction's name otherwise, and ARGS "-" for none.
+ * NC, T or CO for contacts and the instruction's name otherwise, and ARGS "-" for none. Each line
+ * written ends with its element's "#@;tab;block;x;y".
  *
  * The network is read as a graph (wire pieces joined by their stubs are one node, elements are
  * edges from their left to their right node) and reduced series/parallel from the left rail to
@@ -37,7 +38,7 @@ typedef struct Expr {
 } Expr;
 
 typedef struct { int u, v; Expr *e; } Edge;
-typedef struct { char name[32]; char args[256]; } Item;
+typedef struct { char name[32]; char args[256]; char pos[64]; } Item;
 
 static char cell[MAXR][MAXC][16];
 static int rows, cols, parent[MAXR * MAXC];
@@ -106,16 +107,18 @@ static const char *contact(int item)
 
 static int is_contact(Expr *e) { return e->type == LEAF && contact(e->item) != NULL; }
 
-/* Writes an element: a contact with the operation given (LD, AND, OR), anything else as is. */
+/* Writes an element: a contact with the operation given (LD, AND, OR), anything else as is; then
+   its cell's position ("#@;tab;block;x;y"), which the compiler reads back for its messages. */
 static void put_item(int item, const char *op)
 {
-    char line[320];
+    char line[400];
     const char *suffix = contact(item), *args = items[item].args;
     int noargs = args[0] == 0 || strcmp(args, "-") == 0;
     if (suffix)
         snprintf(line, sizeof line, "%s%s%s%s", op, suffix, noargs ? "" : " ", noargs ? "" : args);
     else
         snprintf(line, sizeof line, "%s%s%s", items[item].name, noargs ? "" : " ", noargs ? "" : args);
+    if (items[item].pos[0]) snprintf(line + strlen(line), sizeof line - strlen(line), " %s", items[item].pos);
     put(line);
 }
 
@@ -252,6 +255,7 @@ static void read_items(const char *tb)
         if (n > 0 && n < MAXI && f[1] && f[2]) {
             snprintf(items[n].name, sizeof items[n].name, "%s", f[1]);
             snprintf(items[n].args, sizeof items[n].args, "%s", f[2]);
+            if (f[6] && strncmp(f[6], "#@", 2) == 0) snprintf(items[n].pos, sizeof items[n].pos, "%s", f[6]);
         }
     }
 }

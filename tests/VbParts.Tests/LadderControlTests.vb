@@ -303,7 +303,8 @@ Public Class LadderControlTests
         L.cmdInsParallel.PerformClick()
         L.SeleccionarCelda(New Point(1, 2))
         L.mnNegarToolStrip.PerformClick()
-        Assert.Equal(L.Name & "@Net_1 LD v0" & vbCrLf & "ORN ???" & vbCrLf & "ST v1" & vbCrLf & vbCrLf, L.BlocksToIL(0))
+        ' Each line carries its cell's position (tab;network;x;y) for the compiler's messages.
+        Assert.Equal(L.Name & "@Net_1 LD v0 #@;0;0;9;0" & vbCrLf & "ORN ??? #@;0;0;9;1" & vbCrLf & "ST v1 #@;0;0;1;0" & vbCrLf & vbCrLf, L.BlocksToIL(0))
     End Sub
 
     <Fact>

@@ -248,6 +248,12 @@ Public Class ProgramTests
         Dim Msgs As String = String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
         Assert.Contains("LD - v0", Msgs)
         Assert.Contains("ST - v1", Msgs)
+        ' A double click on the contact's error selects its cell.
+        Dim Lst As ListBox = F.AC.lstCmpl
+        Lst.SelectedIndex = Lst.Items.Cast(Of Object).ToList.FindIndex(Function(M) M.ToString.StartsWith("Row_") And M.ToString.Contains("LD - v0"))
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Lst, {EventArgs.Empty})
+        Dim L2 As ClassLadder.LadderControl = F.AC.Ldr1(0)
+        Assert.Equal("v0", L2.LdrItmArgs(L2.CurrentRow, L2.CurrentCol)(0))
         F.AC._Modificado = False
         F.Close()
     End Sub
