@@ -435,4 +435,37 @@ Partial Public Class frmEdit
             F.ShowDialog(Me)
         End Using
     End Sub
+    Private Sub cmdAddTab_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAddTab.Click
+        If AC IsNot Nothing Then AC.mnAñadirPestaña.PerformClick()
+    End Sub
+
+    ''' <summary>The listing of the last compile (cmpl.dbg) in FormViewFile; a double click on a line with a position goes to its code.</summary>
+    Private Sub mnVerÚltimaDepuración_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVerÚltimaDepuración.Click
+        If AC Is Nothing Then Exit Sub
+        Dim Dbg As String = AC.Prj.RutaProyecto & "cmpl.dbg"
+        If Not File.Exists(Dbg) Then
+            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+            Exit Sub
+        End If
+        If SeeDbgFile Is Nothing OrElse SeeDbgFile.IsDisposed Then SeeDbgFile = New FormViewFile
+        SeeDbgFile.CurrentFile = Dbg
+        SeeDbgFile.Text = Dbg
+        SeeDbgFile.Show(Me)
+        SeeDbgFile.cmdRefreshFile.PerformClick()
+    End Sub
+
+    ''' <summary>A listing line's "#@X_Y_B_T" (as the compiler writes it: x, line or y, network, page): that page and line, or on a ladder page that cell.</summary>
+    Private Sub SeeDbgFile_JumpToCode(ByVal X_Y_B_T As String) Handles SeeDbgFile.JumpToCode
+        If AC Is Nothing Then Exit Sub
+        Dim P As String() = X_Y_B_T.Substring(X_Y_B_T.IndexOf("@") + 1).Split("_"c)
+        If P.Length < 4 Then Exit Sub
+        Dim X As Integer = CInt(Val(P(0))), Y As Integer = CInt(Val(P(1))), Blk As Integer = CInt(Val(P(2))), Tab As Integer = CInt(Val(P(3)))
+        If Tab < 0 Or Tab >= AC.tabCode.TabCount Then Exit Sub
+        AC.tabCode.SelectedIndex = Tab
+        If AC.Ldr1(Tab) IsNot Nothing AndAlso Blk >= 0 Then
+            AC.Ldr1(Tab).SeleccionarCelda(AC.Ldr1(Tab).Item2Coordenadas(Blk, X, Y), True)
+        ElseIf AC.Rtf1(Tab) IsNot Nothing Then
+            AC.Rtf1(Tab).ActiveTextAreaControl.JumpTo(Y)
+        End If
+    End Sub
 End Class

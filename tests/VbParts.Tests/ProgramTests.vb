@@ -135,6 +135,15 @@ Public Class ProgramTests
         Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
         Assert.True(File.Exists(Dir & "cmpl.bin"))
         Assert.NotEmpty(F.AC.lstCmpl.Items)
+        ' The last listing (cmpl.dbg): a double click on the ST line goes to that line of the page.
+        F.mnVerÚltimaDepuración.PerformClick()
+        Dim Listing = F.SeeDbgFile.TextEditor1
+        Dim StLine As Integer = Split(Listing.Text, vbCrLf).ToList.FindIndex(Function(T) T.Contains("#@") And T.Contains("ST "))
+        Listing.ActiveTextAreaControl.JumpTo(StLine)
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(2)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Listing.ActiveTextAreaControl.TextArea, {EventArgs.Empty})
+        Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
+        F.SeeDbgFile.Close()
         F.AC.Rtf1(0).Text = "LD Digital_Input_0.0" & vbCrLf & "FOO 1"
         F.CompilarToolStripMenuItem.PerformClick()
         Assert.False(F.AC._Compilado)
