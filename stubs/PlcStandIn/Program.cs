@@ -3,12 +3,14 @@
 // identity, and answers what the program's ComMB sends. Each connection may speak Modbus TCP
 // (MBAP header) or RTU frames with CRC; the reply uses the framing of the request.
 //
-//   PlcStandIn [port] [--id N] [--ident FILE] [--logger FILE]
+//   PlcStandIn [port] [--id N] [--ident FILE] [--logger FILE] [--counter REG]
 //
 // port: TCP port, 502 by default. --id: the unit id (1 by default; requests for id 0 are
 // answered too, other ids get no answer, as on a bus). --ident: lines "object=text" for the
 // device identification objects 0-8 ("250=1234" sets the program password). --logger: raw bytes
-// of the data-logger flash, in 528-byte pages.
+// of the data-logger flash, in 528-byte pages. --counter: a register that counts up every 100 ms
+// while the PLC runs (register 0xFF00, the program's RUN/STOP, not 0), as a counter or a timer's
+// value of the running program would.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -244,6 +246,14 @@ namespace PlcStandIn
                 {
                     byte[] f = File.ReadAllBytes(args[++i]);
                     Array.Copy(f, plc.Logger, Math.Min(f.Length, plc.Logger.Length));
+                }
+                else if (args[i] == "--counter")
+                {
+                    int reg = int.Parse(args[++i]);
+                    new Thread(() =>
+                    {
+                        while (true) { Thread.Sleep(100); if (plc.Regs[0xFF00] != 0) plc.Regs[reg]++; }
+                    }) { IsBackground = true }.Start();
                 }
                 else port = int.Parse(args[i]);
             }

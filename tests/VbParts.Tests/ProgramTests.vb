@@ -305,7 +305,7 @@ Public Class ProgramTests
     End Sub
 
     Private Sub Monitor()
-        Dim Port As Integer = StartPlc()
+        Dim Port As Integer = StartPlc("--counter", "0")
         File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
         Dim F As frmEdit = Start()
         NewProject(F, "END")
@@ -328,6 +328,16 @@ Public Class ProgramTests
         ' The big display follows the selected row.
         F.mnDisplayGrande.PerformClick()
         Assert.True(WaitFor(Function() F.fBigM.lbDisp.Text = "1" And F.fBigM.lbVarName.Text = "Digital_Input_0.1"), F.fBigM.lbDisp.Text)
+        ' A counter of the running PLC (the stand-in's register 0 counts while in RUN) moves in the V table.
+        Dim R As DataGridViewRow = F.AC.grdV.Rows(F.AC.grdV.Rows.Add())
+        R.Cells(0).Value = "Cuenta" : R.Cells(1).Value = "0"
+        F.AC.Grid2EQU()
+        F.AC.tabVars.SelectedIndex = 0
+        F.cmdModoRUN.PerformClick()
+        Dim Cuenta = Function() CInt(Val(CStr(R.Cells(5).Value)))
+        Assert.True(WaitFor(Function() Cuenta() > 0))
+        Dim First As Integer = Cuenta()
+        Assert.True(WaitFor(Function() Cuenta() > First))
         F.cmdMonitor.PerformClick()
         F.AC._Modificado = False
         F.Close()
