@@ -89,7 +89,7 @@ Partial Public Class frmEditor
         Todas = 959
     End Enum
 
-    Private Enum E_AutocompleteMode
+    Friend Enum E_AutocompleteMode
         EQUs
         Inst
         AllEQUs

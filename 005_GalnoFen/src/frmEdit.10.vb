@@ -468,4 +468,24 @@ Partial Public Class frmEdit
             AC.Rtf1(Tab).ActiveTextAreaControl.JumpTo(Y)
         End If
     End Sub
+    ''' <summary>Insert > instruction, variable, fixed variable or jump destination: the active page's pick list at the caret.</summary>
+    Private Sub mnInsertarInstrucción_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInsertarInstrucción.Click
+        ListaEnPagina(frmEditor.E_AutocompleteMode.Inst)
+    End Sub
+
+    Private Sub mnInsertarEQU_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInsertarEQU.Click
+        ListaEnPagina(frmEditor.E_AutocompleteMode.EQUs)
+    End Sub
+
+    Private Sub mnInsertarEQUFijo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInsertarEQUFijo.Click
+        ListaEnPagina(frmEditor.E_AutocompleteMode.FixedEQUs)
+    End Sub
+
+    Private Sub mnInsertarDestinoDeSalto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInsertarDestinoDeSalto.Click
+        ListaEnPagina(frmEditor.E_AutocompleteMode.Jumps)
+    End Sub
+
+    Private Sub ListaEnPagina(ByVal Modo As frmEditor.E_AutocompleteMode)
+        If AC IsNot Nothing AndAlso AC.CurrTabSel >= 0 Then AC.Autocomplete(AC.CurrTabSel, Modo)
+    End Sub
 End Class

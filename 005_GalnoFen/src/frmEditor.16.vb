@@ -778,6 +778,8 @@ Partial Public Class frmEditor
         Me.nmPassPrg.Maximum = 65535
         Me.wbHlp.Dock = DockStyle.Fill
         Me.wbHlp.Visible = False
+        ' The pick list (Autocomplete) is placed and shown at the caret when asked for.
+        Me.lstAC.Visible = False
         Me.Controls.Add(Me.pnlRightPanel)
         Me.Controls.Add(Me.scEditor)
         Me.Controls.Add(Me.wbHlp)

@@ -212,7 +212,7 @@ Partial Public Class frmEditor
     End Sub
 
 
-    Private Sub Autocomplete(nTab As Integer, AM As E_AutocompleteMode)
+    Friend Sub Autocomplete(nTab As Integer, AM As E_AutocompleteMode)
 
         Dim P As New Point
 

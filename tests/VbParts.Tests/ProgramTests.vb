@@ -491,4 +491,29 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub InsertOffersTheInstructionsAndVariablesAtTheCaret()
+        OnSta(AddressOf InsertLists)
+    End Sub
+
+    Private Sub InsertLists()
+        Dim F As frmEdit = Start()
+        NewProject(F, "")
+        Dim Page = F.AC.Rtf1(0)
+        Dim Pick = Sub(Item As String)
+                       Dim L As ComboBox = F.AC.lstAC
+                       Assert.True(WaitFor(Function() L.Visible))
+                       Assert.Contains(Item, L.Items.Cast(Of String))
+                       L.Text = Item
+                       GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L, {New KeyEventArgs(Keys.Enter)})
+                   End Sub
+        F.mnInsertarInstrucción.PerformClick()
+        Pick("LD")
+        F.mnInsertarEQU.PerformClick()
+        Pick("Digital_Input_0.0")
+        Assert.Contains("LD", Page.Text)
+        Assert.Contains("Digital_Input_0.0", Page.Text)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
