@@ -650,7 +650,7 @@ Partial Public Class frmEdit
         If PageSetupDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.DefaultPageSettings = PageSetupDialog1.PageSettings
     End Sub
 
-    Private Sub mnExpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnExpan.Click
+    Private Sub mnExpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnExpan.Click, cmdExpan.Click
         If MdiChildren.Length = 0 Then
             lbSts.BackColor = System.Drawing.SystemColors.Control
             lbSts.Text = Language.GetString("vb_No_hay_programa_ni_PLC")

@@ -516,4 +516,34 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub ModbusExpansionsAreEditedAndARepeatedIdRefused()
+        OnSta(AddressOf ModbusExpansions)
+    End Sub
+
+    Private Sub ModbusExpansions()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Dim Said As String = Nothing
+        Answer(Of frmIOCfg)(Sub(D)
+                                Dim G As DataGridView = D.Controls.OfType(Of DataGridView).Single
+                                Dim Ok As Button = D.Controls.OfType(Of Button).First(Function(B) B.Text = "OK")
+                                G.Rows.Add(2, 3, 0, 10, 4, 1, 0)
+                                G.Rows.Add(2, 3, 0, 20, 4, 1, 0)
+                                Answer(Of Form)(Sub(M)
+                                                    Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                                                    M.Close()
+                                                End Sub, "MessageBoxForm")
+                                Ok.PerformClick()
+                                Assert.True(D.Visible)
+                                G.Rows(1).Cells(0).Value = 5
+                                Ok.PerformClick()
+                            End Sub)
+        F.cmdExpan.PerformClick()
+        Assert.NotNull(Said)
+        Assert.Equal({2, 5}, {CInt(F.AC.ExpM(0).ID), CInt(F.AC.ExpM(1).ID)})
+        Assert.Equal(20, CInt(F.AC.ExpM(1).DST))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
