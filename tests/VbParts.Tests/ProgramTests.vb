@@ -546,4 +546,27 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub AlternateFunctionsOfferWhatTheModelHasAndAreSavedWithTheProject()
+        OnSta(AddressOf AlternateFunctions)
+    End Sub
+
+    Private Sub AlternateFunctions()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        Answer(Of FormFuncionesAlternativas)(Sub(D)
+                                                 ' i0.0 has all four (15), i0.2 counting and frequency (3), q0.0 the encoder (8).
+                                                 Assert.Equal({"Normal", "Contaje", "Frecuencia", "Pulsos", "Encoder"}, D.cbI000.Items.Cast(Of String))
+                                                 Assert.Equal({"Normal", "Contaje", "Frecuencia"}, D.cbI002.Items.Cast(Of String))
+                                                 D.cbI000.SelectedItem = "Encoder"
+                                                 D.cbQ000.SelectedItem = "Encoder"
+                                                 D.cmdOK.PerformClick()
+                                             End Sub)
+        F.mnFuncionesAlternativas.PerformClick()
+        F.mnSave.PerformClick()
+        Dim Saved As String = File.ReadAllText(Dir & "P1.cp1")
+        Assert.Contains("AltInp0=8", Saved)
+        Assert.Contains("AltOut0=8", Saved)
+        F.Close()
+    End Sub
 End Class
