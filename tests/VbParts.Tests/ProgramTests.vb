@@ -547,7 +547,7 @@ Public Class ProgramTests
         F.Close()
     End Sub
     <Fact>
-    Public Sub AlternateFunctionsOfferWhatTheModelHasAndAreSavedWithTheProject()
+    Public Sub AlternateFunctionsAndGsmAreKeptWithTheProject()
         OnSta(AddressOf AlternateFunctions)
     End Sub
 
@@ -567,6 +567,16 @@ Public Class ProgramTests
         Dim Saved As String = File.ReadAllText(Dir & "P1.cp1")
         Assert.Contains("AltInp0=8", Saved)
         Assert.Contains("AltOut0=8", Saved)
+        ' The GSM configuration (PLC > GSM) marks the project changed and goes to the compiler's input.
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "0A 0B"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.mnGSM.PerformClick()
+        Assert.True(F.AC._Modificado)
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.Contains("[SECTION GSM2]" & vbCrLf & "0A0B", File.ReadAllText(Dir & "cmpl.tmp"))
+        F.AC._Modificado = False
         F.Close()
     End Sub
 End Class
