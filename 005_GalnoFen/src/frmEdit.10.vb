@@ -488,4 +488,11 @@ Partial Public Class frmEdit
     Private Sub ListaEnPagina(ByVal Modo As frmEditor.E_AutocompleteMode)
         If AC IsNot Nothing AndAlso AC.CurrTabSel >= 0 Then AC.Autocomplete(AC.CurrTabSel, Modo)
     End Sub
+    ''' <summary>Export of the active project's variables for an HMI panel (FormEasyBuilderExp).</summary>
+    Private Sub ExportEasyBuilderToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportEasyBuilderToolStripMenuItem.Click
+        If AC Is Nothing Then Exit Sub
+        AC.Grid2EQU()
+        Dim F As New FormEasyBuilderExp With {.AC = AC}
+        F.ShowDialog(Me)
+    End Sub
 End Class

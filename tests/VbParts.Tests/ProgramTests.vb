@@ -579,4 +579,24 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub TheHmiExportListsTheProjectsVariablesWithTheirModbusAddresses()
+        OnSta(AddressOf HmiExport)
+    End Sub
+
+    Private Sub HmiExport()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Dim Rows As List(Of String) = Nothing
+        Answer(Of FormEasyBuilderExp)(Sub(D)
+                                          If Not WaitFor(Function() D.lstvVars.Items.Count > 0) Then Exit Sub
+                                          Rows = D.lstvVars.Items.Cast(Of ListViewItem).Select(Function(I) I.Text & " " & I.SubItems(2).Text).ToList
+                                          D.cmdCancel.PerformClick()
+                                      End Sub)
+        F.ExportEasyBuilderToolStripMenuItem.PerformClick()
+        ' i0.1 is bit 1 of the first input word: register OffsetAreaI + 1 (one-based) of PLC 1.
+        Assert.Contains("Digital_Input_0.1 1#" & (F.AC.Cmpl.Desc.OffsetAreaI + 1) & "(01)", Rows)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
