@@ -338,6 +338,11 @@ Public Class ProgramTests
         Assert.True(WaitFor(Function() Cuenta() > 0))
         Dim First As Integer = Cuenta()
         Assert.True(WaitFor(Function() Cuenta() > First))
+        ' Stopped (program mode), the PLC's counter stays where it is.
+        F.cmdModoProg.PerformClick()
+        Threading.Thread.Sleep(300)
+        Dim Stopped As Integer = Cuenta()
+        Assert.False(WaitFor(Function() Cuenta() > Stopped + 1, 1500))
         F.cmdMonitor.PerformClick()
         F.AC._Modificado = False
         F.Close()
