@@ -312,6 +312,7 @@ Partial Public Class frmEdit
             AC.MekeChanged(0)
         End Using
     End Sub
+
     ''' <summary>The File menu's recent list: the newest file in mnLastFile1 (the list keeps it last), its path in Tag, unused slots hidden.</summary>
     Private Shared Sub RecentFiles_HasChanged() Handles RecentFiles.HasChanged
         Dim LastFile As List(Of ToolStripMenuItem) = GL.FrmMain.LastFile
@@ -381,6 +382,7 @@ Partial Public Class frmEdit
         Dim N As Integer
         If Integer.TryParse(Interaction.InputBox(mnIrALaLínea.Text, mnIrALaLínea.Text), N) AndAlso N > 0 Then AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.JumpTo(N - 1)
     End Sub
+
     ''' <summary>The toolbar's bookmark buttons do what the active editor's bookmark menu does.</summary>
     Private Sub cmdBookMark_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBookMark.Click
         If AC IsNot Nothing Then AC.mnAlternarMarcador.PerformClick()
@@ -408,6 +410,7 @@ Partial Public Class frmEdit
     Private Sub mnSímbolos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSímbolos.Click
         mnDocSymbol_Click(sender, e)
     End Sub
+
     ''' <summary>Upper case, lower case, capitals and indent of the selected text of the active page (the editor's actions).</summary>
     Private Sub mnAMayúsculas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAMayúsculas.Click
         EnPagina(New ICSharpCode.TextEditor.Actions.ToUpperCase)
@@ -429,12 +432,14 @@ Partial Public Class frmEdit
         If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
         Accion.Execute(AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.TextArea)
     End Sub
+
     ''' <summary>Help > About: the program's title, version and copyright (FormLic).</summary>
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
         Using F As New FormLic
             F.ShowDialog(Me)
         End Using
     End Sub
+
     Private Sub cmdAddTab_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAddTab.Click
         If AC IsNot Nothing Then AC.mnAñadirPestaña.PerformClick()
     End Sub
@@ -468,6 +473,7 @@ Partial Public Class frmEdit
             AC.Rtf1(Tab).ActiveTextAreaControl.JumpTo(Y)
         End If
     End Sub
+
     ''' <summary>Insert > instruction, variable, fixed variable or jump destination: the active page's pick list at the caret.</summary>
     Private Sub mnInsertarInstrucción_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInsertarInstrucción.Click
         ListaEnPagina(frmEditor.E_AutocompleteMode.Inst)
@@ -488,6 +494,7 @@ Partial Public Class frmEdit
     Private Sub ListaEnPagina(ByVal Modo As frmEditor.E_AutocompleteMode)
         If AC IsNot Nothing AndAlso AC.CurrTabSel >= 0 Then AC.Autocomplete(AC.CurrTabSel, Modo)
     End Sub
+
     ''' <summary>Export of the active project's variables for an HMI panel (FormEasyBuilderExp).</summary>
     Private Sub ExportEasyBuilderToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportEasyBuilderToolStripMenuItem.Click
         If AC Is Nothing Then Exit Sub

@@ -84,6 +84,7 @@ Public Class ProgramTests
         Assert.Equal("Yes", Lang().GetString("vb_Si"))
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ANewProjectIsSavedAndOpensAgainFromTheRecentList()
         OnSta(AddressOf NewSaveOpen)
@@ -123,6 +124,7 @@ Public Class ProgramTests
         Assert.True(F.AC.tabCode.SelectedTab.Visible)
         F.Close()
     End Sub
+
     <Fact>
     Public Sub CompileMakesTheBinaryAndListsItsMessages()
         OnSta(AddressOf Compile)
@@ -151,6 +153,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheProgramIsSentToThePlcItIsIdentifiedAndTheProgramReceivedBack()
         OnSta(AddressOf SendReceive)
@@ -186,6 +189,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheEditMenuSelectsCutsPastesUndoesRedoesAndChangesCaseInThePage()
         OnSta(AddressOf EditMenu)
@@ -218,6 +222,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ASubroutinePageIsAddedByNameAndSavedInItsSection()
         OnSta(AddressOf SubroutinePage)
@@ -237,6 +242,7 @@ Public Class ProgramTests
         Assert.Contains("[SUBS]" & vbCrLf & "[Motor]" & vbCrLf & "RET", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ALadderProjectIsSavedReopenedAndCompiled()
         OnSta(AddressOf LadderProject)
@@ -266,6 +272,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub AMissingRecentFileAndANamelessProjectAreRefusedWithAMessage()
         OnSta(AddressOf Refusals)
@@ -299,6 +306,7 @@ Public Class ProgramTests
         Assert.Empty(F.MdiChildren)
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheMonitorShowsThePlcsValuesInTheShownTable()
         OnSta(AddressOf Monitor)
@@ -347,6 +355,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub FindAndGoToLineMoveThroughThePage()
         OnSta(AddressOf FindAndGoTo)
@@ -373,6 +382,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ASerialBusExpansionFromTheShippedListIsPlacedInTheProject()
         OnSta(AddressOf SerialExpansion)
@@ -391,6 +401,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub AVariableTypedInItsTableIsCompiledAndSaved()
         OnSta(AddressOf VariableInTable)
@@ -409,6 +420,7 @@ Public Class ProgramTests
         Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
@@ -443,6 +455,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheMonitorShowsValuesInTheLadderCells()
         OnSta(AddressOf LadderMonitor)
@@ -468,6 +481,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheToolbarBookmarksAndTheSymbolTableWorkOnThePage()
         OnSta(AddressOf BookmarksAndSymbols)
@@ -496,6 +510,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub InsertOffersTheInstructionsAndVariablesAtTheCaret()
         OnSta(AddressOf InsertLists)
@@ -521,6 +536,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub ModbusExpansionsAreEditedAndARepeatedIdRefused()
         OnSta(AddressOf ModbusExpansions)
@@ -551,6 +567,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub AlternateFunctionsAndGsmAreKeptWithTheProject()
         OnSta(AddressOf AlternateFunctions)
@@ -584,6 +601,7 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
     <Fact>
     Public Sub TheHmiExportListsTheProjectsVariablesWithTheirModbusAddresses()
         OnSta(AddressOf HmiExport)
