@@ -502,4 +502,32 @@ Partial Public Class frmEdit
         Dim F As New FormEasyBuilderExp With {.AC = AC}
         F.ShowDialog(Me)
     End Sub
+
+    ''' <summary>Insert > the instruction or the variable chosen in the menu's lists, at the caret of the active page.</summary>
+    Private Sub mnInstruccionePegar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInstruccionePegar.Click
+        PegarEnPagina(cbInstrucciones.Text)
+    End Sub
+
+    Private Sub mnPegarEQUPrg_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnPegarEQUPrg.Click
+        PegarEnPagina(cbEQU.Text)
+    End Sub
+
+    Private Sub PegarEnPagina(ByVal Texto As String)
+        If Texto = "" OrElse AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
+        With AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl
+            .Document.Insert(.Caret.Offset, Texto)
+        End With
+    End Sub
+
+    ''' <summary>The variables of the active project, to choose one to insert.</summary>
+    Private Sub mnEQUsSeleccionar_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnEQUsSeleccionar.DropDownOpening
+        If AC Is Nothing Then Exit Sub
+        AC.Grid2EQU()
+        cbEQU.Items.Clear()
+        cbEQU.Items.AddRange(AC.Cmpl.ListadoNombresEQU())
+    End Sub
+
+    Private Sub mnBuscarEQUEnTodas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarEQUEnTodas.Click
+        If AC IsNot Nothing Then AC.mnBuscarEnTodasGrid.PerformClick()
+    End Sub
 End Class

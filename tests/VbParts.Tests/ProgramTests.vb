@@ -533,6 +533,16 @@ Public Class ProgramTests
         Pick("Digital_Input_0.0")
         Assert.Contains("LD", Page.Text)
         Assert.Contains("Digital_Input_0.0", Page.Text)
+        ' The menu's instruction list and variable list paste their choice at the caret.
+        F.cbInstrucciones.Text = "MOV"
+        F.mnInstruccionePegar.PerformClick()
+        Assert.Contains("MOV", Page.Text)
+        F.mnEQUsSeleccionar.ShowDropDown()
+        F.mnEQUsSeleccionar.HideDropDown()
+        Assert.Contains("Digital_Output_0.3", F.cbEQU.Items.Cast(Of String))
+        F.cbEQU.Text = "Digital_Output_0.3"
+        F.mnPegarEQUPrg.PerformClick()
+        Assert.Contains("Digital_Output_0.3", Page.Text)
         F.AC._Modificado = False
         F.Close()
     End Sub
