@@ -632,4 +632,19 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+    <Fact>
+    Public Sub AProgramFileOpensFromTheRecentListIntoTheMainPage()
+        OnSta(AddressOf ProgramFile)
+    End Sub
+
+    Private Sub ProgramFile()
+        Dim Prog As String = Path.Combine(Path.GetTempPath(), "prog" & Guid.NewGuid.ToString("N") & ".txt")
+        File.WriteAllText(Prog, "LD i0.0" & vbCrLf & "ST q0.0" & vbCrLf & "END" & vbCrLf)
+        File.WriteAllText(AppData & "Recientes.ini", Prog & vbTab & "01/01/2026" & vbTab & "10:00" & vbCrLf)
+        Dim F As frmEdit = Start()
+        F.mnLastFile1.PerformClick()
+        Assert.Contains("ST q0.0", F.AC.Rtf1(0).Text)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
 End Class
