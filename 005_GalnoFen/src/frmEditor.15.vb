@@ -807,6 +807,27 @@ Partial Public Class frmEditor
         TE.EndUpdate()
     End Sub
 
+    ''' <summary>The page's context menu: the same clipboard and undo commands as the Edit menu.</summary>
+    Private Sub mnCopiarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnCopiarToolStripMenuItem.Click
+        Copiar()
+    End Sub
+
+    Private Sub mnCortarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnCortarToolStripMenuItem.Click
+        Cortar()
+    End Sub
+
+    Private Sub mnPegarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnPegarToolStripMenuItem.Click
+        Pegar()
+    End Sub
+
+    Private Sub mnDeshacerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnDeshacerToolStripMenuItem.Click
+        Undo()
+    End Sub
+
+    Private Sub mnRehacerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnRehacerToolStripMenuItem.Click
+        Redo()
+    End Sub
+
     ''' <summary>Copy, cut, paste, undo and redo act on the current page, whichever kind it is.</summary>
     Public Sub Copiar()
         If CurrTabSel < 0 Or CurrTabSel >= tabCode.TabPages.Count Then Exit Sub

@@ -219,6 +219,12 @@ Public Class ProgramTests
         Assert.Equal("Ld X" & vbCrLf & "St Y", Page.Text)
         F.mnIdentar.PerformClick()
         Assert.Equal(vbTab & "Ld X" & vbCrLf & vbTab & "St Y", Page.Text)
+        ' The page's context menu does the same.
+        F.SelectAllToolStripMenuItem.PerformClick()
+        F.AC.mnCortarToolStripMenuItem.PerformClick()
+        Assert.Equal("", Page.Text)
+        F.AC.mnPegarToolStripMenuItem.PerformClick()
+        Assert.Equal(vbTab & "Ld X" & vbCrLf & vbTab & "St Y", Page.Text)
         F.AC._Modificado = False
         F.Close()
     End Sub
