@@ -59,7 +59,7 @@ Partial Public Class frmEdit
         Cursor = Cursors.Default
     End Sub
 
-    ''' <summary>Compiles the active project and, when it compiled, sends it (ID 0 broadcasts).</summary>
+    ''' <summary>Compiles the active project and, when it compiled, sends it (ID 0: to the project's PLC).</summary>
     Private Sub Enviar_En_Un_Solo_Click(ByVal Baudios As Integer, ByVal ID As Integer)
         If AC Is Nothing Then Exit Sub
         CompilarToolStripMenuItem_Click(CompilarToolStripMenuItem, Nothing)
@@ -154,8 +154,7 @@ Partial Public Class frmEdit
             V = F.nmValor.Value
         End Using
         AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
-        ' The same register the monitor reads: the address plus the area's offset.
-        Dim Reg As UShort = CUShort(E.Direc + AC.Cmpl.Desc.OffsetOfArea(E.Area))
+        Dim Reg As UShort = Registro(E)
         If E.IsBool Then
             COM.Wr4xBit(IdDelPLC(), Reg, E.nBit, V <> 0)
         Else
@@ -183,10 +182,15 @@ Partial Public Class frmEdit
 
     Private MonLeyendo As Boolean
 
+    ''' <summary>A variable's register in the PLC, for the monitor's reads and its writes: the address plus its area's offset in the descriptor.</summary>
+    Private Function Registro(ByVal Eq As ClassEQU.ClassEQU.Modelo_EQU) As UShort
+        Return CUShort(Eq.Direc + AC.Cmpl.Desc.OffsetOfArea(Eq.Area))
+    End Function
+
     ''' <summary>
-    ''' One poll of the monitor: the shown table's variables are grouped into blocks of registers
-    ''' (clsMonitor.Grouping; a variable's register is its address plus its area's offset in the
-    ''' descriptor), each block is read from the PLC and each value goes to its row's monitor column.
+    ''' One poll of the monitor: the variables of the shown table and ladder cells are grouped into
+    ''' blocks of registers (clsMonitor.Grouping, Registro), each block is read from the PLC and each
+    ''' value goes to its row's monitor column or its cell.
     ''' </summary>
     Private Sub tmrMon_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles tmrMon.Elapsed
         If MonLeyendo OrElse AC Is Nothing OrElse COM Is Nothing OrElse COM.EstaEnUso Then Exit Sub
@@ -203,7 +207,7 @@ Partial Public Class frmEdit
                               If CInt(Eq.ModbusArea) = 255 Then Exit Sub
                           End If
                           Dim Tipo As clsMonitor.E_Tipo_a_leer = If(Eq.IsBool, clsMonitor.E_Tipo_a_leer.Bit, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Largo, clsMonitor.E_Tipo_a_leer.DWord, If(Eq.Talla = ClassEQU.ClassEQU.E_Talla.Real, clsMonitor.E_Tipo_a_leer.Flt, clsMonitor.E_Tipo_a_leer.Word)))
-                          Mon.AddItem(New clsMonitor.S_ItemLeer With {.Address = CUShort(Eq.Direc + AC.Cmpl.Desc.OffsetOfArea(Eq.Area)), .Tipo = Tipo, .nBit = Eq.nBit, .Cell_X = X, .Cell_Y = Y, .IsLadder = EnLadder})
+                          Mon.AddItem(New clsMonitor.S_ItemLeer With {.Address = Registro(Eq), .Tipo = Tipo, .nBit = Eq.nBit, .Cell_X = X, .Cell_Y = Y, .IsLadder = EnLadder})
                       End Sub
         If G IsNot Nothing Then
             For Each R As DataGridViewRow In G.Rows
@@ -212,7 +216,8 @@ Partial Public Class frmEdit
         End If
         ' The shown cells of a ladder page, by their first argument.
         If Ldr IsNot Nothing Then
-            Ldr.MonitorOn = True
+            ' Turning the monitor mode on redraws the whole ladder, so only once.
+            If Not Ldr.MonitorOn Then Ldr.MonitorOn = True
             Dim V As New ClassLadder.LadderControl.S_DrawFromTo With {.RowEnd = 59, .ColEnd = 19}
             ' Mono marks no cell as displayed, and VisibleCells needs the first one: then the first rows are read.
             Try : V = Ldr.VisibleCells : Catch ex As NullReferenceException : End Try
@@ -228,25 +233,25 @@ Partial Public Class frmEdit
         Mon.Grouping()
         Try
             For Each Grp As clsMonitor.s_Group In Mon.Groups
-            Dim D As Short() = Envia.Leer(IdDelPLC(), Grp.Address, Grp.Quantity)
-            If D Is Nothing Then Exit For
-            For Each It As clsMonitor.S_ItemLeer In Grp.Items
-                Dim k As Integer = It.Address - Grp.Address
-                Dim W As Integer = D(k) And &HFFFF
-                Dim L As Integer = If(k + 1 < D.Length, W Or (CInt(D(k + 1)) << 16), W)
-                Dim Txt As String
-                Select Case It.Tipo
-                    Case clsMonitor.E_Tipo_a_leer.Bit : Txt = ((W >> It.nBit) And 1).ToString
-                    Case clsMonitor.E_Tipo_a_leer.DWord : Txt = L.ToString
-                    Case clsMonitor.E_Tipo_a_leer.Flt : Txt = BitConverter.ToSingle(BitConverter.GetBytes(L), 0).ToString
-                    Case Else : Txt = CShort(D(k)).ToString
-                End Select
-                If It.IsLadder Then
-                    Ldr.CellMon(It.Cell_Y, It.Cell_X) = New ClassLadder.LadderControl.MonitorData With {.Value = Txt, .IsGood = True}
-                Else
-                    G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
-                End If
-            Next
+                Dim D As Short() = Envia.Leer(IdDelPLC(), Grp.Address, Grp.Quantity)
+                If D Is Nothing Then Exit For
+                For Each It As clsMonitor.S_ItemLeer In Grp.Items
+                    Dim k As Integer = It.Address - Grp.Address
+                    Dim W As Integer = D(k) And &HFFFF
+                    Dim L As Integer = If(k + 1 < D.Length, W Or (CInt(D(k + 1)) << 16), W)
+                    Dim Txt As String
+                    Select Case It.Tipo
+                        Case clsMonitor.E_Tipo_a_leer.Bit : Txt = ((W >> It.nBit) And 1).ToString
+                        Case clsMonitor.E_Tipo_a_leer.DWord : Txt = L.ToString
+                        Case clsMonitor.E_Tipo_a_leer.Flt : Txt = BitConverter.ToSingle(BitConverter.GetBytes(L), 0).ToString
+                        Case Else : Txt = CShort(D(k)).ToString
+                    End Select
+                    If It.IsLadder Then
+                        Ldr.CellMon(It.Cell_Y, It.Cell_X) = New ClassLadder.LadderControl.MonitorData With {.Value = Txt, .IsGood = True}
+                    Else
+                        G.Rows(It.Cell_Y).Cells(frmEditor.e_ColsVars.Mon).Value = Txt
+                    End If
+                Next
             Next
             If G IsNot Nothing Then BigMon(G)
         Finally
@@ -256,8 +261,9 @@ Partial Public Class frmEdit
 
     ''' <summary>A big display of one monitored variable (FormBigMon), on the selected row; the monitor's polls feed it.</summary>
     Private Sub mnDisplayGrande_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnDisplayGrande.Click
-        If AC Is Nothing OrElse AC.GetActive_VarGrd() Is Nothing Then Exit Sub
+        If AC Is Nothing Then Exit Sub
         Dim G As DataGridView = AC.GetActive_VarGrd()
+        If G Is Nothing Then Exit Sub
         If fBigMs Is Nothing Then fBigMs = New List(Of FormBigMon)
         fBigM = New FormBigMon
         fBigM.nmRow.Minimum = 1
