@@ -206,6 +206,8 @@ Public Class FormAddAsEQU
             Else
                 nmb = Nombre & xxx
             End If
+            ' One name with no numbering start (StartDir < 0: a name the ladder uses) is declared as it is.
+            If StartDir < 0 And Cantidad = 1 Then nmb = Nombre
 
             ' Items take consecutive addresses from Dirección, and 32-bit and Real sizes double
             ' the result. For example, Dirección 10 and i = 3 give 12, or 24 for lng.

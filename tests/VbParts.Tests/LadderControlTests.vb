@@ -1,4 +1,4 @@
-Imports System.Reflection
+﻿Imports System.Reflection
 Imports ClassLadder
 Imports ClassLadder.LadderControl
 
@@ -31,18 +31,8 @@ Public Class LadderControlTests
         Return L.Blocks(Net).Item(X, Y)
     End Function
 
-    ' The grid's own mouse events, as a click at (X, Y) inside the cell raises them.
     Private Sub ClickCell(Col As Integer, Row As Integer, X As Integer, Y As Integer)
-        Dim G As DataGridView = L.LadderGrid
-        Dim E As New DataGridViewCellMouseEventArgs(Col, Row, X, Y, New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0))
-        For Each Ev In {"OnCellMouseDown", "OnCellMouseUp"}
-            GetType(DataGridView).GetMethod(Ev, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G, {E})
-        Next
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G, {New DataGridViewCellEventArgs(Col, Row)})
-    End Sub
-
-    Private Shared Sub PressKey(C As Control, K As Keys)
-        C.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
+        PlcHelpers.ClickCell(L.LadderGrid, Col, Row, X, Y)
     End Sub
 
     <Fact>

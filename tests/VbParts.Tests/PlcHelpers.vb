@@ -1,4 +1,4 @@
-Imports System.Net
+﻿Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 
@@ -50,5 +50,18 @@ Public Module PlcHelpers
                                  Act(F)
                              End Sub
         Tmr.Start()
+    End Sub
+
+    ' The grid's own mouse events, as a click at (X, Y) inside the cell raises them.
+    Public Sub ClickCell(G As DataGridView, Col As Integer, Row As Integer, X As Integer, Y As Integer)
+        Dim E As New DataGridViewCellMouseEventArgs(Col, Row, X, Y, New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0))
+        For Each Ev In {"OnCellMouseDown", "OnCellMouseUp"}
+            GetType(DataGridView).GetMethod(Ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {E})
+        Next
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {New DataGridViewCellEventArgs(Col, Row)})
+    End Sub
+
+    Public Sub PressKey(C As Control, K As Keys)
+        C.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
     End Sub
 End Module

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports GalnoFen
 
 ''' <summary>The program (005): its main window as the program starts it.</summary>
@@ -250,20 +250,67 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub ALadderProjectIsSavedReopenedAndCompiled()
-        OnSta(AddressOf LadderProject)
+    Public Sub ANetworkDrawnOnTheLadderPageIsSavedReopenedAndCompiled()
+        OnSta(AddressOf LadderDrawn)
     End Sub
 
-    Private Sub LadderProject()
+    Private Sub LadderDrawn()
         Dim F As frmEdit = Start()
         Dim Dir As String = NewProject(F, Nothing, True)
         Dim L As ClassLadder.LadderControl = F.AC.Ldr1(0)
         Assert.Same(L, F.AC.tabCode.TabPages(0).Controls(0))
+        ' An argument is typed in place: a click on its area, the name, Enter.
+        Dim SetArg = Sub(Col As Integer, Arg As Integer, Name As String)
+                         L.SeleccionarCelda(New Point(Col, 1))
+                         Dim Area As Rectangle = CType(L.LadderGrid(Col, 1).Tag, ClassLadder.LadderControl.CellLink).Areas(Arg)
+                         ClickCell(L.LadderGrid, Col, 1, Area.X + 2, Area.Y + 2)
+                         L.cbArgs.Text = Name
+                         PressKey(L.cbArgs, Keys.Enter)
+                     End Sub
+        SetArg(1, 0, "Digital_Input_0.0")
+        ' A coil's new name is declared through FormAddAsEQU, under that name, in the marks table.
+        Answer(Of FormAddAsEQU)(Sub(D)
+                                    D.opBool.Checked = True
+                                    D.cbBit.Text = "0"
+                                    D.cmdAdd.PerformClick()
+                                End Sub)
+        SetArg(9, 0, "Motor")
+        L.SeleccionarCelda(New Point(3, 1))
+        L.cmdInsRight.PerformClick()
+        SetArg(3, 0, "Digital_Input_0.1")
+        Answer(Of ClassLadder.FormEditType)(Sub(D)
+                                                D.lstvVar.Items.Cast(Of ListViewItem).First(Function(I) I.Text = "TON").Selected = True
+                                                D.cmdOk.PerformClick()
+                                            End Sub)
+        L.SeleccionarCelda(New Point(5, 1))
+        L.cmdInsBlk.PerformClick()
+        SetArg(5, 0, "0")
+        SetArg(5, 1, "100")
+        Assert.Equal("Motor", CStr(F.AC.grdM.Rows(0).Cells(0).Value))
+        Dim Drawn As String = L.BlocksToIL(0)
+        Assert.Contains("LD Digital_Input_0.0 #@;0;0;9;0" & vbCrLf & "AND Digital_Input_0.1 #@;0;0;7;0" & vbCrLf & "TON 0,100 #@;0;0;5;0" & vbCrLf & "ST Motor #@;0;0;1;0", Drawn)
         F.mnSave.PerformClick()
-        Assert.Contains("<type:ldr2>", File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("Motor = m0.0", File.ReadAllText(Dir & "P1.cp1"))
         F.AC.Close()
         F.mnLastFile1.PerformClick()
-        Assert.NotNull(F.AC.Ldr1(0))
+        Assert.Equal(Drawn, F.AC.Ldr1(0).BlocksToIL(0))
+        F.CompilarToolStripMenuItem.PerformClick()
+        Dim Msgs As String = String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
+        Assert.True(F.AC._Compilado, Msgs)
+        ' LD, AND, TON with its two constants, ST.
+        Assert.Contains("Code: 18 bytes", Msgs)
+        Assert.True(File.Exists(Dir & "cmpl.bin"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ALadderErrorIsListedAndLeadsToItsCell()
+        OnSta(AddressOf LadderError)
+    End Sub
+
+    Private Sub LadderError()
+        Dim F As frmEdit = Start()
+        NewProject(F, Nothing, True)
         ' The new network's contact and coil (v0, v1) reach the compiler as instruction list, which refuses their word operands.
         F.CompilarToolStripMenuItem.PerformClick()
         Dim Msgs As String = String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
@@ -273,8 +320,8 @@ Public Class ProgramTests
         Dim Lst As ListBox = F.AC.lstCmpl
         Lst.SelectedIndex = Lst.Items.Cast(Of Object).ToList.FindIndex(Function(M) M.ToString.StartsWith("Row_") And M.ToString.Contains("LD - v0"))
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Lst, {EventArgs.Empty})
-        Dim L2 As ClassLadder.LadderControl = F.AC.Ldr1(0)
-        Assert.Equal("v0", L2.LdrItmArgs(L2.CurrentRow, L2.CurrentCol)(0))
+        Dim L As ClassLadder.LadderControl = F.AC.Ldr1(0)
+        Assert.Equal("v0", L.LdrItmArgs(L.CurrentRow, L.CurrentCol)(0))
         F.AC._Modificado = False
         F.Close()
     End Sub
