@@ -412,6 +412,8 @@ Partial Public Class frmEdit
             AC.Prj.SubInt = .SubInt
             AC.Prj.TipoArchivoProyecto = .TipoArchivoProyecto
         End With
+        ' Save As titled the window with the copy's name.
+        AC.Text = AC.Prj.NombreProyecto
 
 
     End Sub

@@ -530,7 +530,7 @@ Partial Public Class frmEditor
         Try
             File.WriteAllText(FileName, S.ToString, New UTF8Encoding(True))
         Catch ex As Exception
-            AddCmpMsg("(X) " & Language.GetString("vb_noPuedeGuardar") & " " & ex.Message, False)
+            AddCmpMsg("(X) " & String.Format(Language.GetString("vb_noPuedeGuardar"), FileName) & " " & ex.Message, False)
             Return False
         End Try
         If Not Copia Then

@@ -64,4 +64,14 @@ Public Module PlcHelpers
     Public Sub PressKey(C As Control, K As Keys)
         C.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
     End Sub
+
+    ''' <summary>Answers the next file dialog (Mono's own window) with Name, typed in its name box and confirmed.</summary>
+    Public Sub AnswerFile(Name As String)
+        Answer(Of Form)(Sub(D)
+                            Dim Dlg As Object = D.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D)
+                            Dim Part = Function(N As String) GetType(FileDialog).GetField(N, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dlg)
+                            CType(Part("fileNameComboBox"), ComboBox).Text = Name
+                            CType(Part("openSaveButton"), Button).PerformClick()
+                        End Sub, "DialogForm")
+    End Sub
 End Module

@@ -126,6 +126,57 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsAndSaveACopyWriteWhereTheDialogSaysAndOpenReadsItBack()
+        OnSta(AddressOf SaveAsCopyOpen)
+    End Sub
+
+    Private Sub SaveAsCopyOpen()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "LD X" & vbCrLf & "OUT Y")
+        F.AC.MekeChanged(0)
+        AnswerFile(Dir & "Otro.cp1")
+        F.mnSaveAs.PerformClick()
+        Assert.True(File.Exists(Dir & "Otro.cp1"))
+        Assert.Equal("Otro.cp1", F.AC.Text)
+        ' The copy is written, and the window stays on the project.
+        AnswerFile(Dir & "Copia.cp1")
+        F.mnSaveCopy.PerformClick()
+        Assert.Equal(File.ReadAllText(Dir & "Otro.cp1"), File.ReadAllText(Dir & "Copia.cp1"))
+        Assert.Equal("Otro.cp1", F.AC.Prj.NombreProyecto)
+        Assert.Equal("Otro.cp1", F.AC.Text)
+        F.AC.Close()
+        AnswerFile(Dir & "Copia.cp1")
+        F.OpenToolStripMenuItem.PerformClick()
+        Assert.Equal("Copia.cp1", F.AC.Text)
+        Assert.Equal("LD X" & vbCrLf & "OUT Y" & vbCrLf, F.AC.Rtf1(0).Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SavingWhereTheProjectCannotBeWrittenSaysSoAndAMissingFolderAsksWhere()
+        OnSta(AddressOf SaveErrors)
+    End Sub
+
+    Private Sub SaveErrors()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        F.AC.MekeChanged(0)
+        ' A folder where the project's file should go.
+        Directory.CreateDirectory(Dir & "P1.cp1")
+        F.mnSave.PerformClick()
+        Assert.Contains(F.AC.lstCmpl.Items.Cast(Of Object), Function(M) M.ToString.StartsWith("(X)") And M.ToString.Contains(Dir & "P1.cp1"))
+        Assert.True(F.AC._Modificado)
+        Directory.Delete(Dir, True)
+        Dim Other As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Other)
+        AnswerFile(Path.Combine(Other, "P1.cp1"))
+        F.mnSave.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Other, "P1.cp1")))
+        Assert.False(F.AC._Modificado)
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub CompileMakesTheBinaryAndListsItsMessages()
         OnSta(AddressOf Compile)
     End Sub
@@ -244,8 +295,19 @@ Public Class ProgramTests
         F.AC.mnAñadirPestaña.PerformClick()
         Assert.Equal({"Main", "Motor"}, F.AC.tabCode.TabPages.Cast(Of TabPage).Select(Function(T) T.Text))
         F.AC.Rtf1(1).Text = "RET"
+        ' Renamed, the page's calls follow it.
+        Answer(Of FormCambiaNombresSubs)(Sub(D)
+                                             D.dgvTabs.CurrentCell = D.dgvTabs(0, 0)
+                                             D.dgvTabs.BeginEdit(True)
+                                             D.dgvTabs.EditingControl.Text = "Bomba"
+                                             D.dgvTabs.EndEdit()
+                                             D.cmdAceptar.PerformClick()
+                                         End Sub)
+        F.AC.mnCambiarNombreTab.PerformClick()
+        Assert.Equal("Bomba", F.AC.tabCode.TabPages(1).Text)
+        Assert.StartsWith("CAL Bomba", F.AC.Rtf1(0).Text)
         F.mnSave.PerformClick()
-        Assert.Contains("[SUBS]" & vbCrLf & "[Motor]" & vbCrLf & "RET", File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("[SUBS]" & vbCrLf & "[Bomba]" & vbCrLf & "RET", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
 
