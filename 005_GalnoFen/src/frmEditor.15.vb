@@ -261,13 +261,14 @@ Partial Public Class frmEditor
                 AddHandler Ldr.MouseEnter, AddressOf Rtf1_MouseEnter
                 Page.Controls.Add(Ldr)
             Case e_TipoCodigo.Txt
-                Doc = New RichTextBox With {.Dock = DockStyle.Fill, .AcceptsTab = True}
+                Doc = New RichTextBox With {.Dock = DockStyle.Fill, .AcceptsTab = True, .ContextMenuStrip = ContextMenuDoc}
                 AddHndlr2(Doc)
                 Page.Controls.Add(Doc)
             Case Else
                 Rtf = New TextEditorControl With {.Dock = DockStyle.Fill, .Font = New Font("Courier New", GL.SizeOfFont)}
                 If GL.DescriptorFile <> "" Then SetyntaxFile(GL.DescriptorFile)
                 Rtf.Document.FoldingManager.FoldingStrategy = New RegionFoldingStrategy()
+                Rtf.ContextMenuStrip = ContextMenuRtf1
                 AddHndlr(Rtf)
                 Page.Controls.Add(Rtf)
         End Select
@@ -401,6 +402,50 @@ Partial Public Class frmEditor
         _dgv_LastAction = e_dgv_LastAction.EndEdit
         ' Checked once the edited value is in the cell (Mono raises this event before it puts it there).
         BeginInvoke(New Action(Of DataGridView, Integer, Integer)(AddressOf FinDeEdicion), sender, e.RowIndex, e.ColumnIndex)
+    End Sub
+
+    ''' <summary>A click in a variable table makes it and its row the ones the table's menu and keys work on.</summary>
+    Private Sub Grids_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdV.CellClick, grdM.CellClick, grdI.CellClick, grdQ.CellClick, grdAI.CellClick, grdAQ.CellClick, grdSM.CellClick, grdTP.CellClick, grdCT.CellClick, grdCte.CellClick
+        EQU_GridSel = CType(sender, DataGridView)
+        _dgv_DgvMouseDown = EQU_GridSel
+        _dgv_RowMouseDown = e.RowIndex
+    End Sub
+
+    ''' <summary>Ctrl+C, Ctrl+X, Ctrl+V and Delete in a variable table copy, cut, paste and delete its variables as its menu does.</summary>
+    Private Sub Grids_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles grdV.KeyDown, grdM.KeyDown, grdI.KeyDown, grdQ.KeyDown, grdAI.KeyDown, grdAQ.KeyDown, grdSM.KeyDown, grdTP.KeyDown, grdCT.KeyDown, grdCte.KeyDown
+        Select Case e.KeyData
+            Case Keys.Control Or Keys.C : mnCopiarEQU_Click(mnCopiarEQU, Nothing)
+            Case Keys.Control Or Keys.X : mnCortarEQU_Click(mnCortarEQU, Nothing)
+            Case Keys.Control Or Keys.V : mnPegarEQU_Click(mnPegarEQU, Nothing)
+            Case Keys.Delete : mnEliminarEQU_Click(mnEliminarEQU, Nothing)
+            Case Else : Exit Sub
+        End Select
+        e.Handled = True
+    End Sub
+
+    Private Sub Grids_RowsRemoved(ByVal sender As Object, ByVal e As DataGridViewRowsRemovedEventArgs) Handles grdV.RowsRemoved, grdM.RowsRemoved, grdI.RowsRemoved, grdQ.RowsRemoved, grdAI.RowsRemoved, grdAQ.RowsRemoved, grdSM.RowsRemoved, grdTP.RowsRemoved, grdCT.RowsRemoved, grdCte.RowsRemoved
+        ' Not while a load or a refill empties the tables, nor while their columns are made.
+        If _Cargando Or LockGrd Or Not IsHandleCreated Then Exit Sub
+        _dgv_LastAction = e_dgv_LastAction.RowsRemoved
+        MekeChanged(0)
+    End Sub
+
+    Private Sub Grids_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles grdV.MouseEnter, grdM.MouseEnter, grdI.MouseEnter, grdQ.MouseEnter, grdAI.MouseEnter, grdAQ.MouseEnter, grdSM.MouseEnter, grdTP.MouseEnter, grdCT.MouseEnter, grdCte.MouseEnter
+        RightPanel_Autocerrado()
+    End Sub
+
+    ''' <summary>The page menu's find of a variable: the selected text, or the word at the caret, in the tables.</summary>
+    Private Sub mnBuscarEQU_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarEQU.Click
+        Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
+        If S = "" Then S = GetWordUnderCursor(-1).Text
+        If S <> "" Then BuscaEquGrid(S)
+    End Sub
+
+    ''' <summary>The page menu's find of the selected text (or the word at the caret) in every page.</summary>
+    Private Sub mnBuscarTextoEnTodas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarTextoEnTodas.Click
+        Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
+        If S = "" Then S = GetWordUnderCursor(-1).Text
+        BuscarTextoEnTodos(S)
     End Sub
 
     Private Sub FinDeEdicion(ByVal G As DataGridView, ByVal Fila As Integer, ByVal Col As Integer)

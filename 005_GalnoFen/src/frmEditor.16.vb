@@ -780,11 +780,54 @@ Partial Public Class frmEditor
         Me.wbHlp.Visible = False
         ' The pick list (Autocomplete) is placed and shown at the caret when asked for.
         Me.lstAC.Visible = False
+        ' The menus hold the items their handlers and Opening events work on; an item with no caption shows its name.
+        Me.ContextMenuRtf1.Items.AddRange(New ToolStripItem() {Me.mnDeshacerToolStripMenuItem, Me.mnRehacerToolStripMenuItem, Me.ToolStripSeparator1, Me.mnCortarToolStripMenuItem, Me.mnCopiarToolStripMenuItem, Me.mnPegarToolStripMenuItem, Me.ToolStripSeparator2, Me.mnComentarSelecto, Me.mnRemoverComentario, Me.mnAlternarMarcador, Me.mnBMSiguiente, Me.mnBMAnterior, Me.mnBMBorrarTodos, Me.ToolStripSeparator3, Me.mnAgregarComoEQU, Me.mnBuscarEQU, Me.mnInspeccionarEQU, Me.mnInspeccionarEQUsFijos, Me.mnBuscarTextoEnTodas, Me.mnBuscarEnInstrucciones, Me.mnAñadirAPorcionesDeCódigo})
+        Me.ContextMenuTABs.Items.AddRange(New ToolStripItem() {Me.mnAñadirPestaña, Me.mnCambiarNombreTab, Me.mnCambiarFunción, Me.mnCerrar})
+        Me.mnVerMonComo.DropDownItems.AddRange(New ToolStripItem() {Me.mnDecView, Me.mnHexView, Me.mnBinView, Me.mnTextoView, Me.mnFormatoComaFlotante})
+        Me.mnCambiarTipoASelectas.DropDownItems.AddRange(New ToolStripItem() {Me.mnTodasTipo_int_16, Me.mnTodasTipo_bool, Me.mnTodasTipo_int_32, Me.mnTodasTipo_real})
+        Me.mnResaltado.DropDownItems.AddRange(New ToolStripItem() {Me.mnMarcarAmarillo, Me.mnMarcarOro, Me.mnMarcarNaranja, Me.mnMarcarFucsia, Me.mnMarcarCyan, Me.mnMarcarLime, Me.mnMarcarRed, Me.mnMarcarLGray, Me.mnMarcarPink, Me.mnMarcarVioleta, Me.mnMarcarCeleste, Me.mnMarcarVerde, Me.mnMarcarAzul, Me.mnMarcarDiarrea, Me.mnMarcarMarron, Me.mnMarcarNegro, Me.ToolStripSeparator4, Me.mnDesmarcarColor, Me.mnDesmarcarColorTodos})
+        Me.mnExtrasVars.DropDownItems.AddRange(New ToolStripItem() {Me.mnCopiarTodosVars, Me.mnEliminarTodasVars, Me.mnInserarAI_ROM, Me.mnExportarEQUs, Me.mnInspeccionarEQUs2})
+        Me.cmsDtGrid.Items.AddRange(New ToolStripItem() {Me.mn_EQU_INF, Me.ToolStripSeparator5, Me.mnCortarEQU, Me.mnCopiarEQU, Me.mnPegarEQU, Me.mnEliminarEQU, Me.mnCopiarTextoCelda, Me.ToolStripSeparator6, Me.mnSubirEQU, Me.mnBajarEQU, Me.mnAñadirVariablesAEsteSector, Me.mnReasignarDireccionesdesde0, Me.mnReasignarDireccionesDesdeLaVariableSelecta, Me.mnCambiarTipoASelectas, Me.mnVerMonComo, Me.mnResaltado, Me.mnModificarEscalado, Me.ToolStripSeparator8, Me.mnInsThisEquInCode, Me.mnBuscarEnTodasGrid, Me.mnExtrasVars})
+        Me.cmsLstCmpl.Items.AddRange(New ToolStripItem() {Me.mnCopiarLstCmpl, Me.mnCopiarTodaLaListaLstCmpl, Me.mnLimpiarLstCmpl})
+        Me.cmsSnippets.Items.AddRange(New ToolStripItem() {Me.mnSnippetInsert, Me.ToolStripSeparator7, Me.mnSnippetDelete})
+        Me.cmsTVInst.Items.AddRange(New ToolStripItem() {Me.mnTVInst_Inf, Me.mnTVInst_hlp, Me.mnTVInst_Cpy})
+        Me.cmsBaudiosMon.Items.AddRange(New ToolStripItem() {Me.mnBaudiosMon4800, Me.mnBaudiosMon9600, Me.mnBaudiosMon14400, Me.mnBaudiosMon19200, Me.mnBaudiosMon38400})
+        Me.mnDocColorTexto.DropDownItems.AddRange(New ToolStripItem() {Me.mnDocColorFrente, Me.mnDocColorFondo})
+        Me.mnDocEstilo.DropDownItems.AddRange(New ToolStripItem() {Me.mnDocNormal, Me.mnDocNegrita, Me.mnDocItálica, Me.mnDocSubrayado, Me.mnDocTachado})
+        Me.mnDocFormatoDelTexto.DropDownItems.AddRange(New ToolStripItem() {Me.mnDocAlineadoIzquierda, Me.mnDocAlineadoCentro, Me.mnDocAlineadoDerecha, Me.mnDocViñieta, Me.mnDocTipografía})
+        ' The symbols type their own caption.
+        Dim Simbolos As ToolStripMenuItem() = {Me.mnDoc_menos, Me.mnDoc_I, Me.mnDoc_mas, Me.mnDoc_r, Me.mnDoc_r180, Me.mnDoc_L, Me.mnDoc_L180, Me.mnDoc_T, Me.mnDoc_T180, Me.mnDoc_T90, Me.mnDoc_T270, Me.mnDoc_Up, Me.mnDoc_Do, Me.mnDoc_Le, Me.mnDoc_ri}
+        For k As Integer = 0 To Simbolos.Length - 1
+            Simbolos(k).Text = "─│┼┌┘└┐┬┴┤├↑↓←→".Substring(k, 1)
+        Next
+        Me.SímbolosToolStripMenuItem.DropDownItems.AddRange(Simbolos)
+        Me.ContextMenuDoc.Items.AddRange(New ToolStripItem() {Me.mnDocCortar, Me.mnDocCopiar, Me.mnDocPegar, Me.ToolStripSeparator9, Me.mnDocColorTexto, Me.mnDocEstilo, Me.mnDocAMayúscula, Me.mnDocAMinúscula, Me.mnDocFormatoDelTexto, Me.SímbolosToolStripMenuItem})
+        ' The HMI menu editor joins the main window's Edit menu while the project is active.
+        Me.mnEdit.Text = "Edit"
+        Me.mnEdit.MergeAction = MergeAction.MatchOnly
+        Me.mnEdit.DropDownItems.Add(Me.mnMenuEdit)
+        Me.MenuStrip1.Items.Add(Me.mnEdit)
+        Me.MainMenuStrip = Me.MenuStrip1
+        For Each M As ToolStrip In New ToolStrip() {Me.ContextMenuRtf1, Me.ContextMenuTABs, Me.cmsDtGrid, Me.cmsLstCmpl, Me.cmsSnippets, Me.cmsTVInst, Me.cmsBaudiosMon, Me.ContextMenuDoc, Me.MenuStrip1}
+            PonerTextos(M.Items)
+        Next
+        Me.tabCode.ContextMenuStrip = Me.ContextMenuTABs
+        Me.Rtf_1.ContextMenuStrip = Me.ContextMenuRtf1
+        Me.trvInst.ContextMenuStrip = Me.cmsTVInst
+        Me.lstSnipets.ContextMenuStrip = Me.cmsSnippets
+        Me.nmBaudiosMon.ContextMenuStrip = Me.cmsBaudiosMon
         Me.Controls.Add(Me.pnlRightPanel)
         Me.Controls.Add(Me.scEditor)
         Me.Controls.Add(Me.wbHlp)
         Me.Controls.Add(Me.MenuStrip1)
         Me.ResumeLayout(False)
+    End Sub
+
+    Private Shared Sub PonerTextos(ByVal Items As ToolStripItemCollection)
+        For Each I As ToolStripItem In Items
+            If I.Text = "" Then I.Text = I.Name.Replace("ToolStripMenuItem", "").Replace("mn", "")
+            If TypeOf I Is ToolStripMenuItem Then PonerTextos(CType(I, ToolStripMenuItem).DropDownItems)
+        Next
     End Sub
 
     ''' <summary>

@@ -201,6 +201,13 @@ Public Class ProgramTests
         F.CompilarToolStripMenuItem.PerformClick()
         Assert.False(F.AC._Compilado)
         Assert.Contains(F.AC.lstCmpl.Items.Cast(Of Object), Function(M) M.ToString.Contains("FOO"))
+        ' The caret is left on the bad line, and a double click on the message brings it back there.
+        Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
+        Dim Lst As ListBox = F.AC.lstCmpl
+        Lst.SelectedIndex = Lst.Items.Cast(Of Object).ToList.FindIndex(Function(M) M.ToString.Contains("FOO"))
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Lst, {EventArgs.Empty})
+        Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -533,6 +540,40 @@ Public Class ProgramTests
         Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
         F.mnSave.PerformClick()
         Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VariablesAreAddedAsARangeDeletedAndPastedIntoAnotherProject()
+        OnSta(AddressOf VariableRange)
+    End Sub
+
+    Private Sub VariableRange()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        F.AC.tabVars.SelectedIndex = 0
+        Dim G As DataGridView = F.AC.grdV
+        Answer(Of FormAddAsEQU)(Sub(D)
+                                    D.nmCantidad.Value = 3
+                                    D.cmdAdd.PerformClick()
+                                End Sub)
+        F.AC.mnAñadirVariablesAEsteSector.PerformClick()
+        Dim Names = Function(Grd As DataGridView) Grd.Rows.Cast(Of DataGridViewRow).Where(Function(R) Not R.IsNewRow).Select(Function(R) CStr(R.Cells(0).Value) & "=" & CStr(R.Cells(1).Value)).ToArray
+        Assert.Equal({"V0_var=0", "V1_var=1", "V2_var=2"}, Names(G))
+        F.AC._Modificado = False
+        G.CurrentCell = G(0, 1)
+        PressKey(G, Keys.Delete)
+        Assert.Equal({"V0_var=0", "V2_var=2"}, Names(G))
+        Assert.True(F.AC._Modificado)
+        G.CurrentCell = G(0, 1)
+        PressKey(G, Keys.Control Or Keys.C)
+        F.AC._Modificado = False
+        F.AC.Close()
+        NewProject(F, "END")
+        F.AC.tabVars.SelectedIndex = 0
+        PressKey(F.AC.grdV, Keys.Control Or Keys.V)
+        Assert.Equal({"V2_var=2"}, Names(F.AC.grdV))
+        F.AC._Modificado = False
         F.Close()
     End Sub
 
