@@ -100,6 +100,12 @@ Partial Public Class Compila
         If Integer.TryParse(ar(5), N) Then EQ.Ver_B_color = N
         If Integer.TryParse(ar(6), N) Then EQ.Ver_F_color = N
         If Integer.TryParse(ar(7), N) Then EQ.DecFlt = CShort(N)
+        ' An analog input's scaling: its constants KS, KM and ZS and its sensor.
+        Dim K As Single
+        If Single.TryParse(ar(8), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, K) Then EQ.KS.Sng0 = K
+        If Single.TryParse(ar(9), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, K) Then EQ.KM.Sng0 = K
+        If Single.TryParse(ar(10), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, K) Then EQ.ZS.Sng0 = K
+        If ar(11) <> "" Then EQ.Sensor = ar(11)
         Return EquTable.AddEQU(EQ).Res
     End Function
 End Class

@@ -144,7 +144,10 @@ Partial Public Class frmEditor
         For Each Bad As String In {vbCr, vbLf, "¨", "=", "[", "]"}
             Desc = Desc.Replace(Bad, "")
         Next
-        Return Cmpl.EQU.NombreEQU(i) & " = " & Addr & "¨" & Tipo & "¨" & Desc & "¨" & CInt(E.Ver_como) & "¨" & E.Ver_B_color & "¨" & E.Ver_F_color & "¨" & E.DecFlt & "¨"
+        Dim Linea As String = Cmpl.EQU.NombreEQU(i) & " = " & Addr & "¨" & Tipo & "¨" & Desc & "¨" & CInt(E.Ver_como) & "¨" & E.Ver_B_color & "¨" & E.Ver_F_color & "¨" & E.DecFlt & "¨"
+        ' An analog input also keeps its scaling (KS, KM, ZS) and sensor.
+        If E.Area = Area_de_EQU.AI Then Linea &= String.Join("¨", {E.KS.Sng0, E.KM.Sng0, E.ZS.Sng0}.Select(Function(K) K.ToString(Globalization.CultureInfo.InvariantCulture))) & "¨" & E.Sensor & "¨"
+        Return Linea
     End Function
 
     ''' <summary>The project's variables to a file, one [SECTION EQU] line each.</summary>
@@ -346,7 +349,7 @@ Partial Public Class frmEditor
         Return 0
     End Function
 
-    ''' <summary>Shows the PLC (CPU and ROM) in the configuration tab and takes its descriptor.</summary>
+    ''' <summary>Shows the PLC (CPU and ROM) and the project's ports in the configuration tab and takes its descriptor.</summary>
     Public Sub SetPLC(ByVal CPU As String, ByVal ROM As String)
         If Not cbCPU.Items.Contains(CPU) Then cbCPU.Items.Add(CPU)
         cbCPU.Text = CPU
@@ -354,6 +357,17 @@ Partial Public Class frmEditor
         cbROMPLC.Text = ROM
         SetyntaxFile(GL.RutaApp & CPU & "_ROM_" & ROM & ".dsc")
         ExpM.SetDescriptor(Cmpl.Desc) : ExpP.SetDescriptor(Cmpl.Desc) : ExpS.SetDescriptor(Cmpl.Desc)
+        ' The ROM's fixed variables (the SM table) come with its descriptor.
+        Equs2Grid(CType(64, e_VarArea))
+        ' The project's parity and stop bits of COM2-4 (none and 1 unless it says otherwise), and its program's password.
+        Dim Paridad As RadioButton() = {opParN, opParO, opParE, opParN3, opParO3, opParE3, opParN4, opParO4, opParE4}
+        Dim Parada As RadioButton() = {opStpb1, opStpb2, opStpb13, opStpb23, opStpb14, opStpb24}
+        Dim Par As String() = {Prj.ParCOM2, Prj.ParCOM3, Prj.ParCOM4}, Stp As String() = {Prj.StpCOM2, Prj.StpCOM3, Prj.StpCOM4}
+        For k As Integer = 0 To 2
+            Paridad(3 * k + Math.Max(0, "noe".IndexOf((LCase(Par(k)) & "n").Substring(0, 1)))).Checked = True
+            Parada(2 * k + If(Stp(k) = "2", 1, 0)).Checked = True
+        Next
+        nmPassPrg.Value = Prj.ProgPass
     End Sub
 
     ''' <summary>A model chosen in the configuration tab lists its ROMs (the descriptors <model>_ROM_<rom>.dsc beside the program) and takes the last.</summary>
@@ -446,6 +460,15 @@ Partial Public Class frmEditor
         Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
         If S = "" Then S = GetWordUnderCursor(-1).Text
         BuscarTextoEnTodos(S)
+    End Sub
+
+    ''' <summary>A port's delay takes digits only, and is selected whole when entered.</summary>
+    Private Sub txtDemCom_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtDemCom1.KeyPress, txtDemCom2.KeyPress, txtDemCom3.KeyPress, txtDemCom4.KeyPress
+        If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then e.Handled = True
+    End Sub
+
+    Private Sub txtDemCom_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles txtDemCom1.Enter, txtDemCom2.Enter, txtDemCom3.Enter, txtDemCom4.Enter
+        CType(sender, TextBox).SelectAll()
     End Sub
 
     Private Sub FinDeEdicion(ByVal G As DataGridView, ByVal Fila As Integer, ByVal Col As Integer)

@@ -761,15 +761,28 @@ Partial Public Class frmEditor
         Me.tabVars.TabPages.Add(Me.tpComunicación)
         Me.tpComunicación.Controls.Add(Me.tabCOM) : Me.tabCOM.Dock = DockStyle.Fill
         Me.tabCOM.TabPages.AddRange({Me.tabCOM1, Me.tabCOM2, Me.tabCOM3, Me.tabCOM4})
-        Dim Coms As Control()() = {New Control() {Me.txtDemCom1}, New Control() {Me.cbBaudiosCom2, Me.opParN, Me.opParO, Me.opParE, Me.opStpb1, Me.opStpb2, Me.txtDemCom2},
-            New Control() {Me.cbBaudiosCom3, Me.opParN3, Me.opParO3, Me.opParE3, Me.opStpb13, Me.opStpb23, Me.txtDemCom3},
-            New Control() {Me.cbBaudiosCom4, Me.opParN4, Me.opParO4, Me.opParE4, Me.opStpb14, Me.opStpb24, Me.txtDemCom4}}
+        ' COM1 has its delay only; COM2-4 their baud rate, parity and stop bits (each a group of its own) and delay.
+        Dim Bauds As ComboBox() = {Nothing, Me.cbBaudiosCom2, Me.cbBaudiosCom3, Me.cbBaudiosCom4}
+        Dim Paridad As RadioButton()() = {Nothing, New RadioButton() {Me.opParN, Me.opParO, Me.opParE}, New RadioButton() {Me.opParN3, Me.opParO3, Me.opParE3}, New RadioButton() {Me.opParN4, Me.opParO4, Me.opParE4}}
+        Dim Parada As RadioButton()() = {Nothing, New RadioButton() {Me.opStpb1, Me.opStpb2}, New RadioButton() {Me.opStpb13, Me.opStpb23}, New RadioButton() {Me.opStpb14, Me.opStpb24}}
+        Dim Demoras As TextBox() = {Me.txtDemCom1, Me.txtDemCom2, Me.txtDemCom3, Me.txtDemCom4}
         Dim ComPages As TabPage() = {Me.tabCOM1, Me.tabCOM2, Me.tabCOM3, Me.tabCOM4}
         For k As Integer = 0 To 3
             ComPages(k).Text = "COM" & (k + 1)
             Dim P As New FlowLayoutPanel With {.Dock = DockStyle.Fill}
-            P.Controls.AddRange(Coms(k))
+            If k > 0 Then
+                P.Controls.Add(Bauds(k))
+                For Each Grupo As RadioButton() In {Paridad(k), Parada(k)}
+                    Dim G As New FlowLayoutPanel With {.AutoSize = True}
+                    G.Controls.AddRange(Grupo)
+                    P.Controls.Add(G)
+                Next
+            End If
+            P.Controls.Add(Demoras(k))
             ComPages(k).Controls.Add(P)
+        Next
+        For Each Cb As ComboBox In {Me.cbBaudiosCom2, Me.cbBaudiosCom3, Me.cbBaudiosCom4}
+            Cb.Items.AddRange({"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200"})
         Next
         Me.opParN.Text = "N" : Me.opParO.Text = "O" : Me.opParE.Text = "E" : Me.opStpb1.Text = "1" : Me.opStpb2.Text = "2"
         Me.opParN3.Text = "N" : Me.opParO3.Text = "O" : Me.opParE3.Text = "E" : Me.opStpb13.Text = "1" : Me.opStpb23.Text = "2"

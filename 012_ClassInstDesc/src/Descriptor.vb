@@ -236,10 +236,13 @@ Public Class Descriptor
             P = CType(Boxed, s_Param_compil)
             P.VARS_SM = SectionText(Sections, "VARS_SM")
             P.VARS_AI = SectionText(Sections, "VARS_AI")
-            ParaCmpl = P
             AI_Vars.Clear()
             Dim VR As New ClassVarROM
             VR.ExtractVars(AI_Vars, P.VARS_AI)
+            ' The program (frmEdit's EqusFromBiosNewProject) takes the analog inputs as lines of name, address, type and description.
+            P.VARS_AI = String.Join(vbCrLf, AI_Vars.Select(Function(V) V.Name & vbTab & If(V.Bit >= 0, V.Addrs & "." & V.Bit, CStr(V.Addrs)) & vbTab &
+                If(V.Bit >= 0, "dig", If(V.Format = ClassVarROM.e_Frmt.Largo, "lng", If(V.Format = ClassVarROM.e_Frmt.Real, "sng", "int"))) & vbTab & V.DescEN))
+            ParaCmpl = P
             Defines = SectionText(Sections, "DEFINES")
             Defines_Names.Clear()
             For Each L As String In Split(Defines, vbCrLf)

@@ -578,6 +578,79 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheConfigurationTabSetsThePortsAndPasswordForTheCompilerAndTheProject()
+        OnSta(AddressOf Configuration)
+    End Sub
+
+    Private Sub Configuration()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        ' The model's fixed variables and analog inputs are in their tables.
+        Assert.True(F.AC.grdSM.Rows.Count > 1)
+        Assert.True(F.AC.grdAI.Rows.Count > 1)
+        F.AC.cbBaudiosCom2.SelectedItem = "19200"
+        F.AC.opParE.Checked = True
+        F.AC.opStpb2.Checked = True
+        F.AC.txtDemCom2.Text = "7"
+        F.AC.nmPassPrg.Value = 1234
+        F.CompilarToolStripMenuItem.PerformClick()
+        Dim Tmp As String = File.ReadAllText(Dir & "cmpl.tmp")
+        For Each K In {"BUDCOM2=19200", "PARCOM2=e", "STPCOM2=2", "DEMCOM2=7", "PassProg=1234"}
+            Assert.Contains(K, Tmp)
+        Next
+        F.mnSave.PerformClick()
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        Assert.Equal("19200", F.AC.cbBaudiosCom2.Text)
+        Assert.True(F.AC.opParE.Checked)
+        Assert.True(F.AC.opStpb2.Checked)
+        Assert.Equal("7", F.AC.txtDemCom2.Text)
+        Assert.Equal(1234D, F.AC.nmPassPrg.Value)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnInterruptsSubroutineAndAnAnalogInputsScalingAreKeptWithTheProject()
+        OnSta(AddressOf InterruptAndScaling)
+    End Sub
+
+    Private Sub InterruptAndScaling()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "Pulso"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.AC.mnAñadirPestaña.PerformClick()
+        Answer(Of FormIntEdt)(Sub(D)
+                                  Dim G As DataGridView = D.Controls.OfType(Of DataGridView).First
+                                  G.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells(0).Value) = "E0").Cells(1).Value = "Pulso"
+                                  CType(D.AcceptButton, Button).PerformClick()
+                              End Sub)
+        F.AC.mnCambiarFunción.PerformClick()
+        Assert.Equal(frmEditor.e_TipoSub.Interr, CType(F.AC.tabCode.TabPages(1).Tag, frmEditor.s_TabCodeTag).Func)
+        ' The first analog input's scaling, from the table's menu on its row.
+        F.AC.tabVars.SelectedIndex = 4
+        ClickCell(F.AC.grdAI, 0, 0, 2, 2)
+        Answer(Of ClassAnaEdit.Form1)(Sub(D)
+                                          D.Controls(0).Controls.OfType(Of TextBox).First.Text = "10"
+                                          CType(D.AcceptButton, Button).PerformClick()
+                                      End Sub)
+        F.AC.mnModificarEscalado.PerformClick()
+        F.mnSave.PerformClick()
+        Dim Saved As String = File.ReadAllText(Dir & "P1.cp1")
+        Assert.Contains("IntIN0=Pulso", Saved)
+        Assert.Contains("AI0 = ai0¨int¨", Saved)
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        Assert.Equal(frmEditor.e_TipoSub.Interr, CType(F.AC.tabCode.TabPages(1).Tag, frmEditor.s_TabCodeTag).Func)
+        Assert.Equal(10.0F, CSng(F.AC.grdAI(9, 0).Value))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
