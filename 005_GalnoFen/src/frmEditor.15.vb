@@ -495,6 +495,16 @@ Partial Public Class frmEditor
                 R.Cells(e_ColsVars.Bit).Value = NextBitFromGrid(G, Fila)
                 R.Cells(e_ColsVars.Talla).Value = NextSizeFromGrid(G, Fila)
             End If
+        ElseIf Col = e_ColsVars.Direc Then
+            ' An address lies inside its area (the descriptor gives each area's size in words).
+            Dim P = Cmpl.Desc.ParaCmpl
+            Dim Tamaño As Integer = {P.AreaV, P.AreaM, P.AreaI, P.AreaQ, P.AreaAI, P.AreaAQ, 0, P.AreaTP, P.AreaCT, 0}(Array.IndexOf({"grdV", "grdM", "grdI", "grdQ", "grdAI", "grdAQ", "grdSM", "grdTP", "grdCT", "grdCte"}, G.Name))
+            Dim D As String = CStr(R.Cells(Col).Value)
+            If Tamaño > 0 AndAlso (Not IsNumeric(D) OrElse Val(D) < 0 OrElse Val(D) >= Tamaño) Then
+                MessageBox.Show(String.Format(Language.GetString("vb_areaMemoria"), Tamaño), "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                R.Cells(Col).Value = _CellOldVal
+                Exit Sub
+            End If
         End If
         MekeChanged(0)
     End Sub

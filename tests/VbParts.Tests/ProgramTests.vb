@@ -651,6 +651,43 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheTablesMenuMovesRetypesRenumbersMarksAndEmptiesATable()
+        OnSta(AddressOf TableMenu)
+    End Sub
+
+    Private Sub TableMenu()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        F.AC.tabVars.SelectedIndex = 0
+        Dim G As DataGridView = F.AC.grdV
+        Answer(Of FormAddAsEQU)(Sub(D)
+                                    D.nmCantidad.Value = 3
+                                    D.cmdAdd.PerformClick()
+                                End Sub)
+        F.AC.mnAñadirVariablesAEsteSector.PerformClick()
+        Dim Rows = Function() G.Rows.Cast(Of DataGridViewRow).Where(Function(R) Not R.IsNewRow).Select(Function(R) CStr(R.Cells(0).Value) & "=" & CStr(R.Cells(1).Value) & ":" & CStr(R.Cells(4).Value)).ToArray
+        Dim Pick = Sub(Row As Integer)
+                       G.CurrentCell = G(0, Row)
+                       ClickCell(G, 0, Row, 2, 2)
+                   End Sub
+        Pick(2)
+        F.AC.mnSubirEQU.PerformClick()
+        Pick(0)
+        F.AC.mnTodasTipo_int_32.PerformClick()
+        F.AC.mnReasignarDireccionesdesde0.PerformClick()
+        Assert.Equal({"V0_var=0:int_32", "V2_var=2:int_16", "V1_var=3:int_16"}, Rows())
+        Pick(1)
+        F.AC.mnMarcarAmarillo.PerformClick()
+        Assert.Equal(Color.Yellow, G(5, 1).Style.BackColor)
+        F.mnSave.PerformClick()
+        Assert.Contains("V2_var = v2¨int¨¨0¨" & Color.Yellow.ToArgb, File.ReadAllText(Dir & "P1.cp1"))
+        F.AC.mnEliminarTodasVars.PerformClick()
+        Assert.Empty(Rows())
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
@@ -661,26 +698,36 @@ Public Class ProgramTests
         F.AC.tabVars.SelectedIndex = 0
         Dim G As DataGridView = F.AC.grdV
         Dim Said As New List(Of String)
-        Dim Type = Sub(Row As Integer, Name As String)
-                       G.CurrentCell = G.Rows(Row).Cells(0)
+        Dim Type = Sub(Row As Integer, Name As String, Col As Integer)
+                       G.CurrentCell = G.Rows(Row).Cells(Col)
                        G.BeginEdit(True)
                        G.EditingControl.Text = Name
                        G.EndEdit()
                        Application.DoEvents()
                    End Sub
-        Type(0, "Cuenta")
+        Type(0, "Cuenta", 0)
         Assert.Equal("0", CStr(G.Rows(0).Cells(1).Value))
-        Type(1, "Total")
+        Type(1, "Total", 0)
         Assert.Equal("1", CStr(G.Rows(1).Cells(1).Value))
         For Each Bad As String In {"LD", "Digital_Input_0.0", "Cuenta"}
             Answer(Of Form)(Sub(M)
                                 Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
                                 M.Close()
                             End Sub, "MessageBoxForm")
-            Type(1, Bad)
+            Type(1, Bad, 0)
             Assert.Equal("Total", CStr(G.Rows(1).Cells(0).Value))
         Next
         Assert.Equal(3, Said.Count)
+        ' An address past the end of the area (512 words of V) is refused too.
+        Answer(Of Form)(Sub(M)
+                            Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
+                            M.Close()
+                        End Sub, "MessageBoxForm")
+        Type(1, "512", 1)
+        Assert.Equal("1", CStr(G.Rows(1).Cells(1).Value))
+        Assert.Equal(4, Said.Count)
+        Type(1, "511", 1)
+        Assert.Equal("511", CStr(G.Rows(1).Cells(1).Value))
         F.AC._Modificado = False
         F.Close()
     End Sub
