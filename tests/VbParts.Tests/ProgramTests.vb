@@ -479,7 +479,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub FindAndGoToLineMoveThroughThePage()
+    Public Sub FindReplaceAndGoToLineWorkInThePage()
         OnSta(AddressOf FindAndGoTo)
     End Sub
 
@@ -501,6 +501,29 @@ Public Class ProgramTests
                         End Sub, "Form")
         F.mnIrALaLínea.PerformClick()
         Assert.Equal(0, Area.Caret.Line)
+        ' A line past the end goes to the last one; a find with no match leaves the caret.
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "99"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.mnIrALaLínea.PerformClick()
+        Assert.Equal(2, Area.Caret.Line)
+        Answer(Of DialogFind)(Sub(D)
+                                  D.txtSrch.Text = "NADA"
+                                  D.OK_Button.PerformClick()
+                              End Sub)
+        F.mnBuscar.PerformClick()
+        Assert.Equal(2, Area.Caret.Line)
+        ' Replace: whole words only (the X of "OUTX" stays).
+        F.AC.Rtf1(0).Text = "LD OUTX" & vbCrLf & "OUT Y"
+        Answer(Of DialogFind)(Sub(D)
+                                  D.txtSrch.Text = "out"
+                                  D.txtRepl.Text = "ST"
+                                  D.chkMach.Checked = True
+                                  D.OK_Button.PerformClick()
+                              End Sub)
+        F.mnBuscarYReemplazar.PerformClick()
+        Assert.Equal("LD OUTX" & vbCrLf & "ST Y", F.AC.Rtf1(0).Text)
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -683,6 +706,97 @@ Public Class ProgramTests
         Assert.Contains("V2_var = v2¨int¨¨0¨" & Color.Yellow.ToArgb, File.ReadAllText(Dir & "P1.cp1"))
         F.AC.mnEliminarTodasVars.PerformClick()
         Assert.Empty(Rows())
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VariablesAreExportedImportedAndMergedAndABadLineIsReported()
+        OnSta(AddressOf ImportExport)
+    End Sub
+
+    Private Sub ImportExport()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        Dim Add = Sub(Name As String, Address As String)
+                      Dim R As DataGridViewRow = F.AC.grdV.Rows(F.AC.grdV.Rows.Add())
+                      R.Cells(0).Value = Name
+                      R.Cells(1).Value = Address
+                  End Sub
+        Add("Cuenta", "3")
+        AnswerFile(Dir & "vars.equ")
+        F.mnExportarEQUs.PerformClick()
+        Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "vars.equ"))
+        F.AC._Modificado = False
+        F.AC.Close()
+        NewProject(F, "END")
+        Add("Total", "5")
+        Dim Names = Function() F.AC.grdV.Rows.Cast(Of DataGridViewRow).Where(Function(R) Not R.IsNewRow).Select(Function(R) CStr(R.Cells(0).Value)).ToArray
+        AnswerFile(Dir & "vars.equ")
+        F.mnImportarYMezclarEQUs.PerformClick()
+        Assert.Equal({"Total", "Cuenta"}, Names())
+        ' Imported in place of the project's variables; a line the compiler refuses is reported.
+        File.AppendAllText(Dir & "vars.equ", "Mal = zz9¨int¨" & vbCrLf)
+        Dim Said As String = Nothing
+        AnswerFile(Dir & "vars.equ")
+        Answer(Of Form)(Sub(M)
+                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                            M.Close()
+                        End Sub, "MessageBoxForm")
+        F.mnImportarEQUs.PerformClick()
+        Assert.Equal({"Cuenta"}, Names())
+        Assert.Contains("Mal = zz9", Said)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InstructionsAreListedInsertedAndCountedAfterACompile()
+        OnSta(AddressOf InstructionTools)
+    End Sub
+
+    Private Sub InstructionTools()
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "LD Digital_Input_0.1" & vbCrLf & "END")
+        Dim Said As String = Nothing
+        Answer(Of Form)(Sub(M)
+                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                            M.Close()
+                        End Sub, "MessageBoxForm")
+        F.mnAnálisisUsoInstrucciones.PerformClick()
+        Assert.Equal(F.Language.GetString("vb_Debe_compilar"), Said)
+        F.CompilarToolStripMenuItem.PerformClick()
+        F.mnAnálisisUsoInstrucciones.PerformClick()
+        Dim Msgs = F.AC.lstCmpl.Items.Cast(Of Object).Select(Function(M) M.ToString).ToList
+        Assert.Contains("LD" & vbTab & "2", Msgs)
+        Assert.Contains("ST" & vbTab & "1", Msgs)
+        ' The list of instructions: the one picked goes in at the caret.
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
+        F.mnListarInstrucciones.PerformClick()
+        Dim L As FormListaInst = Application.OpenForms.OfType(Of FormListaInst).Single
+        Dim Cell As DataGridViewCell = L.dgInst.Rows.Cast(Of DataGridViewRow).SelectMany(Function(R) R.Cells.Cast(Of DataGridViewCell)).First(Function(C) CStr(C.Value) = "END")
+        L.dgInst.ClearSelection()
+        Cell.Selected = True
+        L.dgInst.CurrentCell = Cell
+        L.cmdInsInst.PerformClick()
+        Assert.StartsWith("ENDLD", F.AC.Rtf1(0).Text)
+        For Each M In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "FormMsg").ToList
+            M.Close()
+        Next
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheFontSizeMenuSizesTheCodePages()
+        OnSta(AddressOf FontSize)
+    End Sub
+
+    Private Sub FontSize()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        F.mnSize14.PerformClick()
+        Assert.Equal(14.0F, F.AC.Rtf1(0).Font.Size)
         F.AC._Modificado = False
         F.Close()
     End Sub
