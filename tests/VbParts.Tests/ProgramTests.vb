@@ -802,6 +802,35 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheHmiMenuEditedFromTheEditMenuIsSavedAndCompiledIn()
+        OnSta(AddressOf HmiMenu)
+    End Sub
+
+    Private Sub HmiMenu()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        Dim R As DataGridViewRow = F.AC.grdM.Rows(F.AC.grdM.Rows.Add())
+        R.Cells(0).Value = "Consigna"
+        R.Cells(1).Value = "10"
+        ' The window's Edit menu holds the project's HMI menu editor.
+        Assert.Contains(F.AC.mnMenuEdit, F.mnEdit.DropDownItems.Cast(Of ToolStripItem))
+        F.AC.mnMenuEdit.PerformClick()
+        Dim M As clsEditorMenu.FormMenuEdit = Application.OpenForms.OfType(Of clsEditorMenu.FormMenuEdit).Single
+        M.dgvMenu.Rows.Add("TEMP", "EVERYONE", "Consigna", "300", "NO")
+        M.cmdAcept.PerformClick()
+        Assert.True(F.AC._Modificado)
+        F.mnSave.PerformClick()
+        Assert.Contains("TEMP" & vbTab, File.ReadAllText(Dir & "P1.cp1"))
+        ' Reopened, the menu goes to the compiler with the program.
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.True(F.AC._Compilado)
+        Assert.Contains("[SECTION MENUITEMS]" & vbCrLf & "TEMP" & vbTab & "EVERYONE" & vbTab & "Consigna" & vbTab & "300", File.ReadAllText(Dir & "cmpl.tmp"))
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
