@@ -265,7 +265,6 @@ Partial Public Class frmEditor
                 Page.Controls.Add(Ldr)
             Case e_TipoCodigo.Txt
                 Doc = New RichTextBox With {.Dock = DockStyle.Fill, .AcceptsTab = True, .ContextMenuStrip = ContextMenuDoc}
-                AddHndlr2(Doc)
                 Page.Controls.Add(Doc)
             Case Else
                 Rtf = New TextEditorControl With {.Dock = DockStyle.Fill, .Font = New Font("Courier New", GL.SizeOfFont)}
@@ -278,6 +277,9 @@ Partial Public Class frmEditor
         ' The lists first: the first page added to an empty tab control is selected at once.
         Rtf1.Add(Rtf) : Ldr1.Add(Ldr) : Doc1.Add(Doc)
         tabCode.TabPages.Add(Page)
+        ' A document's handlers work on the selected page: its control is made first (Mono moves its
+        ' caret as it makes it, whichever page is selected), then they are joined.
+        If Doc IsNot Nothing AndAlso Doc.Handle <> IntPtr.Zero Then AddHndlr2(Doc)
         If Rtf IsNot Nothing AndAlso GL.DescriptorFile <> "" Then Rtf.SetHighlighting(GetSyntaxName(GL.DescriptorFile))
         Prj.SUBs.Add(Name)
         Prj.SubInt.Add(Int)

@@ -831,6 +831,62 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ASnippetIsMadeFromTheSelectionInsertedAndDeleted()
+        OnSta(AddressOf Snippets)
+    End Sub
+
+    Private Sub Snippets()
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD X" & vbCrLf & "ST Y" & vbCrLf & "END")
+        Dim Area = F.AC.Rtf1(0).ActiveTextAreaControl
+        Area.SelectionManager.SetSelection(New ICSharpCode.TextEditor.TextLocation(0, 0), New ICSharpCode.TextEditor.TextLocation(4, 1))
+        Dim Name As String = "s" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Answer(Of FormAddSnippet)(Sub(D)
+                                      D.txtNombre.Text = Name
+                                      D.OK_Button.PerformClick()
+                                  End Sub)
+        F.AC.mnAñadirAPorcionesDeCódigo.PerformClick()
+        Dim L As ListBox = F.AC.lstSnipets
+        Assert.Contains(Name, L.Items.Cast(Of String))
+        L.SelectedItem = Name
+        Area.JumpTo(2)
+        F.AC.mnSnippetInsert.PerformClick()
+        Assert.Contains("; " & Name & vbCrLf & "LD X" & vbCrLf & "ST Y", F.AC.Rtf1(0).Text)
+        Answer(Of Form)(Sub(M) M.DialogResult = DialogResult.Yes, "MessageBoxForm")
+        F.AC.mnSnippetDelete.PerformClick()
+        Assert.DoesNotContain(Name, L.Items.Cast(Of String))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ADocumentPageIsOpenedExportedAndImported()
+        OnSta(AddressOf DocumentPage)
+    End Sub
+
+    Private Sub DocumentPage()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        F.AC.MekeChanged(0)
+        F.mnSave.PerformClick()
+        F.AC.Close()
+        File.AppendAllText(Dir & "P1.cp1", "[Notas]" & vbCrLf & "{\rtf1\ansi Bomba de agua\par}" & vbCrLf)
+        F.mnLastFile1.PerformClick()
+        Assert.Equal("Notas", F.AC.tabCode.TabPages(1).Text)
+        F.AC.tabCode.SelectedIndex = 1
+        Assert.True(F.tsDoc.Visible)
+        AnswerFile(Dir & "notas.rtf")
+        F.cmdDocExport.PerformClick()
+        Assert.Contains("Bomba de agua", File.ReadAllText(Dir & "notas.rtf"))
+        File.WriteAllText(Dir & "otra.txt", "Motor principal")
+        AnswerFile(Dir & "otra.txt")
+        F.cmdDocImport.PerformClick()
+        Assert.Contains("Motor principal", F.AC.Doc1(1).Text)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
