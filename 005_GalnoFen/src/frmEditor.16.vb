@@ -744,6 +744,9 @@ Partial Public Class frmEditor
             ColumnasDeTabla(Grids(k))
             Me.tabVars.TabPages.Add(Pages(k))
         Next
+        ' The ROM's fixed variables: no row is added or removed there.
+        Me.grdSM.AllowUserToAddRows = False
+        Me.grdSM.AllowUserToDeleteRows = False
         Me.TabPage12.Text = "Mensajes"
         Me.TabPage12.Controls.Add(Me.lstCmpl) : Me.lstCmpl.Dock = DockStyle.Fill
         Me.lstCmpl.ContextMenuStrip = Me.cmsLstCmpl

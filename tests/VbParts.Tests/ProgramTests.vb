@@ -887,6 +887,33 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheInspectionListsTheVariablesAndExportsThemAsTextAndSpreadsheet()
+        OnSta(AddressOf Inspection)
+    End Sub
+
+    Private Sub Inspection()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Dim Docs As String = Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments & Path.DirectorySeparatorChar
+        For Each Ext In {".txt", ".xls"}
+            File.Delete(Docs & "P1" & Ext)
+        Next
+        F.mnInspeccionarEQUs.PerformClick()
+        Dim I As FormInspectEqu = Application.OpenForms.OfType(Of FormInspectEqu).Single
+        Assert.Contains("Digital_Input_0.0", I.lstvE.Items.Cast(Of ListViewItem).Select(Function(X) X.Text))
+        I.cmdExpTxt.PerformClick()
+        I.cmdExpXls.PerformClick()
+        Assert.Contains("Digital_Input_0.0", File.ReadAllText(Docs & "P1.txt"))
+        Assert.Contains("Digital_Input_0.0", File.ReadAllText(Docs & "P1.xls"))
+        For Each Ext In {".txt", ".xls"}
+            File.Delete(Docs & "P1" & Ext)
+        Next
+        I.Close()
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
