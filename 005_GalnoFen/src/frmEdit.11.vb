@@ -269,4 +269,49 @@ Partial Public Class frmEdit
 
 #End Region
 
+#Region "Decompiler and licences"
+
+    ''' <summary>A binary the compiler made (cmpl.bin, or one received from a PLC) decompiled into the active project, which is then saved and reloaded.</summary>
+    Private Sub mnDescompilar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnDescompilar.Click
+        If AC Is Nothing Then
+            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .Title = Language.GetString("vb_binariosRecuperados"), .CheckFileExists = True}
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            GL.LastBinNameSaved = D.FileName
+        End Using
+        Descompilar_y_Salvar()
+        LoadDescompiled()
+    End Sub
+
+    ''' <summary>A licence file chosen by the user becomes the program's (WnEdt.lic in its data folder); what it grants is then shown.</summary>
+    Private Sub mnInstalarLicencia_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInstalarLicencia.Click
+        Using D As New OpenFileDialog With {.Title = Language.GetString("vb_importarLicencia"), .CheckFileExists = True}
+            Try
+                D.Filter = Language.GetString("vb_filterLicencia")
+            Catch ex As ArgumentException
+                ' A filter text the dialog does not take: every file is offered.
+                D.Filter = "*.lic|*.lic|*.*|*.*"
+            End Try
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            File.Copy(D.FileName, GL.RutaAppData & "WnEdt.lic", True)
+        End Using
+        mnVerLicenciasInstaladas_Click(mnVerLicenciasInstaladas, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The installed licence as the licence library reads it: its expiry and the permissions it gives while valid.</summary>
+    Private Sub mnVerLicenciasInstaladas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVerLicenciasInstaladas.Click
+        Dim Lic As ClassLicWEd.ClassLicWE.S_Lic = OpenLic(GL.RutaAppData & "WnEdt.lic")
+        Dim Valida As Boolean = Lic_GetOverridePass()
+        Dim Si = Function(B As Boolean) Language.GetString(If(B And Valida, "vb_Si", "vb_No"))
+        MessageBox.Show(String.Format(Language.GetString("vb_licenciaAsignada"), Si(True), "") & vbCrLf &
+                        String.Format(Language.GetString(If(Valida, "vb_caducaEl", "vb_caducaEla")), Lic.FechaCaduca, "") & vbCrLf &
+                        Language.GetString("vb_permisoRecuperar") & " " & Si(Lic.Desc_sin_pas) & vbCrLf &
+                        Language.GetString("vb_permisoRecuperaContra") & " " & Si(Lic.Leer_pas),
+                        Language.GetString("vb_acercaLicencia"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+#End Region
+
 End Class

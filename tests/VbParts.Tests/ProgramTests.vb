@@ -914,6 +914,52 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ABinaryTheCompilerMadeIsDecompiledIntoTheProject()
+        OnSta(AddressOf Decompile)
+    End Sub
+
+    Private Sub Decompile()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
+        F.CompilarToolStripMenuItem.PerformClick()
+        F.AC._Modificado = False
+        F.AC.Close()
+        NewProject(F, "END")
+        AnswerFile(Dir & "cmpl.bin")
+        F.mnDescompilar.PerformClick()
+        Dim Code As String = F.AC.Rtf1(0).Text
+        Assert.Contains("LD i0.0", Code)
+        Assert.Contains("ST q0", Code)
+        Assert.Contains("END", Code)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnInstalledLicenceIsShownRefused()
+        OnSta(AddressOf Licence)
+    End Sub
+
+    Private Sub Licence()
+        Dim F As frmEdit = Start()
+        Dim Lic As String = Path.GetTempFileName()
+        File.WriteAllText(Lic, "licencia")
+        Dim Said As String = Nothing
+        AnswerFile(Lic)
+        Answer(Of Form)(Sub(M)
+                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                            M.Close()
+                        End Sub, "MessageBoxForm")
+        F.mnInstalarLicencia.PerformClick()
+        Assert.Equal("licencia", File.ReadAllText(AppData & "WnEdt.lic"))
+        File.Delete(AppData & "WnEdt.lic")
+        ' The licence library grants nothing.
+        Assert.Contains("1/1/2000", Said)
+        Assert.DoesNotContain(F.Language.GetString("vb_Si"), Said)
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
