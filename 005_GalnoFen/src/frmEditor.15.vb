@@ -473,6 +473,17 @@ Partial Public Class frmEditor
         CType(sender, TextBox).SelectAll()
     End Sub
 
+    ''' <summary>Enter on a message does what a double click does: goes to its line or cell.</summary>
+    Private Sub lstCmpl_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles lstCmpl.KeyDown
+        If e.KeyCode = Keys.Enter Then lstCmpl_DoubleClick(lstCmpl, EventArgs.Empty) : e.Handled = True
+    End Sub
+
+    ''' <summary>The table shown is the one the tables' commands work on.</summary>
+    Private Sub tabVars_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles tabVars.SelectedIndexChanged
+        Dim G As DataGridView = GetActive_VarGrd()
+        If G IsNot Nothing Then EQU_GridSel = G
+    End Sub
+
     Private Sub FinDeEdicion(ByVal G As DataGridView, ByVal Fila As Integer, ByVal Col As Integer)
         If Fila >= G.RowCount Then Exit Sub
         Dim R As DataGridViewRow = G.Rows(Fila)

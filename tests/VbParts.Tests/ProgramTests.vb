@@ -208,6 +208,10 @@ Public Class ProgramTests
         Lst.SelectedIndex = Lst.Items.Cast(Of Object).ToList.FindIndex(Function(M) M.ToString.Contains("FOO"))
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Lst, {EventArgs.Empty})
         Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
+        ' Enter on the message does the same.
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
+        PressKey(Lst, Keys.Enter)
+        Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
         F.AC._Modificado = False
         F.Close()
     End Sub
