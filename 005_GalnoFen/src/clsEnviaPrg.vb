@@ -50,7 +50,7 @@ Public Class clsEnviaPrg
         Return Not Fallo
     End Function
 
-    Private Function Escribir(ByVal ID As Byte, ByVal Dir As UShort, ByVal Datos() As Short) As Boolean
+    Friend Function Escribir(ByVal ID As Byte, ByVal Dir As UShort, ByVal Datos() As Short) As Boolean
         Escrito = False : Fallo = False
         If COM.Wr4x(ID, Dir, Datos) <> ClassComMB.ComMB.e_Sts_Conexion.Escribiendo Then Return False
         Return Esperar(Function() Escrito And Not COM.EstaEnUso)

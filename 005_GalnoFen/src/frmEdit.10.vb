@@ -536,4 +536,86 @@ Partial Public Class frmEdit
     Private Sub mnBuscarEQUEnTodas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarEQUEnTodas.Click
         If AC IsNot Nothing Then AC.mnBuscarEnTodasGrid.PerformClick()
     End Sub
+
+#Region "PLC memory and flash"
+
+    Private Sub mnSalvarMemoria_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSalvarMemoria.Click
+        SalvarMemoria(ClassEQU.ClassEQU.Area_de_EQU.V)
+    End Sub
+
+    Private Sub mnSalvarMemoriaRetentiva_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSalvarMemoriaRetentiva.Click
+        SalvarMemoria(ClassEQU.ClassEQU.Area_de_EQU.M)
+    End Sub
+
+    Private Sub mnRecuperarMemoria_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnRecuperarMemoria.Click
+        RecuperarMemoria(ClassEQU.ClassEQU.Area_de_EQU.V)
+    End Sub
+
+    Private Sub mnRecuperarMemoriaRetentiva_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnRecuperarMemoriaRetentiva.Click
+        RecuperarMemoria(ClassEQU.ClassEQU.Area_de_EQU.M)
+    End Sub
+
+    ' The registers of the PLC's memory (V) or retentive memory (M), as the descriptor places them.
+    Private Function AreaDeMemoria(ByVal Area As ClassEQU.ClassEQU.Area_de_EQU) As KeyValuePair(Of UShort, Integer)
+        Return New KeyValuePair(Of UShort, Integer)(CUShort(AC.Cmpl.Desc.OffsetOfArea(Area)), If(Area = ClassEQU.ClassEQU.Area_de_EQU.M, AC.Cmpl.Desc.ParaCmpl.AreaM, AC.Cmpl.Desc.ParaCmpl.AreaV))
+    End Function
+
+    ''' <summary>Reads an area of the PLC's memory and saves it to a file, a register per line ("register value").</summary>
+    Private Sub SalvarMemoria(ByVal Area As ClassEQU.ClassEQU.Area_de_EQU)
+        If AC Is Nothing Then Exit Sub
+        Dim Fic As String
+        Using D As New SaveFileDialog With {.Filter = "Mem (*.mem)|*.mem", .FileName = Area.ToString & ".mem"}
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Fic = D.FileName
+        End Using
+        AbrirCOM(AC.Cmpl.BaudiosProg)
+        Dim A = AreaDeMemoria(Area)
+        Dim S As New System.Text.StringBuilder
+        For k As Integer = 0 To A.Value - 1 Step 100
+            Dim D As Short() = Envia.Leer(IdDelPLC(), CUShort(A.Key + k), Math.Min(100, A.Value - k))
+            If D Is Nothing Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False) : Exit Sub
+            For j As Integer = 0 To D.Length - 1
+                S.Append(A.Key + k + j).Append(" ").Append(D(j)).Append(vbCrLf)
+            Next
+        Next
+        File.WriteAllText(Fic, S.ToString)
+        AC.AddCmpMsg("(i) " & Fic, False)
+    End Sub
+
+    ''' <summary>Writes a saved area back to the PLC.</summary>
+    Private Sub RecuperarMemoria(ByVal Area As ClassEQU.ClassEQU.Area_de_EQU)
+        If AC Is Nothing Then Exit Sub
+        Dim Fic As String
+        Using D As New OpenFileDialog With {.Filter = "Mem (*.mem)|*.mem", .CheckFileExists = True}
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Fic = D.FileName
+        End Using
+        AbrirCOM(AC.Cmpl.BaudiosProg)
+        Dim Regs As New List(Of KeyValuePair(Of Integer, Short))
+        For Each L As String In File.ReadAllLines(Fic)
+            Dim P() As String = L.Split(" "c)
+            If P.Length >= 2 Then Regs.Add(New KeyValuePair(Of Integer, Short)(CInt(P(0)), CShort(P(1))))
+        Next
+        ' Consecutive registers go in blocks of up to 100.
+        Dim k As Integer = 0
+        Do While k < Regs.Count
+            Dim n As Integer = 1
+            Do While k + n < Regs.Count AndAlso n < 100 AndAlso Regs(k + n).Key = Regs(k).Key + n
+                n += 1
+            Loop
+            If Not Envia.Escribir(IdDelPLC(), CUShort(Regs(k).Key), Regs.Skip(k).Take(n).Select(Function(R) R.Value).ToArray) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False) : Exit Sub
+            k += n
+        Loop
+        AC.AddCmpMsg("(i) " & Fic, False)
+    End Sub
+
+    ''' <summary>Erases the program in the PLC's flash: stopped, its program length becomes 0.</summary>
+    Private Sub mnBorrarFlashTool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBorrarFlashTool.Click
+        If AC Is Nothing Then Exit Sub
+        AbrirCOM(AC.Cmpl.BaudiosProg)
+        Dim ID As Byte = IdDelPLC()
+        If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False)
+    End Sub
+
+#End Region
 End Class

@@ -964,6 +964,44 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ThePlcsMemoryIsSavedToAFileAndRestoredAndItsFlashErased()
+        OnSta(AddressOf MemoryAndFlash)
+    End Sub
+
+    Private Sub MemoryAndFlash()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        ' One register of the stand-in, written (function 6) or read (function 3).
+        Dim Registro = Function(Reg As Integer, Valor As Integer) As Integer
+                           Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+                               Dim Pdu As Byte() = If(Valor >= 0, New Byte() {6, CByte(Reg >> 8), CByte(Reg And 255), CByte(Valor >> 8), CByte(Valor And 255)}, New Byte() {3, CByte(Reg >> 8), CByte(Reg And 255), 0, 1})
+                               C.GetStream().Write(New Byte() {0, 1, 0, 0, 0, 6, 1}.Concat(Pdu).ToArray, 0, 12)
+                               Dim R(10) As Byte
+                               C.GetStream().Read(R, 0, 11)
+                               Return (CInt(R(9)) << 8) Or R(10)
+                           End Using
+                       End Function
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        Registro(5, 1234)
+        AnswerFile(Dir & "v.mem")
+        F.mnSalvarMemoria.PerformClick()
+        Assert.Contains("5 1234", File.ReadAllLines(Dir & "v.mem"))
+        Registro(5, 0)
+        AnswerFile(Dir & "v.mem")
+        F.mnRecuperarMemoria.PerformClick()
+        Assert.Equal(1234, Registro(5, -1))
+        ' A program sent, then the flash erased: the PLC holds no program.
+        F.CompilarToolStripMenuItem.PerformClick()
+        F.EnviarAlPLCToolStripMenuItem.PerformClick()
+        Assert.True(WaitFor(Function() Registro(&HFF01, -1) > 0))
+        F.mnBorrarFlashTool.PerformClick()
+        Assert.Equal(0, Registro(&HFF01, -1))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
