@@ -107,6 +107,20 @@ Partial Public Class frmEdit
         If AC.Cmpl.EstaCompilado Then Enviar(AC.Cmpl.BaudiosProg, 0)
     End Sub
 
+    ''' <summary>Sends the compiled program to a PLC of another ID (1-255), asked for here.</summary>
+    Private Sub mnEnviarConOtroID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEnviarConOtroID.Click
+        If AC Is Nothing Then Exit Sub
+        Dim N As Integer
+        If Not Integer.TryParse(Interaction.InputBox(Language.GetString("vb_nid"), Language.GetString("vb_id_obtdo")), N) OrElse N < 1 OrElse N > 255 Then Exit Sub
+        _prg_ID_Nueva = CByte(N)
+        Enviar(AC.Cmpl.BaudiosProg, _prg_ID_Nueva)
+    End Sub
+
+    ''' <summary>Waiting for the PLC with no time limit while sending, on or off.</summary>
+    Private Sub mnIgnorarTiempoDeEsperaEnEnvio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIgnorarTiempoDeEsperaEnEnvio.Click
+        mnIgnorarTiempoDeEsperaEnEnvio.Checked = Not mnIgnorarTiempoDeEsperaEnEnvio.Checked
+    End Sub
+
     Private Sub CmdRecibirUnSoloClic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdRecibirUnSoloClic.Click
         Recibir_Del_PLC(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg))
     End Sub

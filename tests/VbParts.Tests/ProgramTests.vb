@@ -1002,6 +1002,60 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheProgramGoesInOneClickByBroadcastAndNotToAnotherIdOrWithNothingCompiled()
+        OnSta(AddressOf OneClickSends)
+    End Sub
+
+    Private Sub OneClickSends()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Largo = Function(Nuevo As Integer) As Integer
+                        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+                            Dim Pdu As Byte() = If(Nuevo >= 0, New Byte() {6, &HFF, 1, 0, CByte(Nuevo)}, New Byte() {3, &HFF, 1, 0, 1})
+                            C.GetStream().Write(New Byte() {0, 1, 0, 0, 0, 6, 1}.Concat(Pdu).ToArray, 0, 12)
+                            Dim R(10) As Byte
+                            C.GetStream().Read(R, 0, 11)
+                            Return (CInt(R(9)) << 8) Or R(10)
+                        End Using
+                    End Function
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Dim Msgs = Function() F.AC.lstCmpl.Items.Cast(Of Object).Select(Function(M) M.ToString).ToList
+        ' Nothing compiled: nothing is sent, and the program says why.
+        F.EnviarAlPLCToolStripMenuItem.PerformClick()
+        Assert.Contains(Msgs(), Function(M) M.Contains(F.Language.GetString("vb_noEstaCompilado")))
+        Assert.Equal(0, Largo(-1))
+        ' One click compiles and sends; broadcast (ID 0) too.
+        F.mnEnvia1soloclic.PerformClick()
+        Assert.True(Largo(-1) > 0)
+        Largo(0)
+        F.mnEnviarEnUnSoloClicModoBroadcast.PerformClick()
+        Assert.True(Largo(-1) > 0)
+        ' A PLC of another ID doesn't answer: the send fails with the program's message.
+        Largo(0)
+        Answer(Of Form)(Sub(D)
+                            D.Controls.OfType(Of TextBox).First.Text = "5"
+                            CType(D.AcceptButton, Button).PerformClick()
+                        End Sub, "Form")
+        F.mnEnviarConOtroID.PerformClick()
+        Assert.Equal(0, Largo(-1))
+        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        ' No PLC where the channel points: the same message, and the program goes on.
+        Answer(Of FormCanalProg)(Sub(D)
+                                     D.opEthernet.Checked = True
+                                     D.IP = "127.0.0.1"
+                                     D.IpPort = CUShort(FreePort())
+                                     D.cmdOK.PerformClick()
+                                 End Sub)
+        F.mnCanalProgramación.PerformClick()
+        F.AC.lstCmpl.Items.Clear()
+        F.EnviarAlPLCToolStripMenuItem.PerformClick()
+        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
