@@ -623,9 +623,14 @@ Partial Public Class frmEdit
         AC.AddCmpMsg("(i) " & Fic, False)
     End Sub
 
-    ''' <summary>Erases the program in the PLC's flash: stopped, its program length becomes 0.</summary>
+    ''' <summary>The developer tools (erasing the flash) show only when the licence allows them.</summary>
+    Private Sub ToolsMenu_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenu.DropDownOpening
+        mnBorrarFlashTool.Visible = _ShowDevTool
+    End Sub
+
+    ''' <summary>A developer tool: erases the program in the PLC's flash (stopped, its program length becomes 0).</summary>
     Private Sub mnBorrarFlashTool_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBorrarFlashTool.Click
-        If AC Is Nothing Then Exit Sub
+        If AC Is Nothing Or Not _ShowDevTool Then Exit Sub
         AbrirCOM(AC.Cmpl.BaudiosProg)
         Dim ID As Byte = IdDelPLC()
         If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False)

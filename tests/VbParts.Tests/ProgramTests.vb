@@ -964,7 +964,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub ThePlcsMemoryIsSavedToAFileAndRestoredAndItsFlashErased()
+    Public Sub ThePlcsMemoryIsSavedToAFileAndRestoredAndErasingItsFlashNeedsTheLicence()
         OnSta(AddressOf MemoryAndFlash)
     End Sub
 
@@ -991,12 +991,15 @@ Public Class ProgramTests
         AnswerFile(Dir & "v.mem")
         F.mnRecuperarMemoria.PerformClick()
         Assert.Equal(1234, Registro(5, -1))
-        ' A program sent, then the flash erased: the PLC holds no program.
+        ' Erasing the flash is a developer tool the licence doesn't grant: hidden, and the program sent stays.
         F.CompilarToolStripMenuItem.PerformClick()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Assert.True(WaitFor(Function() Registro(&HFF01, -1) > 0))
+        F.ToolsMenu.ShowDropDown()
+        Assert.False(F.mnBorrarFlashTool.Available)
+        F.ToolsMenu.HideDropDown()
         F.mnBorrarFlashTool.PerformClick()
-        Assert.Equal(0, Registro(&HFF01, -1))
+        Assert.True(Registro(&HFF01, -1) > 0)
         F.AC._Modificado = False
         F.Close()
     End Sub
