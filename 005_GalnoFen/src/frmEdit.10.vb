@@ -121,6 +121,23 @@ Partial Public Class frmEdit
         mnIgnorarTiempoDeEsperaEnEnvio.Checked = Not mnIgnorarTiempoDeEsperaEnEnvio.Checked
     End Sub
 
+    ''' <summary>The project, saved and packed (ClassGZ), kept in the PLC with its name.</summary>
+    Private Sub mnSubirFuenteDelProgramaAlPLCToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSubirFuenteDelProgramaAlPLCToolStripMenuItem.Click
+        If AC Is Nothing Then Exit Sub
+        If AC._Modificado Then SaveToolStripMenuItem_Click(mnSave, Nothing)
+        Dim Gz As String = New ClassGZ().CompressFolder(AC.Prj.RutaProyecto.TrimEnd("\"c, "/"c), Path.GetTempFileName())
+        AbrirCOM(AC.Cmpl.BaudiosProg)
+        Envia.EnviarFuente(IdDelPLC(), Path.GetFileNameWithoutExtension(AC.Prj.NombreProyecto), File.ReadAllBytes(Gz))
+        File.Delete(Gz)
+    End Sub
+
+    ''' <summary>The source the PLC keeps, unpacked into a folder the user picks (Envia_FuenteBajada).</summary>
+    Private Sub mnBajarFuenteDelProgramaDesdePLCToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBajarFuenteDelProgramaDesdePLCToolStripMenuItem.Click
+        If AC Is Nothing Then Exit Sub
+        AbrirCOM(AC.Cmpl.BaudiosProg)
+        Envia.RecibirFuente(IdDelPLC(), AC.Prj.RutaProyectos)
+    End Sub
+
     Private Sub CmdRecibirUnSoloClic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdRecibirUnSoloClic.Click
         Recibir_Del_PLC(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg))
     End Sub

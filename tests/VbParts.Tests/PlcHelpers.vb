@@ -74,4 +74,13 @@ Public Module PlcHelpers
                             CType(Part("openSaveButton"), Button).PerformClick()
                         End Sub, "DialogForm")
     End Sub
+
+    ''' <summary>Answers the next folder dialog (Mono's own window) with Folder.</summary>
+    Public Sub AnswerFolder(Folder As String)
+        Answer(Of Form)(Sub(D)
+                            Dim Dlg As FolderBrowserDialog = CType(D.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D), FolderBrowserDialog)
+                            Dlg.SelectedPath = Folder
+                            D.DialogResult = DialogResult.OK
+                        End Sub, "DialogForm")
+    End Sub
 End Module

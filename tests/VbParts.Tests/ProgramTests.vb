@@ -1059,6 +1059,29 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheProjectsSourceIsKeptInThePlcAndUnpackedBackIntoAFolder()
+        OnSta(AddressOf SourceUpDown)
+    End Sub
+
+    Private Sub SourceUpDown()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "END")
+        F.AC.MekeChanged(0)
+        F.mnSubirFuenteDelProgramaAlPLCToolStripMenuItem.PerformClick()
+        Assert.Equal(F.Language.GetString("vb_Enviado"), F.AC.lstCmpl.Items.Cast(Of Object).Last.ToString)
+        Dim Destino As String = Path.Combine(Path.GetTempPath(), "src" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Destino)
+        AnswerFolder(Destino)
+        F.mnBajarFuenteDelProgramaDesdePLCToolStripMenuItem.PerformClick()
+        Dim Bajado As String = Directory.GetFiles(Destino, "P1.cp1", SearchOption.AllDirectories).Single
+        Assert.Contains("LD Digital_Input_0.0", File.ReadAllText(Bajado))
+        Assert.StartsWith("P1_", Path.GetFileName(Path.GetDirectoryName(Bajado)))
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
