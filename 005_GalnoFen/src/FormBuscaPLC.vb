@@ -73,7 +73,8 @@ Public Class FormBuscaPLC
         If cbPuerto.Items.Count <> 0 Then
             cbPuerto.SelectedIndex = 0
             Dim str As String = "COM" & GL.COM.PuertoSerie.ToString
-            pos = cbPuerto.FindStringExact(str, 0)
+            ' Searched from the first item (Mono never returns from a search started after item 0 that finds nothing).
+            pos = cbPuerto.FindStringExact(str)
             If pos >= 0 Then
                 cbPuerto.SelectedIndex = pos
             End If

@@ -654,4 +654,35 @@ Partial Public Class frmEdit
     End Sub
 
 #End Region
+
+#Region "Finding the PLC"
+
+    ''' <summary>The search for PLCs on the channels (FormBuscaPLC).</summary>
+    Private Sub cmdBuscaPLC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBuscaPLC.Click
+        frmBPLC = New FormBuscaPLC
+        frmBPLC.Show(Me)
+    End Sub
+
+    Private Sub frmBPLC_ID_Detectada(ByVal ID As Byte) Handles frmBPLC.ID_Detectada
+        GL._IdDetectada = ID
+    End Sub
+
+    ''' <summary>A PLC found ("model_ROM_version.DSC") becomes the active project's: its ID, model and ROM.</summary>
+    Private Sub frmBPLC_ID_Modelo(ByVal ID As Byte, ByVal DefROM As String) Handles frmBPLC.ID_Modelo
+        If AC Is Nothing Then Exit Sub
+        Dim Ar() As String = Split(Path.GetFileNameWithoutExtension(DefROM), "_")
+        If Ar.Length < 3 OrElse Not AC.cbCPU.Items.Contains(Ar(0)) Then
+            MessageBox.Show(Language.GetString("vb_no_modelo") & " " & DefROM, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        If ID >= 1 Then AC.cbIdPLC.SelectedIndex = ID - 1
+        AC.cbCPU.SelectedItem = Ar(0)
+        If Not AC.cbROMPLC.Items.Contains(Ar(2)) Then
+            MessageBox.Show(Language.GetString("vb_no_ROM") & " " & DefROM, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        AC.cbROMPLC.SelectedItem = Ar(2)
+    End Sub
+
+#End Region
 End Class

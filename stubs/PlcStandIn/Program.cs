@@ -28,7 +28,7 @@ namespace PlcStandIn
         public readonly Dictionary<int, string> Ident = new Dictionary<int, string>
         {
             { 0, "PLC stand-in" }, { 1, "CP121" }, { 2, "1.00" }, { 3, "localhost" }, { 4, "PLC" },
-            { 5, "1" }, { 6, "1.01" }, { 7, "0" }, { 8, "01/01/2020" }, { 250, "0" },
+            { 5, "1" }, { 6, "2.76" }, { 7, "0" }, { 8, "01/01/2020" }, { 250, "0" },
         };
         public byte Id = 1;
         int loggerPointer;

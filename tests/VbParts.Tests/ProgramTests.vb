@@ -1082,6 +1082,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ThePlcFoundOnTheNetworkBecomesTheProjectsPlc()
+        OnSta(AddressOf FindPlc)
+    End Sub
+
+    Private Sub FindPlc()
+        Dim Port As Integer = StartPlc("--id", "3")
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        F.cmdBuscaPLC.PerformClick()
+        Dim B As FormBuscaPLC = F.frmBPLC
+        B.chkUsEth.Checked = True
+        B.opBroad.Checked = True
+        B.cmdBuscar.PerformClick()
+        Assert.True(WaitFor(Function() B.cmdToROM.Visible, 15000))
+        Assert.Contains(B.lstRtdo.Items.Cast(Of Object), Function(L) L.ToString.Contains("CP121"))
+        B.cmdToROM.PerformClick()
+        Assert.Equal(3, F.AC.Prj.IdPLC)
+        Assert.Equal("CP121", F.AC.cbCPU.Text)
+        Assert.Equal("276", F.AC.cbROMPLC.Text)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
