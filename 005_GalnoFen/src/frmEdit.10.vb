@@ -153,6 +153,13 @@ Partial Public Class frmEdit
     ''' <summary>The PLC's answer to identification: each object's text in the messages, then the next object while the PLC names one.</summary>
     Private Sub COM_Identific(ByVal Msg As String, ByVal NextMsg As Integer) Handles COM.Identific
         If InvokeRequired Then BeginInvoke(New Action(Of String, Integer)(AddressOf COM_Identific), Msg, NextMsg) : Exit Sub
+        ' New project > Identify asks for the model (object 1) and the ROM (object 6) itself.
+        Dim Mini As FormBuscaPlcMini = Application.OpenForms.OfType(Of FormBuscaPlcMini).FirstOrDefault
+        If Mini IsNot Nothing Then
+            If NextMsg - 1 = 1 Then Mini.PLC_Modelo = Msg
+            If NextMsg - 1 = 6 Then Mini.PLC_BIOS = Msg
+            Exit Sub
+        End If
         If AC IsNot Nothing Then AC.AddCmpMsg("(i) " & Msg, False) Else lbSts.Text = Msg
         If NextMsg > IdentObjeto Then
             IdentObjeto = NextMsg

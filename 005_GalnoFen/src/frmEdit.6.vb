@@ -53,6 +53,8 @@ Partial Public Class frmEdit
         End If
 
         Lic_GetOverridePass()
+        ' The channel to the PLC (COM), on the settings just read; other windows use it through GL.FrmMain.COM.
+        AbrirCOM(0)
 
         _Tasks = New Queue(Of s_Task)()
         MonWrQueue = New Queue(Of clsMonitor.S_ItemEscribir)()

@@ -1107,6 +1107,33 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub NewProjectIdentifiesThePlcOnTheChannel()
+        OnSta(AddressOf IdentifyNewProject)
+    End Sub
+
+    Private Sub IdentifyNewProject()
+        Dim Port As Integer = StartPlc("--id", "3")
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Dir)
+        Dim Taken As String = Nothing
+        Answer(Of FormNewProject)(Sub(D)
+                                      ' The project's ID (1) gets no answer; the search goes on by broadcast.
+                                      D.cmdIdent.PerformClick()
+                                      Taken = D.cbID.Text & " " & D.cbCPU.Text & " " & D.cbROM.Text
+                                      D.txtNombre.Text = "P1"
+                                      D.txtRuta.Text = Dir
+                                      D.cmdOK.PerformClick()
+                                  End Sub)
+        F.mnNewWin.PerformClick()
+        Assert.Equal("3 CP121 276", Taken)
+        Assert.Equal(3, F.AC.Prj.IdPLC)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub ANameTypedInATableIsCheckedAndANewRowTakesTheNextAddress()
         OnSta(AddressOf NamesInTable)
     End Sub
