@@ -269,6 +269,31 @@ Partial Public Class frmEdit
 
 #End Region
 
+    ''' <summary>
+    ''' The project's inputs and outputs (name, address, description) as a spreadsheet (XML
+    ''' Spreadsheet) beside the project, after asking before replacing one there.
+    ''' </summary>
+    Private Sub mnExportarIOAPlanilla_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnExportarIOAPlanilla.Click
+        If AC Is Nothing Then Exit Sub
+        Dim Fic As String = AC.Prj.RutaProyecto & Path.GetFileNameWithoutExtension(AC.Prj.NombreProyecto) & "_IO.xls"
+        If File.Exists(Fic) AndAlso MessageBox.Show(Fic & vbCrLf & Language.GetString("vb_exists"), Language.GetString("vb_repl"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        AC.Grid2EQU()
+        Dim Celda = Function(T As String) "<Cell><Data ss:Type=""String"">" & Security.SecurityElement.Escape(T) & "</Data></Cell>"
+        Dim S As New System.Text.StringBuilder("<?xml version=""1.0""?>" & vbCrLf & "<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">" & vbCrLf)
+        For Each Letra As String In {"I", "Q"}
+            Dim Area As ClassEQU.ClassEQU.Area_de_EQU = If(Letra = "I", ClassEQU.ClassEQU.Area_de_EQU.I, ClassEQU.ClassEQU.Area_de_EQU.Q)
+            S.Append("<Worksheet ss:Name=""").Append(Letra).Append("""><Table>").Append(vbCrLf)
+            For i As Integer = 0 To AC.Cmpl.EQU.Count - 1
+                Dim Eq As ClassEQU.ClassEQU.Modelo_EQU = AC.Cmpl.EQU.ValorEQU(i)
+                If Eq.Area <> Area Then Continue For
+                S.Append("<Row>").Append(Celda(AC.Cmpl.EQU.NombreEQU(i))).Append(Celda(LCase(Letra) & Eq.Direc & If(Eq.IsBool, "." & Eq.nBit, ""))).Append(Celda(If(Eq.Desc, ""))).Append("</Row>").Append(vbCrLf)
+            Next
+            S.Append("</Table></Worksheet>").Append(vbCrLf)
+        Next
+        File.WriteAllText(Fic, S.Append("</Workbook>").ToString)
+        AC.AddCmpMsg("(i) " & Fic, False)
+    End Sub
+
 #Region "Decompiler and licences"
 
     ''' <summary>A binary the compiler made (cmpl.bin, or one received from a PLC) decompiled into the active project, which is then saved and reloaded.</summary>

@@ -1355,6 +1355,27 @@ Public Class ProgramTests
         F.Close()
     End Sub
     <Fact>
+    Public Sub TheIoTableIsExportedAsASpreadsheetBesideTheProject()
+        OnSta(AddressOf IoSpreadsheet)
+    End Sub
+
+    Private Sub IoSpreadsheet()
+        Dim F As frmEdit = Start()
+        Dim Dir As String = NewProject(F, "END")
+        F.mnExportarIOAPlanilla.PerformClick()
+        Dim Xls As String = File.ReadAllText(Dir & "P1_IO.xls")
+        Assert.Contains("<Worksheet ss:Name=""I"">", Xls)
+        Assert.Contains("<Cell><Data ss:Type=""String"">Digital_Input_0.1</Data></Cell><Cell><Data ss:Type=""String"">i0.1</Data></Cell>", Xls)
+        ' A second export asks before replacing the file; No keeps it.
+        File.WriteAllText(Dir & "P1_IO.xls", "old")
+        Answer(Of Form)(Sub(M) M.DialogResult = DialogResult.No, "MessageBoxForm")
+        F.mnExportarIOAPlanilla.PerformClick()
+        Assert.Equal("old", File.ReadAllText(Dir & "P1_IO.xls"))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub AProgramFileOpensFromTheRecentListIntoTheMainPage()
         OnSta(AddressOf ProgramFile)
     End Sub
