@@ -120,6 +120,8 @@ Public Class FormDbg1
             .Parity = IO.Ports.Parity.None
             .Puerto = mdlGL.GL.COM.PuertoSerie
             .StopBits = 1
+            ' On the program's channel: the serial port, or Ethernet to the PLC's address.
+            If mdlGL.GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Ethernet Then .Medio = ClassComMB.ComMB.e_Medios.Ethernet : .IP_Direccion = mdlGL.GL.COM.IP : .IP_Puerto = mdlGL.GL.COM.IpPort
             .Reset()
             .SendGeneric(_AC.Prj.IdPLC, &H2B, TxBuff)
         End With

@@ -337,6 +337,10 @@ Partial Public Class frmEdit
         End If
         frmDbg = New FormDbg1 With {.ActiveChild = AC}
         frmDbg._Dep = File.ReadAllLines(Dbg)
+        ' The variables to choose the eight watched ones from.
+        AC.Grid2EQU()
+        frmDbg.lstEqus.Items.AddRange(AC.Cmpl.ListadoNombresEQU)
+        frmDbg.lstEqus.Items.AddRange(AC.Cmpl.ListadoNombresEQUsFijos)
         AC._DbgMon = True
         frmDbg.Show(Me)
     End Sub

@@ -1376,6 +1376,42 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheDebugMonitorShowsTheWatchedVariablesAndTheExecutionCounter()
+        OnSta(AddressOf DebugMonitor)
+    End Sub
+
+    Private Sub DebugMonitor()
+        Dim Port As Integer = StartPlc()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        ' Register 3 (v3) holds 77.
+        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, 0, 3, 0, 77}, 0, 12)
+            C.GetStream().Read(New Byte(11) {}, 0, 12)
+        End Using
+        Dim F As frmEdit = Start()
+        NewProject(F, "INC Cuenta" & vbCrLf & "END")
+        Dim R As DataGridViewRow = F.AC.grdV.Rows(F.AC.grdV.Rows.Add())
+        R.Cells(0).Value = "Cuenta"
+        R.Cells(1).Value = "3"
+        F.CompilarToolStripMenuItem.PerformClick()
+        F.mnMonitorDepuración.PerformClick()
+        Dim D As FormDbg1 = F.frmDbg
+        ' The line under the caret is the one debugged.
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(1)
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
+        Assert.Equal("0080", D.lbDir.Text)
+        D.lstEqus.SelectedItem = "Cuenta"
+        D.cmdDef1.PerformClick()
+        D.cmdRecibir.PerformClick()
+        Assert.True(WaitFor(Function() D.txtMon1.Text = "77", 5000))
+        Assert.True(IsNumeric(D.lbICnt.Text))
+        D.cmdDetener.PerformClick()
+        D.cmdExit.PerformClick()
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub AProgramFileOpensFromTheRecentListIntoTheMainPage()
         OnSta(AddressOf ProgramFile)
     End Sub
