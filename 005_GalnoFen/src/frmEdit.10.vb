@@ -272,7 +272,12 @@ Partial Public Class frmEdit
         Try
             For Each Grp As clsMonitor.s_Group In Mon.Groups
                 Dim D As Short() = Envia.Leer(IdDelPLC(), Grp.Address, Grp.Quantity)
-                If D Is Nothing Then Exit For
+                If D Is Nothing Then
+                    ' No answer: counted in the status bar; the next poll tries again.
+                    CntErrMon += 1
+                    BeginInvoke(New Action(Sub() lbSts.Text = Language.GetString("vb_no_hay_plc") & " (" & CntErrMon & ")"))
+                    Exit For
+                End If
                 For Each It As clsMonitor.S_ItemLeer In Grp.Items
                     Dim k As Integer = It.Address - Grp.Address
                     Dim W As Integer = D(k) And &HFFFF

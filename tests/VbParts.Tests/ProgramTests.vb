@@ -1376,7 +1376,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub TheDebugMonitorShowsTheWatchedVariablesAndTheExecutionCounter()
+    Public Sub TheDebugMonitorShowsTheWatchedVariablesAndTheMonitorCountsUnansweredPolls()
         OnSta(AddressOf DebugMonitor)
     End Sub
 
@@ -1407,6 +1407,19 @@ Public Class ProgramTests
         Assert.True(IsNumeric(D.lbICnt.Text))
         D.cmdDetener.PerformClick()
         D.cmdExit.PerformClick()
+        ' With no PLC on the channel the monitor counts its unanswered polls and goes on.
+        Answer(Of FormCanalProg)(Sub(C)
+                                     C.opEthernet.Checked = True
+                                     C.IP = "127.0.0.1"
+                                     C.IpPort = CUShort(FreePort())
+                                     C.cmdOK.PerformClick()
+                                 End Sub)
+        F.mnCanalProgramación.PerformClick()
+        F.AC.tabVars.SelectedIndex = 0
+        F.cmdMonitor.PerformClick()
+        Assert.True(WaitFor(Function() F.lbSts.Text.EndsWith("(2)"), 5000), F.lbSts.Text)
+        F.cmdMonitor.PerformClick()
+        Assert.False(F.cmdMonitor.Checked)
         F.AC._Modificado = False
         F.Close()
     End Sub
