@@ -350,6 +350,27 @@ Partial Public Class frmEdit
         frmDbg.Show(Me)
     End Sub
 
+    ''' <summary>While the debug monitor reads the PLC, the project's code pages can't be edited.</summary>
+    Private Sub frmDbg_ImpedirCambios() Handles frmDbg.ImpedirCambios
+        EdicionDePaginas(False)
+    End Sub
+
+    Private Sub frmDbg_PermitirCambios() Handles frmDbg.PermitirCambios
+        EdicionDePaginas(True)
+    End Sub
+
+    Private Sub frmDbg_Cerrando() Handles frmDbg.Cerrando
+        If AC IsNot Nothing Then AC._DbgMon = False
+        frmDbg = Nothing
+    End Sub
+
+    Private Sub EdicionDePaginas(ByVal Permitida As Boolean)
+        If AC Is Nothing Then Exit Sub
+        For Each R In AC.Rtf1.Where(Function(X) X IsNot Nothing)
+            R.IsReadOnly = Not Permitida
+        Next
+    End Sub
+
     ''' <summary>The parallel and serial expansion buses of the active project (FormExpP).</summary>
     Private Sub cmdExpP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdExpP.Click
         If AC Is Nothing Then Exit Sub

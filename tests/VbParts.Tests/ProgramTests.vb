@@ -1405,8 +1405,12 @@ Public Class ProgramTests
         D.cmdRecibir.PerformClick()
         Assert.True(WaitFor(Function() D.txtMon1.Text = "77", 5000))
         Assert.True(IsNumeric(D.lbICnt.Text))
+        ' The code can't be edited while it is being debugged.
+        Assert.True(F.AC.Rtf1(0).IsReadOnly)
         D.cmdDetener.PerformClick()
         D.cmdExit.PerformClick()
+        Assert.False(F.AC.Rtf1(0).IsReadOnly)
+        Assert.False(F.AC._DbgMon)
         ' With no PLC on the channel the monitor counts its unanswered polls and goes on.
         Answer(Of FormCanalProg)(Sub(C)
                                      C.opEthernet.Checked = True
