@@ -456,9 +456,16 @@ Public Class ProgramTests
         Assert.Equal({"1", "0", "1", "0"}, {Mon(0), Mon(1), Mon(2), Mon(3)})
         ' A digit typed on a monitored row writes that value to the PLC through frmInputMonVal.
         F.AC.grdI.CurrentCell = F.AC.grdI.Rows(1).Cells(0)
-        Answer(Of frmInputMonVal)(Sub(D) D.cmdOK.PerformClick())
+        Dim Rango As String = Nothing
+        Answer(Of frmInputMonVal)(Sub(D)
+                                      ' A bit takes 0 or 1 only: a larger value typed is held at 1.
+                                      D.nmValor.Text = "5"
+                                      Rango = D.nmValor.Minimum & ".." & D.nmValor.Value
+                                      D.cmdOK.PerformClick()
+                                  End Sub)
         GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyPressEventArgs("1"c)})
         Assert.True(WaitFor(Function() Mon(1) = "1"), Mon(1))
+        Assert.Equal("0..1", Rango)
         ' The big display follows the selected row.
         F.mnDisplayGrande.PerformClick()
         Assert.True(WaitFor(Function() F.fBigM.lbDisp.Text = "1" And F.fBigM.lbVarName.Text = "Digital_Input_0.1"), F.fBigM.lbDisp.Text)
