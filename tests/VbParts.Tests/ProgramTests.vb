@@ -925,17 +925,24 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub ABinaryTheCompilerMadeIsDecompiledIntoTheProject()
+    Public Sub ABinaryTheCompilerMadeIsDecompiledIntoTheProjectOnlyWithItsPassword()
         OnSta(AddressOf Decompile)
     End Sub
 
     Private Sub Decompile()
         Dim F As frmEdit = Start()
         Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
+        ' Compiled with a program password.
+        F.AC.nmPassPrg.Value = 1234
         F.CompilarToolStripMenuItem.PerformClick()
         F.AC._Modificado = False
         F.AC.Close()
         NewProject(F, "END")
+        AnswerFile(Dir & "cmpl.bin")
+        F.mnDescompilar.PerformClick()
+        Assert.Contains("Password protect. Unable to descompile!", F.AC.Rtf1(0).Text)
+        ' With the password in the project it decompiles.
+        F.AC.nmPassPrg.Value = 1234
         AnswerFile(Dir & "cmpl.bin")
         F.mnDescompilar.PerformClick()
         Dim Code As String = F.AC.Rtf1(0).Text
