@@ -692,6 +692,27 @@ Partial Public Class frmEdit
 
 #End Region
 
+    ''' <summary>The status bar's channel list: the serial ports there are now, and Ethernet.</summary>
+    Private Sub ddCom_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ddCom.Click
+        ScanForSerialPorts()
+    End Sub
+
+    ''' <summary>A channel chosen in the list becomes the program's, as in Tools > Canal Programación.</summary>
+    Private Sub ddCom_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles ddCom.DropDownItemClicked
+        Dim Nombre As String = e.ClickedItem.Text
+        If Nombre = "Ethernet" Then
+            GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Ethernet
+        Else
+            Dim N As Integer
+            If Not Integer.TryParse(New String(Nombre.Reverse.TakeWhile(AddressOf Char.IsDigit).Reverse.ToArray), N) Then Exit Sub
+            GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Serie
+            GL.COM.PuertoSerie = N
+        End If
+        ddCom.Text = Nombre
+        lbSts.BackColor = SystemColors.Control
+        lbSts.Text = Nombre
+    End Sub
+
 #Region "Finding the PLC"
 
     ''' <summary>The search for PLCs on the channels (FormBuscaPLC).</summary>
