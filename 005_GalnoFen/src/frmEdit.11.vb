@@ -306,8 +306,51 @@ Partial Public Class frmEdit
             If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             GL.LastBinNameSaved = D.FileName
         End Using
+        ' A file the decompiler can't read leaves the project as it is.
+        Dim Leido As String = LeerBinario(GL.LastBinNameSaved)
+        If Leido Is Nothing OrElse Leido = "Bad binary!" OrElse Leido = "Not valid!" Then
+            AC.AddCmpMsg("(X) " & If(Leido, "") & " " & GL.LastBinNameSaved, False)
+            Exit Sub
+        End If
         Descompilar_y_Salvar()
         LoadDescompiled()
+    End Sub
+
+    ' A binary decompiled into a window of its own that is never shown ("Bad binary!" for a file
+    ' shorter than the header the decompiler reads).
+    Private Function LeerBinario(ByVal Fic As String) As String
+        Using W As New frmEditor(e_MDI.IsCod)
+            W.Cmpl.LoadDescriptor(AC.Cmpl.DescriptorFile)
+            W.nmPassPrg.Value = AC.nmPassPrg.Value
+            Try
+                Return New clsDescompliaCP121 With {.Descriptor = W.Cmpl.Desc, .Prnt = W}.Descompila(Fic)
+            Catch ex As ArgumentException
+                Return "Bad binary!"
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A binary's header as the decompiler reads it (development date, ports, expansions, or why
+    ''' it can't be read) in the message list. It is decompiled into a window of its own that is
+    ''' never shown, so nothing of the project changes.
+    ''' </summary>
+    Private Sub mnAnalizarBinario_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAnalizarBinario.Click
+        If AC Is Nothing Then
+            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Dim Fic As String
+        Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .CheckFileExists = True}
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Fic = D.FileName
+        End Using
+        Dim Txt As String = LeerBinario(Fic)
+        AC.AddCmpMsg(Language.GetString("vb_binarioExtraidoPLC") & " " & Fic, False)
+        Dim Lineas As String() = Split(If(Txt, ""), vbCrLf)
+        For Each L As String In If(Lineas.Any(Function(X) X.StartsWith(";")), Lineas.Where(Function(X) X.StartsWith(";")), Lineas)
+            AC.AddCmpMsg(L, False)
+        Next
     End Sub
 
     ''' <summary>A licence file chosen by the user becomes the program's (WnEdt.lic in its data folder); what it grants is then shown.</summary>

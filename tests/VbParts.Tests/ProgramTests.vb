@@ -931,7 +931,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub ABinaryTheCompilerMadeIsDecompiledIntoTheProjectOnlyWithItsPassword()
+    Public Sub ABinaryIsAnalysedAndDecompiledIntoTheProjectOnlyWithItsPasswordAndAForeignFileRefused()
         OnSta(AddressOf Decompile)
     End Sub
 
@@ -944,6 +944,20 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.AC.Close()
         NewProject(F, "END")
+        ' Its header is analysed without touching the project; a file that isn't a binary is told so.
+        AnswerFile(Dir & "cmpl.bin")
+        F.mnAnalizarBinario.PerformClick()
+        Dim Msgs = Function() F.AC.lstCmpl.Items.Cast(Of Object).Select(Function(M) M.ToString).ToList
+        Assert.Contains(Msgs(), Function(M) M.StartsWith("; Config. COM2"))
+        Assert.Contains(Msgs(), Function(M) M.Contains("Password protect"))
+        File.WriteAllText(Dir & "texto.bin", "esto no es un programa compilado")
+        AnswerFile(Dir & "texto.bin")
+        F.mnAnalizarBinario.PerformClick()
+        Assert.Equal("Bad binary!", Msgs().Last)
+        AnswerFile(Dir & "texto.bin")
+        F.mnDescompilar.PerformClick()
+        Assert.StartsWith("(X) Bad binary!", Msgs().Last)
+        Assert.Equal("END", F.AC.Rtf1(0).Text)
         AnswerFile(Dir & "cmpl.bin")
         F.mnDescompilar.PerformClick()
         Assert.Contains("Password protect. Unable to descompile!", F.AC.Rtf1(0).Text)
