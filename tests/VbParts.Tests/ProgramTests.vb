@@ -805,7 +805,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub TheFontSizeMenuSizesTheCodePages()
+    Public Sub TheFontMenusSizeAndTypeTheCodePages()
         OnSta(AddressOf FontSize)
     End Sub
 
@@ -814,6 +814,13 @@ Public Class ProgramTests
         NewProject(F, "END")
         F.mnSize14.PerformClick()
         Assert.Equal(14.0F, F.AC.Rtf1(0).Font.Size)
+        ' The typeface chosen in the font dialog.
+        Answer(Of Form)(Sub(D)
+                            CType(D.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D), FontDialog).Font = New Font(FontFamily.GenericSerif, 11)
+                            D.DialogResult = DialogResult.OK
+                        End Sub, "DialogForm")
+        F.mnTipografía.PerformClick()
+        Assert.Equal(FontFamily.GenericSerif.Name, F.AC.Rtf1(0).Font.Name)
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1458,6 +1465,34 @@ Public Class ProgramTests
         Assert.True(WaitFor(Function() F.lbSts.Text.EndsWith("(2)"), 5000), F.lbSts.Text)
         F.cmdMonitor.PerformClick()
         Assert.False(F.cmdMonitor.Checked)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheInformationCommandsTellTheVersionsModelsRomAndProject()
+        OnSta(AddressOf Information)
+    End Sub
+
+    Private Sub Information()
+        Dim F As frmEdit = Start()
+        NewProject(F, "END")
+        Dim Said As New List(Of String)
+        Dim Ver = Sub(Item As ToolStripMenuItem)
+                      Answer(Of Form)(Sub(M)
+                                          Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
+                                          M.Close()
+                                      End Sub, "MessageBoxForm")
+                      Item.PerformClick()
+                  End Sub
+        Ver(F.mnVersiónCompilador)
+        Ver(F.mnInfoModelosReconocibles)
+        Ver(F.mnInfoRomPLC)
+        Ver(F.mnInfoProyecto)
+        Assert.EndsWith(GetType(CompilaCPx.Compila).Assembly.GetName.Version.ToString, Said(0))
+        Assert.Contains("CP121: ROM 276", Said(1))
+        Assert.Contains("V 512, M 256, I 4, Q 4", Said(2))
+        Assert.Contains("CP121", Said(3))
         F.AC._Modificado = False
         F.Close()
     End Sub
