@@ -1498,6 +1498,24 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub TheCalculatorEvaluatesWhatItsKeysType()
+        OnSta(AddressOf Calculator)
+    End Sub
+
+    Private Sub Calculator()
+        Dim F As frmEdit = Start()
+        For Each B As Button In {F.btn_c, F.btn_1, F.btn_2, F.btn_mul, F.btn_pa1, F.btn_3, F.btn_mas, F.btn_4, F.btn_pa2}
+            B.PerformClick()
+        Next
+        F.btn_eq.PerformClick()
+        Assert.Equal("84", F.txtEval.Text)
+        F.btn_sqr.PerformClick()
+        F.btn_eq.PerformClick()
+        Assert.StartsWith("9.16", F.txtEval.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub AProgramFileOpensFromTheRecentListIntoTheMainPage()
         OnSta(AddressOf ProgramFile)
     End Sub
