@@ -11,7 +11,7 @@ Public Class FormListaSaltosDst
         Dim Linea As Integer
     End Structure
 
-    Private ReadOnly lstDst As New ListBox With {.Dock = DockStyle.Fill}
+    Private WithEvents lstDst As New ListBox With {.Dock = DockStyle.Fill}
     Private ReadOnly Destinos As List(Of s_Dst)
 
     Public Sub New()
@@ -21,6 +21,16 @@ Public Class FormListaSaltosDst
         Controls.Add(lstDst)
         Destinos = GetLabels()
         lstDst.Items.AddRange(ListaDeDestinos)
+    End Sub
+
+    ' A double click on a destination shows its page and line.
+    Private Sub lstDst_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lstDst.DoubleClick
+        If lstDst.SelectedIndex < 0 Then Exit Sub
+        Dim D As s_Dst = Destinos(lstDst.SelectedIndex)
+        Dim AC As frmEditor = GL.FrmMain.AC
+        AC.tabCode.SelectedIndex = D.nTab
+        If AC.Rtf1(D.nTab) IsNot Nothing Then AC.Rtf1(D.nTab).ActiveTextAreaControl.JumpTo(D.Linea)
+        Close()
     End Sub
 
     ''' <summary>The labels of the active editor's text pages, then its subroutine pages.</summary>

@@ -541,6 +541,15 @@ Public Class ProgramTests
                               End Sub)
         F.mnBuscarYReemplazar.PerformClick()
         Assert.Equal("LD OUTX" & vbCrLf & "ST Y", F.AC.Rtf1(0).Text)
+        ' The jump destinations: a double click on one goes to its line.
+        F.AC.Rtf1(0).Text = "LD X" & vbCrLf & "Fin:" & vbCrLf & "END"
+        Answer(Of FormListaSaltosDst)(Sub(D)
+                                          Dim L As ListBox = D.Controls.OfType(Of ListBox).First
+                                          L.SelectedItem = "Fin"
+                                          GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L, {EventArgs.Empty})
+                                      End Sub)
+        F.mnListaDeDestinoDeSaltos.PerformClick()
+        Assert.Equal(1, Area.Caret.Line)
         F.AC._Modificado = False
         F.Close()
     End Sub
