@@ -30,6 +30,11 @@ Partial Public Class frmEdit
         End Using
     End Sub
 
+    ''' <summary>Help: the index of the help pages (Ayuda\index.htm).</summary>
+    Private Sub HelpToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpToolStripButton.Click, IndexToolStripMenuItem.Click
+        ShowHelp("index.htm")
+    End Sub
+
 #Region "Variables"
 
     Private Sub mnImportarEQUs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnImportarEQUs.Click

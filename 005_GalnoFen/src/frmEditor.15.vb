@@ -440,8 +440,9 @@ Partial Public Class frmEditor
     End Sub
 
     Private Sub Grids_RowsRemoved(ByVal sender As Object, ByVal e As DataGridViewRowsRemovedEventArgs) Handles grdV.RowsRemoved, grdM.RowsRemoved, grdI.RowsRemoved, grdQ.RowsRemoved, grdAI.RowsRemoved, grdAQ.RowsRemoved, grdSM.RowsRemoved, grdTP.RowsRemoved, grdCT.RowsRemoved, grdCte.RowsRemoved
-        ' Not while a load or a refill empties the tables, nor while their columns are made.
-        If _Cargando Or LockGrd Or Not IsHandleCreated Then Exit Sub
+        ' Not while a load or a refill empties the tables, nor while their columns are made, nor for
+        ' the empty row for new entries (Mono removes and makes it again as the window is placed).
+        If _Cargando Or LockGrd Or Not IsHandleCreated OrElse e.RowIndex >= CType(sender, DataGridView).RowCount Then Exit Sub
         _dgv_LastAction = e_dgv_LastAction.RowsRemoved
         MekeChanged(0)
     End Sub

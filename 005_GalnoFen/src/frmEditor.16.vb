@@ -11,6 +11,8 @@ Partial Public Class frmEditor
     Public Sub New(ByVal MDI_Is As Integer)
         InitializeComponent()
         _MDI_Typ = MDI_Is
+        ' A help window shows its browser only.
+        If MDI_Is = frmEdit.e_MDI.IsHlp Then scEditor.Visible = False : pnlRightPanel.Visible = False : wbHlp.Visible = True
         Language = New frmeditorLang(My.Settings.idioma)
         Prj = New ProjDesc
         Cmpl = New CompilaCPx.Compila(My.Settings.idioma)

@@ -58,6 +58,14 @@ Public Class ProgramTests
                            End Sub)
         F.AboutToolStripMenuItem.PerformClick()
         Assert.Equal("WinEdit Version 3.0.0.0", About)
+        ' Help opens the help window on the shipped index page.
+        F.HelpToolStripButton.PerformClick()
+        Assert.Equal("HLP", F.AC.Text)
+        Assert.True(F.AC.wbHlp.Visible)
+        Assert.True(File.Exists(Path.Combine(GL.RutaApp, "Ayuda", "index.htm")))
+        ' It closes as it is, with nothing to save.
+        F.AC.Close()
+        Assert.Empty(F.MdiChildren)
         F.mnIniciarMaximizadoToolStripMenuItem.PerformClick()
         ' The status bar's channel list: a serial port chosen there becomes the channel, and is saved.
         F.ddCom.PerformClick()
