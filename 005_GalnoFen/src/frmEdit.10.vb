@@ -275,7 +275,7 @@ Partial Public Class frmEdit
                 If D Is Nothing Then
                     ' No answer: counted in the status bar; the next poll tries again.
                     CntErrMon += 1
-                    BeginInvoke(New Action(Sub() lbSts.Text = Language.GetString("vb_no_hay_plc") & " (" & CntErrMon & ")"))
+                    BeginInvoke(New Action(Sub() lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU) & " (" & CntErrMon & ")"))
                     Exit For
                 End If
                 For Each It As clsMonitor.S_ItemLeer In Grp.Items

@@ -1479,7 +1479,9 @@ Public Class ProgramTests
         F.mnCanalProgramación.PerformClick()
         F.AC.tabVars.SelectedIndex = 0
         F.cmdMonitor.PerformClick()
-        Assert.True(WaitFor(Function() F.lbSts.Text.EndsWith("(2)"), 5000), F.lbSts.Text)
+        Dim Fallos = Function() Val(F.lbSts.Text.Substring(F.lbSts.Text.LastIndexOf("("c) + 1))
+        Assert.True(WaitFor(Function() F.lbSts.Text.EndsWith(")") AndAlso Fallos() >= 2, 5000), F.lbSts.Text)
+        Assert.StartsWith(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), F.lbSts.Text)
         F.cmdMonitor.PerformClick()
         Assert.False(F.cmdMonitor.Checked)
         F.AC._Modificado = False
