@@ -453,17 +453,20 @@ Partial Public Class frmEditor
 
     ''' <summary>The page menu's find of a variable: the selected text, or the word at the caret, in the tables.</summary>
     Private Sub mnBuscarEQU_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarEQU.Click
-        Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
-        If S = "" Then S = GetWordUnderCursor(-1).Text
+        Dim S As String = SeleccionOPalabra()
         If S <> "" Then BuscaEquGrid(S)
     End Sub
 
     ''' <summary>The page menu's find of the selected text (or the word at the caret) in every page.</summary>
     Private Sub mnBuscarTextoEnTodas_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBuscarTextoEnTodas.Click
-        Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
-        If S = "" Then S = GetWordUnderCursor(-1).Text
-        BuscarTextoEnTodos(S)
+        BuscarTextoEnTodos(SeleccionOPalabra())
     End Sub
+
+    ' The page's selected text, or the word at the caret.
+    Private Function SeleccionOPalabra() As String
+        Dim S As String = Rtf1(CurrTabSel).ActiveTextAreaControl.SelectionManager.SelectedText.Trim
+        Return If(S = "", GetWordUnderCursor(-1).Text, S)
+    End Function
 
     ''' <summary>A port's delay takes digits only, and is selected whole when entered.</summary>
     Private Sub txtDemCom_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtDemCom1.KeyPress, txtDemCom2.KeyPress, txtDemCom3.KeyPress, txtDemCom4.KeyPress
