@@ -241,10 +241,7 @@ Public Class LadderControlTests
     <Fact>
     Public Sub InstructionInfo_ShowsTheContactsInstructionAndVariants()
         Dim Shown As String = Nothing
-        Answer(Of Form)(Sub(F)
-                            Shown = CStr(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F))
-                            F.Close()
-                        End Sub, "MessageBoxForm")
+        AnswerMessage(Sub(T) Shown = T)
         L.SeleccionarCelda(New Point(1, 1))
         L.cmdInsInfo.PerformClick()
         Assert.Contains("Nombre: LD", Shown)

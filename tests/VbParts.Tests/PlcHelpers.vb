@@ -29,6 +29,17 @@ Public Module PlcHelpers
         Throw New TimeoutException("PLC stand-in did not start")
     End Function
 
+    ''' <summary>One register of the stand-in on Port: written (function 6) when Valor is 0 or more, else read (function 3). Gives the register's value.</summary>
+    Public Function Registro(Port As Integer, Reg As Integer, Optional Valor As Integer = -1) As Integer
+        Using C As New TcpClient("127.0.0.1", Port)
+            Dim Pdu As Byte() = If(Valor >= 0, New Byte() {6, CByte(Reg >> 8), CByte(Reg And 255), CByte(Valor >> 8), CByte(Valor And 255)}, New Byte() {3, CByte(Reg >> 8), CByte(Reg And 255), 0, 1})
+            C.GetStream().Write(New Byte() {0, 1, 0, 0, 0, 6, 1}.Concat(Pdu).ToArray, 0, 12)
+            Dim R(11) As Byte
+            C.GetStream().Read(R, 0, If(Valor >= 0, 12, 11))
+            Return If(Valor >= 0, Valor, (CInt(R(9)) << 8) Or R(10))
+        End Using
+    End Function
+
     ''' <summary>Waits until Done gives True, at most Ms milliseconds, letting forms run.</summary>
     Public Function WaitFor(Done As Func(Of Boolean), Optional Ms As Integer = 3000) As Boolean
         Dim Sw = Diagnostics.Stopwatch.StartNew
@@ -82,5 +93,13 @@ Public Module PlcHelpers
                             Dlg.SelectedPath = Folder
                             D.DialogResult = DialogResult.OK
                         End Sub, "DialogForm")
+    End Sub
+
+    ''' <summary>Answers the next message box (Mono's own window): Told gets its text, and it closes.</summary>
+    Public Sub AnswerMessage(Told As Action(Of String))
+        Answer(Of Form)(Sub(M)
+                            Told(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
+                            M.Close()
+                        End Sub, "MessageBoxForm")
     End Sub
 End Module

@@ -24,6 +24,24 @@ Public Class ProgramTests
         If Err IsNot Nothing Then Err.Throw()
     End Sub
 
+    ' The PLC stand-in started, and the program's settings pointing its channel there.
+    Private Shared Function PlcEnElCanal(ParamArray Args As String()) As Integer
+        Dim Port As Integer = StartPlc(Args)
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Return Port
+    End Function
+
+    ' Tools > Canal Programación: Ethernet to 127.0.0.1 and Port.
+    Private Shared Sub CanalEthernet(F As frmEdit, Port As Integer)
+        Answer(Of FormCanalProg)(Sub(D)
+                                     D.opEthernet.Checked = True
+                                     D.IP = "127.0.0.1"
+                                     D.IpPort = CUShort(Port)
+                                     D.cmdOK.PerformClick()
+                                 End Sub)
+        F.mnCanalProgramación.PerformClick()
+    End Sub
+
     Private Shared Function Start() As frmEdit
         Dim F As New frmEdit
         F.Show()
@@ -240,13 +258,7 @@ Public Class ProgramTests
         File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
         Dim F As frmEdit = Start()
         ' The programming channel chosen in its dialog: Ethernet to the stand-in.
-        Answer(Of FormCanalProg)(Sub(D)
-                                     D.opEthernet.Checked = True
-                                     D.IP = "127.0.0.1"
-                                     D.IpPort = CUShort(Port)
-                                     D.cmdOK.PerformClick()
-                                 End Sub)
-        F.mnCanalProgramación.PerformClick()
+        CanalEthernet(F, Port)
         Assert.Equal("Ethernet", F.ddCom.Text)
         Dim Dir As String = NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "END")
         F.CompilarToolStripMenuItem.PerformClick()
@@ -424,11 +436,7 @@ Public Class ProgramTests
         Dim F As frmEdit = Start()
         File.Delete(Gone)
         Dim Shown As New List(Of String)
-        Dim Said = Sub(M As Form)
-                       Shown.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
-                       M.Close()
-                   End Sub
-        Answer(Of Form)(Said, "MessageBoxForm")
+        AnswerMessage(AddressOf Shown.Add)
         F.mnLastFile1.PerformClick()
         Assert.Contains(Path.GetFileName(Gone), Shown.Single)
         Assert.False(F.mnLastFile1.Visible)
@@ -436,7 +444,7 @@ Public Class ProgramTests
 
         Answer(Of FormNewProject)(Sub(D)
                                       D.txtNombre.Text = " "
-                                      Answer(Of Form)(Said, "MessageBoxForm")
+                                      AnswerMessage(AddressOf Shown.Add)
                                       D.cmdOK.PerformClick()
                                       Assert.True(D.Visible)
                                       D.cmdCancel.PerformClick()
@@ -453,16 +461,12 @@ Public Class ProgramTests
     End Sub
 
     Private Sub Monitor()
-        Dim Port As Integer = StartPlc("--counter", "0")
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal("--counter", "0")
         Dim F As frmEdit = Start()
         NewProject(F, "END")
         ' The PLC's inputs 0.0 and 0.2 on (a Modbus write of the register, function 6).
         Dim Reg As Integer = F.AC.Cmpl.Desc.OffsetAreaI
-        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
-            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, CByte(Reg >> 8), CByte(Reg And 255), 0, 5}, 0, 12)
-            C.GetStream().Read(New Byte(11) {}, 0, 12)
-        End Using
+        Registro(Port, Reg, 5)
         F.AC.tabVars.SelectedIndex = 2
         F.cmdMonitor.PerformClick()
         Dim Mon = Function(Row As Integer) CStr(F.AC.grdI.Rows(Row).Cells(5).Value)
@@ -773,10 +777,7 @@ Public Class ProgramTests
         File.AppendAllText(Dir & "vars.equ", "Mal = zz9¨int¨" & vbCrLf)
         Dim Said As String = Nothing
         AnswerFile(Dir & "vars.equ")
-        Answer(Of Form)(Sub(M)
-                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
-                            M.Close()
-                        End Sub, "MessageBoxForm")
+        AnswerMessage(Sub(T) Said = T)
         F.mnImportarEQUs.PerformClick()
         Assert.Equal({"Cuenta"}, Names())
         Assert.Contains("Mal = zz9", Said)
@@ -793,10 +794,7 @@ Public Class ProgramTests
         Dim F As frmEdit = Start()
         NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "ST Digital_Output_0.0" & vbCrLf & "LD Digital_Input_0.1" & vbCrLf & "END")
         Dim Said As String = Nothing
-        Answer(Of Form)(Sub(M)
-                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
-                            M.Close()
-                        End Sub, "MessageBoxForm")
+        AnswerMessage(Sub(T) Said = T)
         F.mnAnálisisUsoInstrucciones.PerformClick()
         Assert.Equal(F.Language.GetString("vb_Debe_compilar"), Said)
         F.CompilarToolStripMenuItem.PerformClick()
@@ -1008,10 +1006,7 @@ Public Class ProgramTests
         File.WriteAllText(Lic, "licencia")
         Dim Said As String = Nothing
         AnswerFile(Lic)
-        Answer(Of Form)(Sub(M)
-                            Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
-                            M.Close()
-                        End Sub, "MessageBoxForm")
+        AnswerMessage(Sub(T) Said = T)
         F.mnInstalarLicencia.PerformClick()
         Assert.Equal("licencia", File.ReadAllText(AppData & "WnEdt.lic"))
         File.Delete(AppData & "WnEdt.lic")
@@ -1027,37 +1022,26 @@ Public Class ProgramTests
     End Sub
 
     Private Sub MemoryAndFlash()
-        Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
-        ' One register of the stand-in, written (function 6) or read (function 3).
-        Dim Registro = Function(Reg As Integer, Valor As Integer) As Integer
-                           Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
-                               Dim Pdu As Byte() = If(Valor >= 0, New Byte() {6, CByte(Reg >> 8), CByte(Reg And 255), CByte(Valor >> 8), CByte(Valor And 255)}, New Byte() {3, CByte(Reg >> 8), CByte(Reg And 255), 0, 1})
-                               C.GetStream().Write(New Byte() {0, 1, 0, 0, 0, 6, 1}.Concat(Pdu).ToArray, 0, 12)
-                               Dim R(10) As Byte
-                               C.GetStream().Read(R, 0, 11)
-                               Return (CInt(R(9)) << 8) Or R(10)
-                           End Using
-                       End Function
+        Dim Port As Integer = PlcEnElCanal()
         Dim F As frmEdit = Start()
         Dim Dir As String = NewProject(F, "END")
-        Registro(5, 1234)
+        Registro(Port, 5, 1234)
         AnswerFile(Dir & "v.mem")
         F.mnSalvarMemoria.PerformClick()
         Assert.Contains("5 1234", File.ReadAllLines(Dir & "v.mem"))
-        Registro(5, 0)
+        Registro(Port, 5, 0)
         AnswerFile(Dir & "v.mem")
         F.mnRecuperarMemoria.PerformClick()
-        Assert.Equal(1234, Registro(5, -1))
+        Assert.Equal(1234, Registro(Port, 5))
         ' Erasing the flash is a developer tool the licence doesn't grant: hidden, and the program sent stays.
         F.CompilarToolStripMenuItem.PerformClick()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
-        Assert.True(WaitFor(Function() Registro(&HFF01, -1) > 0))
+        Assert.True(WaitFor(Function() Registro(Port, &HFF01) > 0))
         F.ToolsMenu.ShowDropDown()
         Assert.False(F.mnBorrarFlashTool.Available)
         F.ToolsMenu.HideDropDown()
         F.mnBorrarFlashTool.PerformClick()
-        Assert.True(Registro(&HFF01, -1) > 0)
+        Assert.True(Registro(Port, &HFF01) > 0)
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1068,17 +1052,8 @@ Public Class ProgramTests
     End Sub
 
     Private Sub OneClickSends()
-        Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
-        Dim Largo = Function(Nuevo As Integer) As Integer
-                        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
-                            Dim Pdu As Byte() = If(Nuevo >= 0, New Byte() {6, &HFF, 1, 0, CByte(Nuevo)}, New Byte() {3, &HFF, 1, 0, 1})
-                            C.GetStream().Write(New Byte() {0, 1, 0, 0, 0, 6, 1}.Concat(Pdu).ToArray, 0, 12)
-                            Dim R(10) As Byte
-                            C.GetStream().Read(R, 0, 11)
-                            Return (CInt(R(9)) << 8) Or R(10)
-                        End Using
-                    End Function
+        Dim Port As Integer = PlcEnElCanal()
+        Dim Largo = Function(Nuevo As Integer) Registro(Port, &HFF01, Nuevo)
         Dim F As frmEdit = Start()
         NewProject(F, "END")
         Dim Msgs = Function() F.AC.lstCmpl.Items.Cast(Of Object).Select(Function(M) M.ToString).ToList
@@ -1102,13 +1077,7 @@ Public Class ProgramTests
         Assert.Equal(0, Largo(-1))
         Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
         ' No PLC where the channel points: the same message, and the program goes on.
-        Answer(Of FormCanalProg)(Sub(D)
-                                     D.opEthernet.Checked = True
-                                     D.IP = "127.0.0.1"
-                                     D.IpPort = CUShort(FreePort())
-                                     D.cmdOK.PerformClick()
-                                 End Sub)
-        F.mnCanalProgramación.PerformClick()
+        CanalEthernet(F, FreePort())
         F.AC.lstCmpl.Items.Clear()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
@@ -1122,8 +1091,7 @@ Public Class ProgramTests
     End Sub
 
     Private Sub SourceUpDown()
-        Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal()
         Dim F As frmEdit = Start()
         NewProject(F, "LD Digital_Input_0.0" & vbCrLf & "END")
         F.AC.MekeChanged(0)
@@ -1145,8 +1113,7 @@ Public Class ProgramTests
     End Sub
 
     Private Sub FindPlc()
-        Dim Port As Integer = StartPlc("--id", "3")
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal("--id", "3")
         Dim F As frmEdit = Start()
         NewProject(F, "END")
         F.cmdBuscaPLC.PerformClick()
@@ -1170,8 +1137,7 @@ Public Class ProgramTests
     End Sub
 
     Private Sub IdentifyNewProject()
-        Dim Port As Integer = StartPlc("--id", "3")
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal("--id", "3")
         Dim F As frmEdit = Start()
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
@@ -1214,19 +1180,13 @@ Public Class ProgramTests
         Type(1, "Total", 0)
         Assert.Equal("1", CStr(G.Rows(1).Cells(1).Value))
         For Each Bad As String In {"LD", "Digital_Input_0.0", "Cuenta"}
-            Answer(Of Form)(Sub(M)
-                                Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
-                                M.Close()
-                            End Sub, "MessageBoxForm")
+            AnswerMessage(AddressOf Said.Add)
             Type(1, Bad, 0)
             Assert.Equal("Total", CStr(G.Rows(1).Cells(0).Value))
         Next
         Assert.Equal(3, Said.Count)
         ' An address past the end of the area (512 words of V) is refused too.
-        Answer(Of Form)(Sub(M)
-                            Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
-                            M.Close()
-                        End Sub, "MessageBoxForm")
+        AnswerMessage(AddressOf Said.Add)
         Type(1, "512", 1)
         Assert.Equal("1", CStr(G.Rows(1).Cells(1).Value))
         Assert.Equal(4, Said.Count)
@@ -1242,15 +1202,11 @@ Public Class ProgramTests
     End Sub
 
     Private Sub LadderMonitor()
-        Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal()
         Dim F As frmEdit = Start()
         NewProject(F, Nothing, True)
         ' v0, the new network's contact, holds 7 in the PLC (register 0).
-        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
-            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, 0, 0, 0, 7}, 0, 12)
-            C.GetStream().Read(New Byte(11) {}, 0, 12)
-        End Using
+        Registro(Port, 0, 7)
         Dim L As ClassLadder.LadderControl = F.AC.Ldr1(0)
         F.cmdMonitor.PerformClick()
         Dim Shown = Function() Enumerable.Range(0, 12).Any(Function(y) Enumerable.Range(0, 16).Any(Function(x) CStr(L.CellMon(y, x).Value) = "7"))
@@ -1341,10 +1297,7 @@ Public Class ProgramTests
                                 Dim Ok As Button = D.Controls.OfType(Of Button).First(Function(B) B.Text = "OK")
                                 G.Rows.Add(2, 3, 0, 10, 4, 1, 0)
                                 G.Rows.Add(2, 3, 0, 20, 4, 1, 0)
-                                Answer(Of Form)(Sub(M)
-                                                    Said = CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
-                                                    M.Close()
-                                                End Sub, "MessageBoxForm")
+                                AnswerMessage(Sub(T) Said = T)
                                 Ok.PerformClick()
                                 Assert.True(D.Visible)
                                 G.Rows(1).Cells(0).Value = 5
@@ -1439,13 +1392,9 @@ Public Class ProgramTests
     End Sub
 
     Private Sub DebugMonitor()
-        Dim Port As Integer = StartPlc()
-        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim Port As Integer = PlcEnElCanal()
         ' Register 3 (v3) holds 77.
-        Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
-            C.GetStream().Write({0, 1, 0, 0, 0, 6, 1, 6, 0, 3, 0, 77}, 0, 12)
-            C.GetStream().Read(New Byte(11) {}, 0, 12)
-        End Using
+        Registro(Port, 3, 77)
         Dim F As frmEdit = Start()
         NewProject(F, "INC Cuenta" & vbCrLf & "END")
         Dim R As DataGridViewRow = F.AC.grdV.Rows(F.AC.grdV.Rows.Add())
@@ -1470,13 +1419,7 @@ Public Class ProgramTests
         Assert.False(F.AC.Rtf1(0).IsReadOnly)
         Assert.False(F.AC._DbgMon)
         ' With no PLC on the channel the monitor counts its unanswered polls and goes on.
-        Answer(Of FormCanalProg)(Sub(C)
-                                     C.opEthernet.Checked = True
-                                     C.IP = "127.0.0.1"
-                                     C.IpPort = CUShort(FreePort())
-                                     C.cmdOK.PerformClick()
-                                 End Sub)
-        F.mnCanalProgramación.PerformClick()
+        CanalEthernet(F, FreePort())
         F.AC.tabVars.SelectedIndex = 0
         F.cmdMonitor.PerformClick()
         Dim Fallos = Function() Val(F.lbSts.Text.Substring(F.lbSts.Text.LastIndexOf("("c) + 1))
@@ -1498,10 +1441,7 @@ Public Class ProgramTests
         NewProject(F, "END")
         Dim Said As New List(Of String)
         Dim Ver = Sub(Item As ToolStripMenuItem)
-                      Answer(Of Form)(Sub(M)
-                                          Said.Add(CStr(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)))
-                                          M.Close()
-                                      End Sub, "MessageBoxForm")
+                      AnswerMessage(AddressOf Said.Add)
                       Item.PerformClick()
                   End Sub
         Ver(F.mnVersiónCompilador)
