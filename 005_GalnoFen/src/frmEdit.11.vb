@@ -387,4 +387,29 @@ Partial Public Class frmEdit
 
 #End Region
 
+#Region "Software update"
+
+    ''' <summary>Help > Check update: the updater (015, a program of its own beside this one) shows what it finds.</summary>
+    Private Sub cmdChkUpdate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChkUpdate.Click
+        StartUpdater("1")
+    End Sub
+
+    ''' <summary>A second after the start, with automatic checks on (Update_CheckEneble), the updater looks once a day and shows itself only with something to offer.</summary>
+    Private Sub tmrUpdateSoftware_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrUpdateSoftware.Tick
+        tmrUpdateSoftware.Stop()
+        If GL.Update_CheckEneble AndAlso Now.Subtract(GL.Update_LastCheck).TotalDays >= 1 Then StartUpdater("0")
+    End Sub
+
+    ''' <summary>The updater's command line is "version►culture►nohide"; it runs in the program's folder, where its helper AdminExe.exe is.</summary>
+    Private Sub StartUpdater(ByVal NoHide As String)
+        GL.Update_LastCheck = Now
+        Try
+            Process.Start(New ProcessStartInfo(GL.RutaApp & "\WEUpdate.exe", My.Application.Info.Version.ToString & "►" & My.Settings.idioma & "►" & NoHide) With {.WorkingDirectory = GL.RutaApp})
+        Catch ex As Exception
+            lbSts.Text = ex.Message
+        End Try
+    End Sub
+
+#End Region
+
 End Class

@@ -350,9 +350,10 @@ Partial Public Class frmEdit
 
         Try
             ' Fields are separated by "►". If the helper cannot be started, the message goes to
-            ' the status bar instead of propagating.
-            Process.Start("AdminExe.exe", "VINCULA_EXT►►cp1►" & _
-            My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe►")
+            ' the status bar instead of propagating. The helper is the one beside the program; in
+            ' quotes the task stays one argument with its backslashes.
+            Process.Start(My.Application.Info.DirectoryPath & "\AdminExe.exe", """VINCULA_EXT►►cp1►" & _
+            My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe►""")
         Catch ex As Exception
             Debug.Print(ex.Message)
             lbSts.Text = ex.Message

@@ -43,6 +43,8 @@ Public Class FormUpdateWE
     '============================================================================================
     Private Sub Init()
         URL_Main = New String() {"http://www.software-vendor.example/", "http://www.software-vendor-mirror.example/"}
+        ' The setting WEUPDATE_URL (environment) points the updater at another server instead, as the update server stand-in on this machine.
+        If Environment.GetEnvironmentVariable("WEUPDATE_URL") <> "" Then URL_Main = New String() {Environment.GetEnvironmentVariable("WEUPDATE_URL")}
         URL_Dnl = New String() {"", "archivos/", "winedit3/", "winedit/", "docs/"}
         _WEFls = "winedit3\"
 
@@ -100,7 +102,7 @@ Public Class FormUpdateWE
 
 
         If Get_winedit3_txt() = False Then
-            lbInf.Text = Language.GetString("vb_Versión_disponible")
+            lbInf.Text = Language.GetString("vb_Sin_recepción")
 
             If _NoHide Then : Else : Me.Dispose() : End If
 
@@ -398,7 +400,8 @@ Public Class FormUpdateWE
 
         TaskLst.Close()
 
-        Process.Start("AdminExe.exe", "EXE_TASKS►►" & My.Computer.FileSystem.SpecialDirectories.Temp & "\TaskList.txt►")
+        ' In quotes, the task stays one argument with its backslashes (a path with spaces, Mono's argument splitting).
+        Process.Start("AdminExe.exe", """EXE_TASKS►►" & My.Computer.FileSystem.SpecialDirectories.Temp & "\TaskList.txt►""")
 
         Me.Cursor = Cursors.Default
         Me.Dispose()

@@ -1489,4 +1489,50 @@ Public Class ProgramTests
         F.AC._Modificado = False
         F.Close()
     End Sub
+
+    <Fact>
+    Public Sub CheckUpdateInstallsTheNewerDescriptorTheServerOffersAndSaysSoWithNoServer()
+        OnSta(AddressOf CheckUpdate)
+    End Sub
+
+    ' The updater is a program of its own: the test finds its window, and presses its keys and buttons, through the display (xdotool).
+    Private Shared Function Xdo(Args As String) As String
+        Using P As Process = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Out As String = P.StandardOutput.ReadToEnd
+            P.WaitForExit()
+            Return Out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault
+        End Using
+    End Function
+
+    Private Sub CheckUpdate()
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+        Dim F As frmEdit = Start()
+        Dim Dsc As String = Path.Combine(GL.RutaApp, "CP121_ROM_276.dsc")
+        Dim Shipped As Byte() = File.ReadAllBytes(Dsc)
+        Dim Port As Integer = FreePort()
+        Dim Boton = Function(Texto As String) Xdo("search --onlyvisible --name ^" & Texto & "$")
+        ' Its button (an X window named by its text) clicked until Hecho, as a click while the window still loads is lost.
+        Dim Pulsar = Function(Texto As String, Hecho As Func(Of Boolean)) WaitFor(Function()
+                                                                                      If Hecho() Then Return True
+                                                                                      If Boton(Texto) IsNot Nothing Then Xdo("mousemove --window " & Boton(Texto) & " 20 10 click 1 sleep 0.2")
+                                                                                      Return False
+                                                                                  End Function, 20000)
+        Environment.SetEnvironmentVariable("WEUPDATE_URL", "http://127.0.0.1:" & Port & "/")
+        Try
+            ' No server: the window stays, with nothing to download, until it is closed; nothing is installed.
+            F.cmdChkUpdate.PerformClick()
+            Assert.True(WaitFor(Function() Boton("Cancel") IsNot Nothing, 20000))
+            Assert.Null(Boton("Download"))
+            Assert.True(Pulsar("Cancel", Function() Boton("Cancel") Is Nothing))
+            ' The stand-in serves a newer descriptor: its download button shows, and the helper copies it beside the program.
+            Dim T As New Threading.Thread(Sub() UpdateServer.Server.Main({Port.ToString, Path.Combine(GL.RutaApp, "www")})) With {.IsBackground = True}
+            T.Start()
+            F.cmdChkUpdate.PerformClick()
+            Assert.True(Pulsar("Download", Function() File.ReadAllText(Dsc).Contains("FILEVER=2")))
+        Finally
+            File.WriteAllBytes(Dsc, Shipped)
+            Environment.SetEnvironmentVariable("WEUPDATE_URL", Nothing)
+            F.Close()
+        End Try
+    End Sub
 End Class
