@@ -1491,7 +1491,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub CheckUpdateInstallsTheNewerDescriptorTheServerOffersAndSaysSoWithNoServer()
+    Public Sub TheUpdaterInstallsTheServersNewerDescriptorAndItsHelperAssociatesProjectFiles()
         OnSta(AddressOf CheckUpdate)
     End Sub
 
@@ -1529,9 +1529,19 @@ Public Class ProgramTests
             T.Start()
             F.cmdChkUpdate.PerformClick()
             Assert.True(Pulsar("Download", Function() File.ReadAllText(Dsc).Contains("FILEVER=2")))
+            ' The same helper makes the program the user's application for .cp1 files.
+            Dim Xdg As String = Path.Combine(Path.GetTempPath(), "xdg" & Guid.NewGuid.ToString("N"))
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Xdg)
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Xdg)
+            F.mnAsociarExtensióncp1ConWinEdit3.PerformClick()
+            Assert.True(WaitFor(Function() File.Exists(Path.Combine(Xdg, "mimeapps.list")), 10000))
+            Assert.Contains("application/x-cp1=WinEdit-cp1.desktop", File.ReadAllText(Path.Combine(Xdg, "mimeapps.list")))
+            Assert.Matches("Exec=mono "".*/WinEdit\.exe"" %f", File.ReadAllText(Path.Combine(Xdg, "applications", "WinEdit-cp1.desktop")))
         Finally
             File.WriteAllBytes(Dsc, Shipped)
-            Environment.SetEnvironmentVariable("WEUPDATE_URL", Nothing)
+            For Each V In {"WEUPDATE_URL", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
+                Environment.SetEnvironmentVariable(V, Nothing)
+            Next
             F.Close()
         End Try
     End Sub
