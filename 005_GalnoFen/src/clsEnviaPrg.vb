@@ -44,10 +44,11 @@ Public Class clsEnviaPrg
     Private Leido As Short()
     Private ReadOnly Language As New frmeditLang(My.Settings.idioma)
 
+    ' Each answer is waited for 3 s, or until Abortar when the channel waits for ever (COM.WhaitForEver).
     Private Function Esperar(ByVal Hecho As Func(Of Boolean)) As Boolean
         Dim T = Stopwatch.StartNew
         Do Until Hecho() Or Fallo
-            If T.ElapsedMilliseconds > 3000 Then Return False
+            If T.ElapsedMilliseconds > 3000 And Not COM.WhaitForEver Then Return False
             Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop
@@ -73,6 +74,11 @@ Public Class clsEnviaPrg
 
     Private Sub COM_Recibido4x(ByVal data() As Short, ByVal nRxBytes As Integer) Handles COM.Recibido4x
         Leido = data
+    End Sub
+
+    ''' <summary>Ends the transfer that waits: the answer waited for counts as failed.</summary>
+    Public Sub Abortar()
+        Fallo = True
     End Sub
 
     Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication

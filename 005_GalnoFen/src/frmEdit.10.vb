@@ -47,7 +47,9 @@ Partial Public Class frmEdit
         End If
         AbrirCOM(Baudios)
         Cursor = Cursors.WaitCursor
+        COM.WhaitForEver = mnIgnorarTiempoDeEsperaEnEnvio.Checked
         Envia.EnviarPrograma(CByte(If(ID < 0, IdDelPLC(), ID)), File.ReadAllBytes(Bin))
+        COM.WhaitForEver = False
         Cursor = Cursors.Default
     End Sub
 
@@ -93,6 +95,7 @@ Partial Public Class frmEdit
     ''' <summary>Ends a transfer that waits: the channel is freed and the cursor given back.</summary>
     Public Sub mnAbortarEnvioYEspera_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAbortarEnvioYEspera.Click
         If COM IsNot Nothing Then COM.Abort()
+        Envia.Abortar()
         Cursor = Cursors.Default
     End Sub
 

@@ -1047,7 +1047,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub TheProgramGoesInOneClickByBroadcastAndNotToAnotherIdOrWithNothingCompiled()
+    Public Sub TheProgramGoesInOneClickByBroadcastAndNotToAnotherIdOrWithNothingCompiledAndAWaitingSendIsAborted()
         OnSta(AddressOf OneClickSends)
     End Sub
 
@@ -1076,6 +1076,21 @@ Public Class ProgramTests
         F.mnEnviarConOtroID.PerformClick()
         Assert.Equal(0, Largo(-1))
         Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        ' Ignoring the waiting time, a send to the silent ID waits past its 3 s until it is aborted.
+        F.mnIgnorarTiempoDeEsperaEnEnvio.PerformClick()
+        F.AC.Prj.IdPLC = 5
+        F.AC.lstCmpl.Items.Clear()
+        Dim Abortar As New System.Windows.Forms.Timer With {.Interval = 4000}
+        AddHandler Abortar.Tick, Sub()
+                                     Abortar.Stop()
+                                     F.mnAbortarEnvioYEspera.PerformClick()
+                                 End Sub
+        Dim Reloj = Stopwatch.StartNew
+        Abortar.Start()
+        F.EnviarAlPLCToolStripMenuItem.PerformClick()
+        Assert.InRange(Reloj.ElapsedMilliseconds, 3900, 8000)
+        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        F.AC.Prj.IdPLC = 1
         ' No PLC where the channel points: the same message, and the program goes on.
         CanalEthernet(F, FreePort())
         F.AC.lstCmpl.Items.Clear()
