@@ -227,6 +227,49 @@ Partial Public Class frmEdit
         End Using
     End Sub
 
+    ' The ladder's colours that the settings keep (GL.Colores) and the ladder control's property each one sets.
+    Private Shared ReadOnly ColoresLadder As String(,) = {{"LDR_Cableado", "ColorWire"}, {"LDR_MntrOn", "ColorMon"}, {"LDR_ColorVarMonr", "ColorVarMonr"},
+        {"LDR_ColorTextVar", "ColorTextVar"}, {"LDR_ColorNetName", "ColorNetName"}, {"LDR_ColorNetDesc", "ColorNetDesc"}, {"LDR_ColorObjPins", "ColorObjIO"},
+        {"LDR_ColorSelection", "ColorSelection"}, {"LDR_ColorHighlightNode", "ColorHighlightNode"}}
+
+    ''' <summary>A ladder page takes the ladder colours of the settings.</summary>
+    Friend Shared Sub ColorearLadder(ByVal Ldr As ClassLadder.LadderControl)
+        For i As Integer = 0 To ColoresLadder.GetLength(0) - 1
+            GetType(ClassLadder.LadderControl).GetProperty(ColoresLadder(i, 1)).SetValue(Ldr, GetType(s_Colores).GetField(ColoresLadder(i, 0)).GetValue(GL.Colores))
+        Next
+    End Sub
+
+    ''' <summary>Tools > Colours > Ladder lists the ladder's colours, each with its swatch.</summary>
+    Private Sub mnColores_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnColores.DropDownOpening
+        LadderToolStripMenuItem.DropDownItems.Clear()
+        For i As Integer = 0 To ColoresLadder.GetLength(0) - 1
+            Dim Muestra As New Bitmap(16, 16)
+            Using G As Graphics = Graphics.FromImage(Muestra)
+                G.Clear(CType(GetType(s_Colores).GetField(ColoresLadder(i, 0)).GetValue(GL.Colores), Color))
+            End Using
+            LadderToolStripMenuItem.DropDownItems.Add(ColoresLadder(i, 1).Substring(5), Muestra, AddressOf ColorLadder_Click).Tag = i
+        Next
+    End Sub
+
+    ''' <summary>The colour chosen in the picker (FormColor) goes to the settings, which are saved, and to the open ladder pages.</summary>
+    Private Sub ColorLadder_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Campo As Reflection.FieldInfo = GetType(s_Colores).GetField(ColoresLadder(CInt(CType(sender, ToolStripItem).Tag), 0))
+        Using D As New FennoVik.FormColor With {.StartPanel = Global.FennoVik.FormColor.e_Panel.Custom}
+            D.Color = CType(Campo.GetValue(GL.Colores), Color)
+            If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            ' As ValueType, not Object: the field is set in this box, not in a copy of it.
+            Dim Colores As ValueType = GL.Colores
+            Campo.SetValue(Colores, D.Color)
+            GL.Colores = CType(Colores, s_Colores)
+        End Using
+        SaveIni()
+        For Each C As frmEditor In MdiChildren.OfType(Of frmEditor)
+            For Each L As ClassLadder.LadderControl In C.Ldr1.Where(Function(X) X IsNot Nothing)
+                ColorearLadder(L)
+            Next
+        Next
+    End Sub
+
     ' The lines of the page being printed, and the next one to print.
     Private LineasImpresion As String()
     Private LineaImpresion As Integer

@@ -251,6 +251,7 @@ Partial Public Class frmEditor
             Case e_TipoCodigo.LD
                 Ldr = New ClassLadder.LadderControl With {.Dock = DockStyle.Fill, .Name = Name}
                 Ldr.SetCompila(Cmpl)
+                frmEdit.ColorearLadder(Ldr)
                 AddHandler Ldr.Modificado, AddressOf LdrModificado
                 AddHandler Ldr.BucarEquGrid, AddressOf LdrBuscaEquGrid
                 AddHandler Ldr.Ldr_RefreshEquFromGrid, AddressOf Ldr_RefreshEquFromGrid

@@ -1212,6 +1212,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ALadderColourChosenInTheToolsMenuColoursTheLadderPageAndIsSaved()
+        OnSta(AddressOf LadderColour)
+    End Sub
+
+    Private Sub LadderColour()
+        Dim F As frmEdit = Start()
+        NewProject(F, Nothing, True)
+        ' Tools > Colours > Ladder lists the ladder's colours; the wiring's is chosen in the colour picker.
+        F.mnColores.ShowDropDown()
+        Dim Cableado As ToolStripItem = F.LadderToolStripMenuItem.DropDownItems(0)
+        Assert.Equal("Wire", Cableado.Text)
+        Answer(Of FennoVik.FormColor)(Sub(D)
+                                          D.Color = Color.FromArgb(255, 10, 20, 30)
+                                          D.cmdOk.PerformClick()
+                                      End Sub)
+        F.LadderToolStripMenuItem.ShowDropDown()
+        Cableado.PerformClick()
+        F.mnColores.HideDropDown()
+        Assert.Equal(Color.FromArgb(255, 10, 20, 30), F.AC.Ldr1(0).ColorWire)
+        Assert.Contains("LDR_Cableado=255,010,020,030", File.ReadAllText(AppData & "WinEdit.ini"))
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheMonitorShowsValuesInTheLadderCells()
         OnSta(AddressOf LadderMonitor)
     End Sub
