@@ -216,6 +216,11 @@ Partial Public Class frmEdit
         Next
     End Sub
 
+    ''' <summary>A click on the calculator's panel puts the caret in its expression (txtEval evaluates it on Enter).</summary>
+    Private Sub pnlCalc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pnlCalc.Click
+        txtEval.Focus()
+    End Sub
+
     ''' <summary>The typeface of the active project's code pages.</summary>
     Private Sub mnTipografía_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnTipografía.Click
         If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
