@@ -1472,7 +1472,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub TheInformationCommandsTellTheVersionsModelsRomAndProject()
+    Public Sub TheInformationCommandsTellTheVersionsModelsRomProjectAndEnvironment()
         OnSta(AddressOf Information)
     End Sub
 
@@ -1492,6 +1492,11 @@ Public Class ProgramTests
         Assert.Contains("CP121: ROM 276", Said(1))
         Assert.Contains("V 512, M 256, I 4, Q 4", Said(2))
         Assert.Contains("CP121", Said(3))
+        ' The environment report lists the program's folders and its descriptor among the messages.
+        F.mnInspeccionarEntornoWinEdit.PerformClick()
+        Dim Msgs As String = String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object))
+        Assert.Contains(" RutaApp               : " & GL.RutaApp, Msgs)
+        Assert.Contains("CP121_ROM_276.dsc", Msgs)
         F.AC._Modificado = False
         F.Close()
     End Sub
