@@ -1502,6 +1502,28 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ThePreviewPrintsThePageUnderItsTitleOverAsManyPagesAsItsLinesTake()
+        OnSta(AddressOf PrintPreview)
+    End Sub
+
+    ' A printer must be installed (.ci/run sets up one).
+    Private Sub PrintPreview()
+        Dim F As frmEdit = Start()
+        NewProject(F, String.Join(vbCrLf, Enumerable.Range(1, 80).Select(Function(i) "LD v" & i)) & vbCrLf & "END")
+        Dim Paginas As Integer
+        AddHandler F.PrintDocument1.PrintPage, Sub(s, e) Paginas += 1
+        Answer(Of PrintPreviewDialog)(Sub(D)
+                                          WaitFor(Function() Paginas = 2)
+                                          D.Close()
+                                      End Sub)
+        F.PrintPreviewToolStripButton.PerformClick()
+        Assert.Equal(2, Paginas)
+        Assert.Equal(F.AC.Prj.NombreProyecto & " - " & F.AC.tabCode.TabPages(0).Text, F.PrintDocument1.DocumentName)
+        F.AC._Modificado = False
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheCalculatorEvaluatesWhatItsKeysType()
         OnSta(AddressOf Calculator)
     End Sub
