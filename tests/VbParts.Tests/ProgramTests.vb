@@ -605,7 +605,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub VariablesAreAddedAsARangeDeletedAndPastedIntoAnotherProject()
+    Public Sub VariablesAreAddedAsARangeDeletedAndPastedIntoAnotherProjectAndEmptyInputsNamed()
         OnSta(AddressOf VariableRange)
     End Sub
 
@@ -634,6 +634,14 @@ Public Class ProgramTests
         F.AC.tabVars.SelectedIndex = 0
         PressKey(F.AC.grdV, Keys.Control Or Keys.V)
         Assert.Equal({"V2_var=2"}, Names(F.AC.grdV))
+        ' View > Force names on empty inputs and outputs: a deleted input's name comes back.
+        F.AC.tabVars.SelectedIndex = 2
+        F.AC.grdI.CurrentCell = F.AC.grdI(0, 0)
+        Dim Entrada As String = Names(F.AC.grdI)(0)
+        PressKey(F.AC.grdI, Keys.Delete)
+        Assert.DoesNotContain(Entrada, Names(F.AC.grdI))
+        F.mnForzarAsignarNombresAEntradasYSalidasVacías.PerformClick()
+        Assert.Contains(Entrada, Names(F.AC.grdI))
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1288,7 +1296,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub InsertOffersTheInstructionsAndVariablesAtTheCaret()
+    Public Sub InsertOffersTheInstructionsVariablesAndJumpLabelsAtTheCaret()
         OnSta(AddressOf InsertLists)
     End Sub
 
@@ -1319,6 +1327,11 @@ Public Class ProgramTests
         F.cbEQU.Text = "Digital_Output_0.3"
         F.mnPegarEQUPrg.PerformClick()
         Assert.Contains("Digital_Output_0.3", Page.Text)
+        ' Insert > jump destination offers the page's labels.
+        Page.Text = "Fin:" & vbCrLf & Page.Text
+        F.mnInsertarDestinoDeSalto.PerformClick()
+        Pick("Fin")
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(Page.Text, "Fin").Count)
         F.AC._Modificado = False
         F.Close()
     End Sub
