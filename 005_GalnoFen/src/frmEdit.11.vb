@@ -237,10 +237,15 @@ Partial Public Class frmEdit
         {"LDR_ColorTextVar", "ColorTextVar"}, {"LDR_ColorNetName", "ColorNetName"}, {"LDR_ColorNetDesc", "ColorNetDesc"}, {"LDR_ColorObjPins", "ColorObjIO"},
         {"LDR_ColorSelection", "ColorSelection"}, {"LDR_ColorHighlightNode", "ColorHighlightNode"}}
 
+    ' The field of GL.Colores that holds the i-th ladder colour.
+    Private Shared Function CampoColor(ByVal i As Integer) As Reflection.FieldInfo
+        Return GetType(s_Colores).GetField(ColoresLadder(i, 0))
+    End Function
+
     ''' <summary>A ladder page takes the ladder colours of the settings.</summary>
     Friend Shared Sub ColorearLadder(ByVal Ldr As ClassLadder.LadderControl)
         For i As Integer = 0 To ColoresLadder.GetLength(0) - 1
-            GetType(ClassLadder.LadderControl).GetProperty(ColoresLadder(i, 1)).SetValue(Ldr, GetType(s_Colores).GetField(ColoresLadder(i, 0)).GetValue(GL.Colores))
+            GetType(ClassLadder.LadderControl).GetProperty(ColoresLadder(i, 1)).SetValue(Ldr, CampoColor(i).GetValue(GL.Colores))
         Next
     End Sub
 
@@ -250,7 +255,7 @@ Partial Public Class frmEdit
         For i As Integer = 0 To ColoresLadder.GetLength(0) - 1
             Dim Muestra As New Bitmap(16, 16)
             Using G As Graphics = Graphics.FromImage(Muestra)
-                G.Clear(CType(GetType(s_Colores).GetField(ColoresLadder(i, 0)).GetValue(GL.Colores), Color))
+                G.Clear(CType(CampoColor(i).GetValue(GL.Colores), Color))
             End Using
             LadderToolStripMenuItem.DropDownItems.Add(ColoresLadder(i, 1).Substring(5), Muestra, AddressOf ColorLadder_Click).Tag = i
         Next
@@ -258,7 +263,7 @@ Partial Public Class frmEdit
 
     ''' <summary>The colour chosen in the picker (FormColor) goes to the settings, which are saved, and to the open ladder pages.</summary>
     Private Sub ColorLadder_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim Campo As Reflection.FieldInfo = GetType(s_Colores).GetField(ColoresLadder(CInt(CType(sender, ToolStripItem).Tag), 0))
+        Dim Campo As Reflection.FieldInfo = CampoColor(CInt(CType(sender, ToolStripItem).Tag))
         Using D As New FennoVik.FormColor With {.StartPanel = Global.FennoVik.FormColor.e_Panel.Custom}
             D.Color = CType(Campo.GetValue(GL.Colores), Color)
             If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub

@@ -1575,7 +1575,7 @@ Public Class ProgramTests
         OnSta(AddressOf CheckUpdate)
     End Sub
 
-    ' The updater is a program of its own: the test finds its window, and presses its keys and buttons, through the display (xdotool).
+    ' The updater is a program of its own: the test finds its buttons and clicks them through the display (xdotool).
     Private Shared Function Xdo(Args As String) As String
         Using P As Process = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim Out As String = P.StandardOutput.ReadToEnd
