@@ -37,13 +37,15 @@ Partial Public Class frmEdit
         Return CByte(Math.Max(1, Math.Min(255, AC.Prj.IdPLC)))
     End Function
 
-    ''' <summary>Sends the active project's compiled program (cmpl.bin) to its PLC.</summary>
-    Private Sub Enviar(ByVal Baudios As Integer, Optional ByVal ID As Integer = -1)
+    ''' <summary>Sends the active project's compiled program (cmpl.bin), or the binary given, to its PLC.</summary>
+    Private Sub Enviar(ByVal Baudios As Integer, Optional ByVal ID As Integer = -1, Optional ByVal Bin As String = Nothing)
         If AC Is Nothing Then Exit Sub
-        Dim Bin As String = AC.Prj.RutaProyecto & "cmpl.bin"
-        If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Bin) Then
-            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
-            Exit Sub
+        If Bin Is Nothing Then
+            Bin = AC.Prj.RutaProyecto & "cmpl.bin"
+            If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Bin) Then
+                AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+                Exit Sub
+            End If
         End If
         AbrirCOM(Baudios)
         Cursor = Cursors.WaitCursor
@@ -117,6 +119,17 @@ Partial Public Class frmEdit
         If Not Integer.TryParse(Interaction.InputBox(Language.GetString("vb_nid"), Language.GetString("vb_id_obtdo")), N) OrElse N < 1 OrElse N > 255 Then Exit Sub
         _prg_ID_Nueva = CByte(N)
         Enviar(AC.Cmpl.BaudiosProg, _prg_ID_Nueva)
+    End Sub
+
+    ''' <summary>A binary compiled before (or received from a PLC), chosen in a dialog, sent to the active project's PLC.</summary>
+    Private Sub mmnEnviarCompiladoCP12x_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmnEnviarCompiladoCP12x.Click
+        If AC Is Nothing Then
+            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .Title = Language.GetString("vb_car_env"), .CheckFileExists = True}
+            If D.ShowDialog(Me) = DialogResult.OK Then Enviar(AC.Cmpl.BaudiosProg, -1, D.FileName)
+        End Using
     End Sub
 
     ''' <summary>Waiting for the PLC with no time limit while sending, on or off.</summary>

@@ -818,6 +818,8 @@ Public Class ProgramTests
         L.dgInst.ClearSelection()
         Cell.Selected = True
         L.dgInst.CurrentCell = Cell
+        ' Picking one describes it from the descriptor.
+        Assert.Contains(Application.OpenForms.OfType(Of ClassInstInfo.FormMsg), Function(M) M.rtfMsg.Text.Contains("END"))
         L.cmdInsInst.PerformClick()
         Assert.StartsWith("ENDLD", F.AC.Rtf1(0).Text)
         For Each M In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "FormMsg").ToList
@@ -1063,7 +1065,7 @@ Public Class ProgramTests
         Dim Port As Integer = PlcEnElCanal()
         Dim Largo = Function(Nuevo As Integer) Registro(Port, &HFF01, Nuevo)
         Dim F As frmEdit = Start()
-        NewProject(F, "END")
+        Dim Dir As String = NewProject(F, "END")
         Dim Msgs = Function() F.AC.lstCmpl.Items.Cast(Of Object).Select(Function(M) M.ToString).ToList
         ' Nothing compiled: nothing is sent, and the program says why.
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
@@ -1075,6 +1077,13 @@ Public Class ProgramTests
         Largo(0)
         F.mnEnviarEnUnSoloClicModoBroadcast.PerformClick()
         Assert.True(Largo(-1) > 0)
+        ' A binary kept from before is chosen and sent as it is.
+        Dim Enviado As Integer = Largo(-1)
+        File.Copy(Dir & "cmpl.bin", Dir & "antes.bin")
+        Largo(0)
+        AnswerFile(Dir & "antes.bin")
+        F.mmnEnviarCompiladoCP12x.PerformClick()
+        Assert.Equal(Enviado, Largo(-1))
         ' A PLC of another ID doesn't answer: the send fails with the program's message.
         Largo(0)
         Answer(Of Form)(Sub(D)
