@@ -518,6 +518,28 @@ Partial Public Class frmEdit
         EnPagina(New ICSharpCode.TextEditor.Actions.IndentSelection)
     End Sub
 
+    ''' <summary>
+    ''' Underlined or negated (overlined, as a negated signal is written) selected text of the
+    ''' active page: each of its characters takes the combining mark below or above it.
+    ''' </summary>
+    Private Sub mnSubrayado_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSubrayado.Click
+        MarcarSeleccion(ChrW(&H332))
+    End Sub
+
+    Private Sub mnNegado_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnNegado.Click
+        MarcarSeleccion(ChrW(&H305))
+    End Sub
+
+    Private Sub MarcarSeleccion(ByVal Marca As Char)
+        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
+        With AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl
+            Dim Texto As String = .SelectionManager.SelectedText
+            If Texto = "" Then Exit Sub
+            .SelectionManager.RemoveSelectedText()
+            .Document.Insert(.Caret.Offset, String.Concat(Texto.Select(Function(C) If(Char.IsWhiteSpace(C), CStr(C), C & Marca))))
+        End With
+    End Sub
+
     Private Sub EnPagina(ByVal Accion As ICSharpCode.TextEditor.Actions.IEditAction)
         If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
         Accion.Execute(AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.TextArea)

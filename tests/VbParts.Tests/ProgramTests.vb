@@ -313,6 +313,12 @@ Public Class ProgramTests
         Assert.Equal("", Page.Text)
         F.AC.mnPegarToolStripMenuItem.PerformClick()
         Assert.Equal(vbTab & "Ld X" & vbCrLf & vbTab & "St Y", Page.Text)
+        ' Underlined and negated: a mark under or over each character, none on blanks.
+        Page.ActiveTextAreaControl.SelectionManager.SetSelection(New ICSharpCode.TextEditor.TextLocation(1, 0), New ICSharpCode.TextEditor.TextLocation(3, 0))
+        F.mnSubrayado.PerformClick()
+        Page.ActiveTextAreaControl.SelectionManager.SetSelection(New ICSharpCode.TextEditor.TextLocation(1, 1), New ICSharpCode.TextEditor.TextLocation(5, 1))
+        F.mnNegado.PerformClick()
+        Assert.Equal(vbTab & "L" & ChrW(&H332) & "d" & ChrW(&H332) & " X" & vbCrLf & vbTab & "S" & ChrW(&H305) & "t" & ChrW(&H305) & " Y" & ChrW(&H305), Page.Text)
         F.AC._Modificado = False
         F.Close()
     End Sub
