@@ -132,6 +132,12 @@ Partial Public Class frmEdit
         End Using
     End Sub
 
+    ''' <summary>The send and the receive at the user's baud rate read it from the active project: with none open they are disabled.</summary>
+    Private Sub PLCToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles PLCToolStripMenuItem.DropDownOpening
+        mnEnviarUsandoBaudiosUsuario.Enabled = MdiChildren.Length > 0
+        mnRecibirUsandoBaudiosUsuario.Enabled = MdiChildren.Length > 0
+    End Sub
+
     ''' <summary>Waiting for the PLC with no time limit while sending, on or off.</summary>
     Private Sub mnIgnorarTiempoDeEsperaEnEnvio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIgnorarTiempoDeEsperaEnEnvio.Click
         mnIgnorarTiempoDeEsperaEnEnvio.Checked = Not mnIgnorarTiempoDeEsperaEnEnvio.Checked

@@ -458,6 +458,10 @@ Public Class ProgramTests
         F.mnNewWin.PerformClick()
         Assert.Equal(2, Shown.Count)
         Assert.Empty(F.MdiChildren)
+        ' With no project, the PLC commands that read its baud rate are disabled.
+        F.PLCToolStripMenuItem.ShowDropDown()
+        Assert.False(F.mnEnviarUsandoBaudiosUsuario.Enabled Or F.mnRecibirUsandoBaudiosUsuario.Enabled)
+        F.PLCToolStripMenuItem.HideDropDown()
         F.Close()
     End Sub
 
@@ -1089,6 +1093,10 @@ Public Class ProgramTests
         Largo(0)
         AnswerFile(Dir & "antes.bin")
         F.mmnEnviarCompiladoCP12x.PerformClick()
+        Assert.Equal(Enviado, Largo(-1))
+        ' At the user's baud rate (the project's monitor field).
+        Largo(0)
+        F.mnEnviarUsandoBaudiosUsuario.PerformClick()
         Assert.Equal(Enviado, Largo(-1))
         ' A PLC of another ID doesn't answer: the send fails with the program's message.
         Largo(0)
