@@ -81,6 +81,13 @@ Public Class ProgramTests
         Assert.Equal("HLP", F.AC.Text)
         Assert.True(F.AC.wbHlp.Visible)
         Assert.True(File.Exists(Path.Combine(GL.RutaApp, "Ayuda", "index.htm")))
+        ' Its search box: a name no page has gives the not-found page, a beginning several have lists them.
+        F.txtHlpNavigate.Text = "zzz"
+        F.cmdHlpGo.PerformClick()
+        Assert.Contains("<h1>zzz</h1>", File.ReadAllText(GL.RutaTmp & "tmp.htm"))
+        F.txtHlpNavigate.Text = "found"
+        F.cmdHlpGo.PerformClick()
+        Assert.Contains("found_list_pt</a>", File.ReadAllText(GL.RutaTmp & "tmp.htm"))
         ' It closes as it is, with nothing to save.
         F.AC.Close()
         Assert.Empty(F.MdiChildren)
