@@ -1562,6 +1562,11 @@ Public Class ProgramTests
         F.PrintPreviewToolStripButton.PerformClick()
         Assert.Equal(2, Paginas)
         Assert.Equal(F.AC.Prj.NombreProyecto & " - " & F.AC.tabCode.TabPages(0).Text, F.PrintDocument1.DocumentName)
+        ' Printed from the print dialog, the same two pages.
+        Paginas = 0
+        Answer(Of Form)(Sub(D) CType(D.AcceptButton, Button).PerformClick(), "DialogForm")
+        F.PrintToolStripButton.PerformClick()
+        Assert.Equal(2, Paginas)
         F.AC._Modificado = False
         F.Close()
     End Sub
