@@ -474,9 +474,10 @@ Partial Public Class frmEdit
 
     ''' <summary>Puts the caret on the line asked for (counted from 1) of the active code page.</summary>
     Private Sub mnIrALaLínea_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnIrALaLínea.Click
-        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
+        Dim P = PaginaActiva()
+        If P Is Nothing Then Exit Sub
         Dim N As Integer
-        If Integer.TryParse(Interaction.InputBox(mnIrALaLínea.Text, mnIrALaLínea.Text), N) AndAlso N > 0 Then AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.JumpTo(N - 1)
+        If Integer.TryParse(Interaction.InputBox(mnIrALaLínea.Text, mnIrALaLínea.Text), N) AndAlso N > 0 Then P.ActiveTextAreaControl.JumpTo(N - 1)
     End Sub
 
     ''' <summary>The toolbar's bookmark buttons do what the active editor's bookmark menu does.</summary>
@@ -537,8 +538,9 @@ Partial Public Class frmEdit
     End Sub
 
     Private Sub MarcarSeleccion(ByVal Marca As Char)
-        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
-        With AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl
+        Dim P = PaginaActiva()
+        If P Is Nothing Then Exit Sub
+        With P.ActiveTextAreaControl
             Dim Texto As String = .SelectionManager.SelectedText
             If Texto = "" Then Exit Sub
             .SelectionManager.RemoveSelectedText()
@@ -547,9 +549,14 @@ Partial Public Class frmEdit
     End Sub
 
     Private Sub EnPagina(ByVal Accion As ICSharpCode.TextEditor.Actions.IEditAction)
-        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
-        Accion.Execute(AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl.TextArea)
+        Dim P = PaginaActiva()
+        If P IsNot Nothing Then Accion.Execute(P.ActiveTextAreaControl.TextArea)
     End Sub
+
+    ''' <summary>The active project's shown code page, or Nothing.</summary>
+    Private Function PaginaActiva() As ICSharpCode.TextEditor.TextEditorControl
+        Return If(AC Is Nothing, Nothing, AC.PaginaTexto())
+    End Function
 
     ''' <summary>Help > About: the program's title, version and copyright (FormLic).</summary>
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
@@ -631,8 +638,9 @@ Partial Public Class frmEdit
     End Sub
 
     Private Sub PegarEnPagina(ByVal Texto As String)
-        If Texto = "" OrElse AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
-        With AC.Rtf1(AC.CurrTabSel).ActiveTextAreaControl
+        Dim P = PaginaActiva()
+        If Texto = "" OrElse P Is Nothing Then Exit Sub
+        With P.ActiveTextAreaControl
             .Document.Insert(.Caret.Offset, Texto)
         End With
     End Sub

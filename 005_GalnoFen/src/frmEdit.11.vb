@@ -223,8 +223,9 @@ Partial Public Class frmEdit
 
     ''' <summary>The typeface of the active project's code pages.</summary>
     Private Sub mnTipografía_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnTipografía.Click
-        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Exit Sub
-        Using D As New FontDialog With {.Font = AC.Rtf1(AC.CurrTabSel).Font}
+        Dim P = PaginaActiva()
+        If P Is Nothing Then Exit Sub
+        Using D As New FontDialog With {.Font = P.Font}
             If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             For Each R In AC.Rtf1.Where(Function(X) X IsNot Nothing)
                 R.Font = D.Font
@@ -298,14 +299,15 @@ Partial Public Class frmEdit
 
     ''' <summary>The active code page is what prints, titled with the project and the page.</summary>
     Private Function PrepararImpresion() As Boolean
-        If AC Is Nothing OrElse AC.CurrTabSel < 0 OrElse AC.Rtf1(AC.CurrTabSel) Is Nothing Then Return False
+        Dim P = PaginaActiva()
+        If P Is Nothing Then Return False
         ' Without a printer there is nothing to print or preview on.
         If Not PrintDocument1.PrinterSettings.IsValid Then
             MessageBox.Show(New Printing.InvalidPrinterException(PrintDocument1.PrinterSettings).Message, PrintDocument1.DocumentName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
         PrintDocument1.DocumentName = AC.Prj.NombreProyecto & " - " & AC.tabCode.TabPages(AC.CurrTabSel).Text
-        LineasImpresion = Split(AC.Rtf1(AC.CurrTabSel).Text, vbCrLf)
+        LineasImpresion = Split(P.Text, vbCrLf)
         LineaImpresion = 0
         Return True
     End Function

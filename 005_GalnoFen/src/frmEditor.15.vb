@@ -826,7 +826,7 @@ Partial Public Class frmEditor
 
 #Region "Editing"
 
-    Private Function PaginaTexto() As TextEditorControl
+    Friend Function PaginaTexto() As TextEditorControl
         If CurrTabSel < 0 Or CurrTabSel >= Rtf1.Count Then Return Nothing
         Return Rtf1(CurrTabSel)
     End Function
