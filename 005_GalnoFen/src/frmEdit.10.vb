@@ -123,10 +123,7 @@ Partial Public Class frmEdit
 
     ''' <summary>A binary compiled before (or received from a PLC), chosen in a dialog, sent to the active project's PLC.</summary>
     Private Sub mmnEnviarCompiladoCP12x_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mmnEnviarCompiladoCP12x.Click
-        If AC Is Nothing Then
-            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
+        If Not HayProyecto() Then Exit Sub
         Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .Title = Language.GetString("vb_car_env"), .CheckFileExists = True}
             If D.ShowDialog(Me) = DialogResult.OK Then Enviar(AC.Cmpl.BaudiosProg, -1, D.FileName)
         End Using

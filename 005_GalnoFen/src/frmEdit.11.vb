@@ -356,12 +356,15 @@ Partial Public Class frmEdit
 
 #Region "Decompiler and licences"
 
+    ''' <summary>True with a project open; with none the program says one is needed.</summary>
+    Private Function HayProyecto() As Boolean
+        If AC Is Nothing Then MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Return AC IsNot Nothing
+    End Function
+
     ''' <summary>A binary the compiler made (cmpl.bin, or one received from a PLC) decompiled into the active project, which is then saved and reloaded.</summary>
     Private Sub mnDescompilar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnDescompilar.Click
-        If AC Is Nothing Then
-            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
+        If Not HayProyecto() Then Exit Sub
         Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .Title = Language.GetString("vb_binariosRecuperados"), .CheckFileExists = True}
             If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             GL.LastBinNameSaved = D.FileName
@@ -396,10 +399,7 @@ Partial Public Class frmEdit
     ''' never shown, so nothing of the project changes.
     ''' </summary>
     Private Sub mnAnalizarBinario_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnAnalizarBinario.Click
-        If AC Is Nothing Then
-            MessageBox.Show(Language.GetString("vb_se_nec_proy"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
+        If Not HayProyecto() Then Exit Sub
         Dim Fic As String
         Using D As New OpenFileDialog With {.Filter = "Bin (*.bin)|*.bin", .CheckFileExists = True}
             If D.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
