@@ -397,9 +397,9 @@ Partial Public Class frmEdit
             F.SetCmpl(AC.Cmpl)
             F.ExpAsDesc = AC.ExpS.IO_Exps
             If F.ShowDialog() <> DialogResult.OK Then Exit Sub
-            Dim P As Short() = F.GetExpAsInt16()
-            For i As Integer = 0 To P.Length - 1
-                AC.ExpP(i) = CType(P(i), ClassPLC.clsCP22x.e_Modelo_P)
+            ' A parallel slot's combo (cbExp) lists the models in e_Modelo_P's order, so its index is the model.
+            For i As Integer = 0 To F.cbExp.Count - 1
+                AC.ExpP(i) = CType(F.cbExp(i).SelectedIndex, ClassPLC.clsCP22x.e_Modelo_P)
             Next
             AC.ExpS.IO_Exps = F.GetExpAsDesc()
             AC.MekeChanged(0)

@@ -43,15 +43,12 @@ Public Class frmIOCfg
             MessageBox.Show(Language.GetString("msg_ID_Ocupado"), Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        If Filas.Count > ClsExp.ExpTotal Then Filas = Filas.Take(ClsExp.ExpTotal).ToList
-        For i As Integer = 0 To ClsExp.ExpTotal - 1
-            If i < Filas.Count Then
-                Dim C = Filas(i).Cells
-                Exps(i) = New ClsExp.s_ExpCfg With {.ID = CByte(Val(C(0).Value)), .CMD = CByte(Val(C(1).Value)), .ORG = CShort(Val(C(2).Value)),
-                    .DST = CShort(Val(C(3).Value)), .Flg_Cant = CByte(Val(C(4).Value)), .Area_Exp = CByte(Val(C(5).Value)), .ROM = CShort(Val(C(6).Value))}
-            Else
-                Exps(i) = Nothing
-            End If
+        ' The list is filled again through Add, which keeps its count (Cant, what is saved and compiled); rows past ExpTotal are dropped.
+        Exps.Clear()
+        For Each R In Filas
+            Dim C = R.Cells
+            Exps.Add(New ClsExp.s_ExpCfg With {.ID = CByte(Val(C(0).Value)), .CMD = CByte(Val(C(1).Value)), .ORG = CShort(Val(C(2).Value)),
+                .DST = CShort(Val(C(3).Value)), .Flg_Cant = CByte(Val(C(4).Value)), .Area_Exp = CByte(Val(C(5).Value)), .ROM = CShort(Val(C(6).Value))})
         Next
         DialogResult = DialogResult.OK
     End Sub

@@ -34,9 +34,9 @@ namespace AdminExe
                 switch (f[0])
                 {
                     case "KILL_PROC":
-                        if (Process.GetProcessesByName(f[2]).Length == 0) return true;
+                        if (Running(f[2]).Length == 0) return true;
                         if (f[1] == "WARNING" && MessageBox.Show(f[3], f[4], MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) != DialogResult.OK) return false;
-                        foreach (Process p in Process.GetProcessesByName(f[2])) { p.Kill(); p.WaitForExit(5000); }
+                        foreach (Process p in Running(f[2])) { p.Kill(); p.WaitForExit(5000); }
                         return true;
                     case "EXE_TASKS":
                         return File.ReadAllLines(Local(f[2])).Where(l => l.Trim() != "").Select(Run).ToList().All(ok => ok);
@@ -53,6 +53,25 @@ namespace AdminExe
                 Console.Error.WriteLine(task + ": " + ex.Message);
             }
             return false;
+        }
+
+        // The running processes of a program. Mono runs it as "mono <name>.exe", a process named after
+        // Mono: that one is found by its command line (/proc/<pid>/cmdline) and, so that copies of the
+        // program elsewhere are left alone, by the program beside this helper that it has loaded
+        // (/proc/<pid>/maps).
+        static Process[] Running(string name)
+        {
+            string exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name + ".exe");
+            return Process.GetProcesses().Where(p =>
+            {
+                try
+                {
+                    if (string.Equals(p.ProcessName, name, StringComparison.OrdinalIgnoreCase)) return true;
+                    string run = File.ReadAllText("/proc/" + p.Id + "/cmdline").Split('\0').FirstOrDefault(a => a.EndsWith(".exe", StringComparison.OrdinalIgnoreCase));
+                    return string.Equals(Path.GetFileName(run), name + ".exe", StringComparison.OrdinalIgnoreCase) && File.ReadLines("/proc/" + p.Id + "/maps").Any(l => l.EndsWith(" " + exe));
+                }
+                catch (Exception) { return false; } // ended meanwhile
+            }).ToArray();
         }
 
         // The program's paths are Windows paths.

@@ -1,11 +1,13 @@
 // Stand-in for the software update server, which is a server: it serves the files of a folder
 // over HTTP on 127.0.0.1, as the updater (015 FormUpdateWE) fetches them: the update description
-// winedit3.xml at the root and the descriptors under winedit3/. Anything else is 404.
+// winedit3.xml at the root and the descriptors under winedit3/, each with its syntax definition
+// (.xshd), which the updater fetches with it. Anything else is 404.
 //
 //   UpdateServer [port] [folder]
 //
 // port: 8080 by default. folder: the www folder beside this program by default, which offers a
-// newer descriptor (file version 2) of the CP121 with ROM 2.76 that the program ships.
+// newer descriptor (file version 2) of the CP121 with ROM 2.76 that the program ships, and its
+// syntax definition.
 using System;
 using System.IO;
 using System.Net;

@@ -590,14 +590,25 @@ Public Class ProgramTests
 
     Private Sub SerialExpansion()
         Dim F As frmEdit = Start()
-        NewProject(F, "END")
+        Dim Dir As String = NewProject(F, "END")
         Answer(Of FormExpP)(Sub(D)
                                 Assert.Equal({"No", "SE8E8S", "SE4EA"}, D.cbSbusExp1.Items.Cast(Of String))
                                 D.cbSbusExp1.SelectedItem = "SE8E8S"
+                                ' Two parallel-bus modules: inputs and outputs, then inputs only.
+                                D.ComboBox1.SelectedItem = "MD16E16S"
+                                D.ComboBox2.SelectedItem = "MD32E"
                                 D.cmdOK.PerformClick()
                             End Sub)
         F.cmdExpP.PerformClick()
         Assert.Equal("SE8E8S", F.AC.ExpS.IO_Exps(0).Name)
+        ' Saved, reopened, and in the compiler's input (models 2 and 1, the rest empty, 2 modules).
+        F.mnSave.PerformClick()
+        Assert.Contains("[EXP_P]3" & vbTab & "2" & vbTab & "0" & vbTab, File.ReadAllText(Dir & "P1.cp1"))
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        Assert.Equal({ClassPLC.clsCP22x.e_Modelo_P.P2230, ClassPLC.clsCP22x.e_Modelo_P.P2031}, {F.AC.ExpP(0), F.AC.ExpP(1)})
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.Matches("\[SECTION IOP\]\r\n0200[0-9A-F]{16}0100[0-9A-F]{16}F{100}02\r\n", File.ReadAllText(Dir & "cmpl.tmp"))
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1373,7 +1384,7 @@ Public Class ProgramTests
 
     Private Sub ModbusExpansions()
         Dim F As frmEdit = Start()
-        NewProject(F, "END")
+        Dim Dir As String = NewProject(F, "END")
         Dim Said As String = Nothing
         Answer(Of frmIOCfg)(Sub(D)
                                 Dim G As DataGridView = D.Controls.OfType(Of DataGridView).Single
@@ -1390,7 +1401,17 @@ Public Class ProgramTests
         Assert.NotNull(Said)
         Assert.Equal({2, 5}, {CInt(F.AC.ExpM(0).ID), CInt(F.AC.ExpM(1).ID)})
         Assert.Equal(20, CInt(F.AC.ExpM(1).DST))
-        F.AC._Modificado = False
+        ' Both rows are saved, come back on reopening and reach the compiler's input and the binary's expansion count.
+        Dim Rows As String = "020300000A0004010000" & vbCrLf & "05030000140004010000" & vbCrLf
+        F.mnSave.PerformClick()
+        Assert.Contains("[EXPS]" & vbCrLf & Rows, File.ReadAllText(Dir & "P1.cp1"))
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
+        Assert.Equal(2, F.AC.ExpM.Cant)
+        F.CompilarToolStripMenuItem.PerformClick()
+        Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
+        Assert.Contains("[SECTION IO]" & vbCrLf & Rows, File.ReadAllText(Dir & "cmpl.tmp"))
+        Assert.Equal(2, File.ReadAllBytes(Dir & "cmpl.bin")(15))
         F.Close()
     End Sub
 
@@ -1422,9 +1443,16 @@ Public Class ProgramTests
                         End Sub, "Form")
         F.mnGSM.PerformClick()
         Assert.True(F.AC._Modificado)
+        ' It is saved as its section, read back on reopening, and saved again the same.
+        F.mnSave.PerformClick()
+        Assert.Contains("[GSM2]" & vbCrLf & "0A 0B" & vbCrLf & "[EXPS]", File.ReadAllText(Dir & "P1.cp1"))
+        F.AC.Close()
+        F.mnLastFile1.PerformClick()
         F.CompilarToolStripMenuItem.PerformClick()
-        Assert.Contains("[SECTION GSM2]" & vbCrLf & "0A0B", File.ReadAllText(Dir & "cmpl.tmp"))
-        F.AC._Modificado = False
+        Assert.Contains("[SECTION GSM2]" & vbCrLf & "0A0B" & vbCrLf, File.ReadAllText(Dir & "cmpl.tmp"))
+        F.AC.MekeChanged(0)
+        F.mnSave.PerformClick()
+        Assert.Contains("[GSM2]" & vbCrLf & "0A 0B" & vbCrLf & "[EXPS]", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
 
@@ -1633,6 +1661,8 @@ Public Class ProgramTests
                                                                                       Return False
                                                                                   End Function, 20000)
         Environment.SetEnvironmentVariable("WEUPDATE_URL", "http://127.0.0.1:" & Port & "/")
+        Dim Programa As Process = Nothing
+        Dim Xshd As String = Path.Combine(GL.RutaApp, "CP121_ROM_276.xshd")
         Try
             ' No server: the window stays, with nothing to download, until it is closed; nothing is installed.
             F.cmdChkUpdate.PerformClick()
@@ -1642,8 +1672,15 @@ Public Class ProgramTests
             ' The stand-in serves a newer descriptor: its download button shows, and the helper copies it beside the program.
             Dim T As New Threading.Thread(Sub() UpdateServer.Server.Main({Port.ToString, Path.Combine(GL.RutaApp, "www")})) With {.IsBackground = True}
             T.Start()
+            ' The program runs as the user starts it (mono WinEdit.exe): the helper warns, and on OK ends it before it copies.
+            Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
             F.cmdChkUpdate.PerformClick()
-            Assert.True(Pulsar("Download", Function() File.ReadAllText(Dsc).Contains("FILEVER=2")))
+            Assert.True(Pulsar("Download", Function() Boton("Antes.de.continuar") IsNot Nothing))
+            Assert.True(Pulsar("OK", Function() Programa.HasExited))
+            ' Only what the server gave is installed: the descriptor and its syntax definition, as served.
+            Dim Servido As Byte() = File.ReadAllBytes(Path.Combine(GL.RutaApp, "www", "winedit3", "CP121_ROM_276.xshd"))
+            Assert.True(WaitFor(Function() File.Exists(Xshd) AndAlso File.ReadAllBytes(Xshd).SequenceEqual(Servido), 10000))
+            Assert.Contains("FILEVER=2", File.ReadAllText(Dsc))
             ' The same helper makes the program the user's application for .cp1 files.
             Dim Xdg As String = Path.Combine(Path.GetTempPath(), "xdg" & Guid.NewGuid.ToString("N"))
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Xdg)
@@ -1653,7 +1690,9 @@ Public Class ProgramTests
             Assert.Contains("application/x-cp1=WinEdit-cp1.desktop", File.ReadAllText(Path.Combine(Xdg, "mimeapps.list")))
             Assert.Matches("Exec=mono "".*/WinEdit\.exe"" %f", File.ReadAllText(Path.Combine(Xdg, "applications", "WinEdit-cp1.desktop")))
         Finally
+            If Programa IsNot Nothing AndAlso Not Programa.HasExited Then Programa.Kill()
             File.WriteAllBytes(Dsc, Shipped)
+            File.Delete(Xshd)
             For Each V In {"WEUPDATE_URL", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
                 Environment.SetEnvironmentVariable(V, Nothing)
             Next
