@@ -1,4 +1,4 @@
-Option Explicit On
+﻿Option Explicit On
 Imports System.Text
 Partial Public Class FormExpP
     Inherits System.Windows.Forms.Form
@@ -158,7 +158,8 @@ Partial Public Class FormExpP
                 cbSBusPlcOrg(Exp_I).Text = Exp.Writes.Org.ToString()
                 cbSBusExpDst(Exp_I).Text = Exp.Writes.Dst.ToString()
                 ceq = Cmpl.EQU_por_Dir(Exp.Writes.Org)
-                Idx = cbSBusPlcOrg(Exp_I).Items.IndexOf(ceq.Nombre)
+                ' As for the reads, a variable with no user name is looked up by its IEC name.
+                Idx = cbSBusPlcOrg(Exp_I).Items.IndexOf(If(ceq.Nombre = "", ceq.IEC_Name, ceq.Nombre))
                 If Idx >= 0 Then
                     cbSBusPlcOrg(Exp_I).SelectedIndex = Idx
                 End If

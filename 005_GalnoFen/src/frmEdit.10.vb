@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports ClassComMB
 
 ''' <summary>
@@ -396,8 +396,11 @@ Partial Public Class frmEdit
         Using F As New FormExpP
             F.SetCmpl(AC.Cmpl)
             F.ExpAsDesc = AC.ExpS.IO_Exps
-            If F.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' A parallel slot's combo (cbExp) lists the models in e_Modelo_P's order, so its index is the model.
+            For i As Integer = 0 To F.cbExp.Count - 1
+                F.cbExp(i).SelectedIndex = AC.ExpP(i)
+            Next
+            If F.ShowDialog() <> DialogResult.OK Then Exit Sub
             For i As Integer = 0 To F.cbExp.Count - 1
                 AC.ExpP(i) = CType(F.cbExp(i).SelectedIndex, ClassPLC.clsCP22x.e_Modelo_P)
             Next

@@ -607,6 +607,12 @@ Public Class ProgramTests
         F.AC.Close()
         F.mnLastFile1.PerformClick()
         Assert.Equal({ClassPLC.clsCP22x.e_Modelo_P.P2230, ClassPLC.clsCP22x.e_Modelo_P.P2031}, {F.AC.ExpP(0), F.AC.ExpP(1)})
+        ' The dialog opens again on the project's slots and serial module.
+        Answer(Of FormExpP)(Sub(D)
+                                Assert.Equal({"MD16E16S", "MD32E", "SE8E8S"}, {D.ComboBox1.SelectedItem, D.ComboBox2.SelectedItem, D.cbSbusExp1.SelectedItem})
+                                D.cmdOK.PerformClick()
+                            End Sub)
+        F.cmdExpP.PerformClick()
         F.CompilarToolStripMenuItem.PerformClick()
         Assert.Matches("\[SECTION IOP\]\r\n0200[0-9A-F]{16}0100[0-9A-F]{16}F{100}02\r\n", File.ReadAllText(Dir & "cmpl.tmp"))
         F.AC._Modificado = False
