@@ -5,7 +5,8 @@
 //
 //   KILL_PROC►WARNING►<process>►<message>►<title>►  while <process> runs: the warning (OK/Cancel),
 //                                                   then what still runs of it is ended
-//   EXE_TASKS►►<task file>►                         each line of the file is a task
+//   EXE_TASKS►►<task file>►                         each line of the file is a task, up to the
+//                                                   first that fails (a cancelled warning)
 //   COPY_FILE►►<from>►<to>►                         the file copied over the one there
 //   VINCULA_EXT►►<ext>►<program>►                   files .<ext> open with <program> (for the
 //                                                   user: a desktop entry, a MIME type, the default)
@@ -39,7 +40,7 @@ namespace AdminExe
                         foreach (Process p in Running(f[2])) { p.Kill(); p.WaitForExit(5000); }
                         return true;
                     case "EXE_TASKS":
-                        return File.ReadAllLines(Local(f[2])).Where(l => l.Trim() != "").Select(Run).ToList().All(ok => ok);
+                        return File.ReadAllLines(Local(f[2])).Where(l => l.Trim() != "").All(Run);
                     case "COPY_FILE":
                         File.Copy(Local(f[2]), Local(f[3]), true);
                         return true;
