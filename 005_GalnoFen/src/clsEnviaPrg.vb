@@ -115,6 +115,11 @@ Public Class clsEnviaPrg
         Return Bin.Take(Largo).ToArray
     End Function
 
+    ' A failed transfer names the model of the active project, as the monitor's status does.
+    Private Function SinPLC() As String
+        Return String.Format(Language.GetString("vb_no_hay_plc"), GL.Sts.TipoPLC)
+    End Function
+
     Private Shared Function Corto(ByVal N As Integer) As Short
         Return CShort(N - If(N >= 32768, 65536, 0))
     End Function
@@ -127,7 +132,7 @@ Public Class clsEnviaPrg
         If RunStop(ID, False) AndAlso Escribir(ID, RegLargo, {Corto(Bin.Length)}) AndAlso EscribirBytes(ID, RegImagen, Bin) Then
             RaiseEvent TransaccionConcluida(Language.GetString("vb_Enviado"), e_situaciones.Enviado_Modbus_Ok)
         Else
-            RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom)
+            RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.ErrorCom)
         End If
     End Sub
 
@@ -136,11 +141,11 @@ Public Class clsEnviaPrg
         If COM Is Nothing OrElse COM.EstaEnUso Then RaiseEvent TransaccionConcluida(Language.GetString("vb_NoHayCOMs"), e_situaciones.PuertoOcupado) : Exit Sub
         RaiseEvent MensajeNuevo(Language.GetString("vb_Esperando_del_PLC"))
         Dim L As Short() = Leer(ID, RegLargo, 1)
-        If L Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.SinRta) : Exit Sub
+        If L Is Nothing Then RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.SinRta) : Exit Sub
         Dim Largo As Integer = L(0) And &HFFFF
         If Largo = 0 Then RaiseEvent TransaccionConcluida(Language.GetString("vb_noPrograma"), e_situaciones.SinArchivo) : Exit Sub
         Dim Bin As Byte() = LeerBytes(ID, RegImagen, Largo)
-        If Bin Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom) : Exit Sub
+        If Bin Is Nothing Then RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.ErrorCom) : Exit Sub
         RaiseEvent ProgRecibido(Bin)
     End Sub
 
@@ -150,13 +155,13 @@ Public Class clsEnviaPrg
     ''' </summary>
     Public Sub EnviarFuente(ByVal ID As Byte, ByVal Nombre As String, ByVal Gz() As Byte)
         Dim Datos() As Byte = Text.Encoding.UTF8.GetBytes(Nombre).Concat({CByte(0)}).Concat(Gz).ToArray
-        If Datos.Length > 2 * (RegRun - RegFuente) Then RaiseEvent TransaccionConcluida(Language.GetString("vb_tamanoMaximoProg"), e_situaciones.ErrEnvio) : Exit Sub
+        If Datos.Length > 2 * (RegRun - RegFuente) Then RaiseEvent TransaccionConcluida(String.Format(Language.GetString("vb_tamanoMaximoProg"), 2 * (RegRun - RegFuente)), e_situaciones.ErrEnvio) : Exit Sub
         If COM Is Nothing OrElse COM.EstaEnUso Then RaiseEvent TransaccionConcluida(Language.GetString("vb_NoHayCOMs"), e_situaciones.PuertoOcupado) : Exit Sub
         RaiseEvent MensajeNuevo(Language.GetString("vb_enviandoPrograma"))
         If Escribir(ID, RegFuenteLargo, {Corto(Datos.Length)}) AndAlso EscribirBytes(ID, RegFuente, Datos) Then
             RaiseEvent TransaccionConcluida(Language.GetString("vb_Enviado"), e_situaciones.Upload_SourceCode_Ok)
         Else
-            RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom)
+            RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.ErrorCom)
         End If
     End Sub
 
@@ -165,9 +170,9 @@ Public Class clsEnviaPrg
         If COM Is Nothing OrElse COM.EstaEnUso Then RaiseEvent TransaccionConcluida(Language.GetString("vb_NoHayCOMs"), e_situaciones.PuertoOcupado) : Exit Sub
         RaiseEvent MensajeNuevo(Language.GetString("vb_Esperando_del_PLC"))
         Dim L As Short() = Leer(ID, RegFuenteLargo, 1)
-        If L Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.SinRta) : Exit Sub
+        If L Is Nothing Then RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.SinRta) : Exit Sub
         Dim Datos As Byte() = LeerBytes(ID, RegFuente, L(0) And &HFFFF)
-        If Datos Is Nothing Then RaiseEvent TransaccionConcluida(Language.GetString("vb_no_hay_plc"), e_situaciones.ErrorCom) : Exit Sub
+        If Datos Is Nothing Then RaiseEvent TransaccionConcluida(SinPLC(), e_situaciones.ErrorCom) : Exit Sub
         Dim k As Integer = Array.IndexOf(Datos, CByte(0))
         If k < 0 Then RaiseEvent FuenteBajada(New Byte() {}, "", Carpeta) : Exit Sub
         RaiseEvent FuenteBajada(Datos.Skip(k + 1).ToArray, Text.Encoding.UTF8.GetString(Datos, 0, k), Carpeta)

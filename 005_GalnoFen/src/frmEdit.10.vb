@@ -43,7 +43,7 @@ Partial Public Class frmEdit
         If Bin Is Nothing Then
             Bin = AC.Prj.RutaProyecto & "cmpl.bin"
             If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Bin) Then
-                AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+                AC.AddCmpMsg(Language.GetString("vb_noEstaCompilado"), False)
                 Exit Sub
             End If
         End If
@@ -356,7 +356,7 @@ Partial Public Class frmEdit
         If AC Is Nothing Then Exit Sub
         Dim Dbg As String = AC.Prj.RutaProyecto & "cmpl.dbg"
         If Not AC.Cmpl.EstaCompilado OrElse Not File.Exists(Dbg) Then
-            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+            AC.AddCmpMsg(Language.GetString("vb_noEstaCompilado"), False)
             Exit Sub
         End If
         frmDbg = New FormDbg1 With {.ActiveChild = AC}
@@ -574,7 +574,7 @@ Partial Public Class frmEdit
         If AC Is Nothing Then Exit Sub
         Dim Dbg As String = AC.Prj.RutaProyecto & "cmpl.dbg"
         If Not File.Exists(Dbg) Then
-            AC.AddCmpMsg("/!\ " & Language.GetString("vb_noEstaCompilado"), False)
+            AC.AddCmpMsg(Language.GetString("vb_noEstaCompilado"), False)
             Exit Sub
         End If
         If SeeDbgFile Is Nothing OrElse SeeDbgFile.IsDisposed Then SeeDbgFile = New FormViewFile
@@ -693,7 +693,7 @@ Partial Public Class frmEdit
         Dim S As New System.Text.StringBuilder
         For k As Integer = 0 To A.Value - 1 Step 100
             Dim D As Short() = Envia.Leer(IdDelPLC(), CUShort(A.Key + k), Math.Min(100, A.Value - k))
-            If D Is Nothing Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False) : Exit Sub
+            If D Is Nothing Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False) : Exit Sub
             For j As Integer = 0 To D.Length - 1
                 S.Append(A.Key + k + j).Append(" ").Append(D(j)).Append(vbCrLf)
             Next
@@ -723,7 +723,7 @@ Partial Public Class frmEdit
             Do While k + n < Regs.Count AndAlso n < 100 AndAlso Regs(k + n).Key = Regs(k).Key + n
                 n += 1
             Loop
-            If Not Envia.Escribir(IdDelPLC(), CUShort(Regs(k).Key), Regs.Skip(k).Take(n).Select(Function(R) R.Value).ToArray) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False) : Exit Sub
+            If Not Envia.Escribir(IdDelPLC(), CUShort(Regs(k).Key), Regs.Skip(k).Take(n).Select(Function(R) R.Value).ToArray) Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False) : Exit Sub
             k += n
         Loop
         AC.AddCmpMsg("(i) " & Fic, False)
@@ -739,7 +739,7 @@ Partial Public Class frmEdit
         If AC Is Nothing Or Not _ShowDevTool Then Exit Sub
         AbrirCOM(AC.Cmpl.BaudiosProg)
         Dim ID As Byte = IdDelPLC()
-        If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_hay_plc"), False)
+        If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False)
     End Sub
 
 #End Region
@@ -782,13 +782,13 @@ Partial Public Class frmEdit
         If AC Is Nothing Then Exit Sub
         Dim Ar() As String = Split(Path.GetFileNameWithoutExtension(DefROM), "_")
         If Ar.Length < 3 OrElse Not AC.cbCPU.Items.Contains(Ar(0)) Then
-            MessageBox.Show(Language.GetString("vb_no_modelo") & " " & DefROM, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(String.Format(Language.GetString("vb_no_modelo"), DefROM), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         If ID >= 1 Then AC.cbIdPLC.SelectedIndex = ID - 1
         AC.cbCPU.SelectedItem = Ar(0)
         If Not AC.cbROMPLC.Items.Contains(Ar(2)) Then
-            MessageBox.Show(Language.GetString("vb_no_ROM") & " " & DefROM, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(String.Format(Language.GetString("vb_no_ROM"), DefROM), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         AC.cbROMPLC.SelectedItem = Ar(2)

@@ -137,6 +137,7 @@ Partial Public Class frmEdit
     Private Sub MostrarInstruccion(ByVal IName As String)
         If AC Is Nothing OrElse String.IsNullOrEmpty(IName) Then Exit Sub
         Dim Inf As New ClassInstInfo.ClassInsInf(AC.Cmpl.Desc, My.Settings.idioma) With {.RutaApp = GL.RutaApp, .UseIntHlpViewer = GL.UseIntHlpViewer}
+        AddHandler Inf.ShowIntoIntegratedHelp, AddressOf ShowHelp
         Inf.Show(IName)
     End Sub
 
@@ -152,7 +153,7 @@ Partial Public Class frmEdit
             Exit Sub
         End If
         Dim Fuente As String = AC.Prj.RutaProyecto & "cmpl.tmp"
-        If Not File.Exists(Fuente) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_Err_Reporte"), False) : Exit Sub
+        If Not File.Exists(Fuente) Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_Err_Reporte"), Fuente, ""), False) : Exit Sub
         Dim Usos As New SortedDictionary(Of String, Integer)
         Dim EnPrograma As Boolean
         For Each L As String In File.ReadAllLines(Fuente)
@@ -172,11 +173,11 @@ Partial Public Class frmEdit
 #Region "Information"
 
     Private Sub mnVersiónCompilador_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVersiónCompilador.Click
-        MessageBox.Show(Language.GetString("vb_versionCompilador") & " " & GetType(CompilaCPx.Compila).Assembly.GetName.Version.ToString, Language.GetString("vb_compilador"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(String.Format(Language.GetString("vb_versionCompilador"), GetType(CompilaCPx.Compila).Assembly.GetName.Version), Language.GetString("vb_compilador"), MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub mnVersiónLadder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVersiónLadder.Click
-        MessageBox.Show(Language.GetString("vb_version") & " " & GetType(ClassLadder.LadderControl).Assembly.GetName.Version.ToString, "Ladder", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(String.Format(Language.GetString("vb_version"), GetType(ClassLadder.LadderControl).Assembly.GetName.Version), "Ladder", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>The PLC models the program knows, and the ROMs (descriptors) it has for each.</summary>
@@ -198,8 +199,8 @@ Partial Public Class frmEdit
     Private Sub mnInfoRomPLC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInfoRomPLC.Click
         If AC Is Nothing Then Exit Sub
         Dim P = AC.Cmpl.Desc.ParaCmpl
-        MessageBox.Show(Language.GetString("vb_modeloPLC") & " " & AC.Prj.CPU & ", ROM " & AC.Prj.ROM & vbCrLf &
-                        Language.GetString("vb_tamanoMaximoProg") & " " & P.MaxBytecompilado & vbCrLf &
+        MessageBox.Show(String.Format(Language.GetString("vb_modeloPLC"), AC.Prj.CPU) & ", ROM " & AC.Prj.ROM & vbCrLf &
+                        String.Format(Language.GetString("vb_tamanoMaximoProg"), P.MaxBytecompilado) & vbCrLf &
                         "V " & P.AreaV & ", M " & P.AreaM & ", I " & P.AreaI & ", Q " & P.AreaQ & ", AI " & P.AreaAI & ", AQ " & P.AreaAQ & ", SM " & P.AreaSM & ", TP " & P.AreaTP & ", CT " & P.AreaCT,
                         AC.Prj.CPU, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -336,7 +337,7 @@ Partial Public Class frmEdit
     Private Sub mnExportarIOAPlanilla_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnExportarIOAPlanilla.Click
         If AC Is Nothing Then Exit Sub
         Dim Fic As String = AC.Prj.RutaProyecto & Path.GetFileNameWithoutExtension(AC.Prj.NombreProyecto) & "_IO.xls"
-        If File.Exists(Fic) AndAlso MessageBox.Show(Fic & vbCrLf & Language.GetString("vb_exists"), Language.GetString("vb_repl"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        If File.Exists(Fic) AndAlso MessageBox.Show(String.Format(Language.GetString("vb_exists"), Fic), Language.GetString("vb_repl"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         AC.Grid2EQU()
         Dim Celda = Function(T As String) "<Cell><Data ss:Type=""String"">" & Security.SecurityElement.Escape(T) & "</Data></Cell>"
         Dim S As New System.Text.StringBuilder("<?xml version=""1.0""?>" & vbCrLf & "<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">" & vbCrLf)

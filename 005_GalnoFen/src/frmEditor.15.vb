@@ -242,7 +242,7 @@ Partial Public Class frmEditor
             ElseIf tabCode.TabPages.Cast(Of TabPage).Any(Function(T) T.Text.ToLower = Q.ToLower) Then
                 Err = "vb_addTabNombreExiste"
             End If
-            If Err = "" Then Name = Q Else MessageBox.Show(Language.GetString(Err), Language.GetString("vb_addTabTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If Err = "" Then Name = Q Else MessageBox.Show(String.Format(Language.GetString(Err), If(Err = "vb_addTabEspaciosError", vbCrLf, Q)), Language.GetString("vb_addTabTitle"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Loop
         Dim Page As New TabPage(Name) With {.Name = Name, .ImageKey = If(Int <> ProjDesc.e_int_prg.Ninguna, "lightning.png", "Control_Panel.bmp")}
         Page.Tag = New s_TabCodeTag With {.Codif = Codif, .Func = If(Int <> ProjDesc.e_int_prg.Ninguna, e_TipoSub.Interr, e_TipoSub.Normal), .Int = Int, .Nombre = Name, .Modificado = Modificado}
@@ -726,7 +726,7 @@ Partial Public Class frmEditor
         Try
             File.WriteAllText(Prj.RutaProyecto & "cmpl.tmp", S.ToString, Encoding.Default)
         Catch ex As Exception
-            Cmpl.UltimoError.Msg = "(X) " & Language.GetString("vb_noSePudoCrear") & " " & ex.Message
+            Cmpl.UltimoError.Msg = "(X) " & String.Format(Language.GetString("vb_noSePudoCrear"), Prj.RutaProyecto & "cmpl.tmp") & " " & ex.Message
             Return False
         End Try
         Return True

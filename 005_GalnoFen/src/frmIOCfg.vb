@@ -40,7 +40,7 @@ Public Class frmIOCfg
         Dim Filas = Grd.Rows.Cast(Of DataGridViewRow).Where(Function(R) Not R.IsNewRow).ToList
         Dim IDs = Filas.Select(Function(R) CInt(Val(R.Cells(0).Value))).ToList
         If IDs.Distinct.Count <> IDs.Count Then
-            MessageBox.Show(Language.GetString("msg_ID_Ocupado"), Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(String.Format(Language.GetString("msg_ID_Ocupado"), IDs.First(Function(I) IDs.IndexOf(I) <> IDs.LastIndexOf(I))), Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         ' The list is filled again through Add, which keeps its count (Cant, what is saved and compiled); rows past ExpTotal are dropped.

@@ -1130,7 +1130,7 @@ Public Class ProgramTests
                         End Sub, "Form")
         F.mnEnviarConOtroID.PerformClick()
         Assert.Equal(0, Largo(-1))
-        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
         ' Ignoring the waiting time, a send to the silent ID waits past its 3 s until it is aborted.
         F.mnIgnorarTiempoDeEsperaEnEnvio.PerformClick()
         F.AC.Prj.IdPLC = 5
@@ -1144,13 +1144,13 @@ Public Class ProgramTests
         Abortar.Start()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Assert.InRange(Reloj.ElapsedMilliseconds, 3900, 8000)
-        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
         F.AC.Prj.IdPLC = 1
         ' No PLC where the channel points: the same message, and the program goes on.
         CanalEthernet(F, FreePort())
         F.AC.lstCmpl.Items.Clear()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
-        Assert.Equal(F.Language.GetString("vb_no_hay_plc"), Msgs().Last)
+        Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
         F.AC._Modificado = False
         F.Close()
     End Sub
