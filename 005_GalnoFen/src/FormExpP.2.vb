@@ -1,4 +1,4 @@
-﻿Option Explicit On
+Option Explicit On
 Imports System.Text
 Partial Public Class FormExpP
     Inherits System.Windows.Forms.Form

@@ -226,9 +226,12 @@ Partial Public Class frmEdit
         If cmdMonitor.Checked AndAlso AC IsNot Nothing Then
             AbrirCOM(AC.Cmpl.Desc.ParaCmpl.BaudiosMon)
             If tmrMon Is Nothing Then tmrMon = New Timers.Timer(500) With {.SynchronizingObject = Me}
+            If tmrMonWD Is Nothing Then tmrMonWD = New Timers.Timer(1000) With {.SynchronizingObject = Me}
             tmrMon.Start()
+            tmrMonWD.Start()
         ElseIf tmrMon IsNot Nothing Then
             tmrMon.Stop()
+            tmrMonWD.Stop()
             If AC IsNot Nothing Then
                 For Each L As ClassLadder.LadderControl In AC.Ldr1
                     If L IsNot Nothing Then L.MonitorOn = False
@@ -290,11 +293,13 @@ Partial Public Class frmEdit
         Mon.Grouping()
         Try
             For Each Grp As clsMonitor.s_Group In Mon.Groups
+                CntMonWD = 0
+                Dim Resets As Integer = _CntBusy
                 Dim D As Short() = Envia.Leer(IdDelPLC(), Grp.Address, Grp.Quantity)
                 If D Is Nothing Then
-                    ' No answer: counted in the status bar; the next poll tries again.
+                    ' No answer: counted in the status bar (unless the watchdog ended the read and said so); the next poll tries again.
                     CntErrMon += 1
-                    BeginInvoke(New Action(Sub() lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU) & " (" & CntErrMon & ")"))
+                    If _CntBusy = Resets Then BeginInvoke(New Action(Sub() lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU) & " (" & CntErrMon & ")"))
                     Exit For
                 End If
                 For Each It As clsMonitor.S_ItemLeer In Grp.Items
@@ -319,6 +324,23 @@ Partial Public Class frmEdit
         Finally
             MonLeyendo = False
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The monitor's watchdog, beside tmrMon: a read of the poll that stays stuck (or a channel that
+    ''' stays busy) for more than four of its ticks, past the 3 s an answer is waited for, resets the
+    ''' channel and ends the read as failed, and the status bar says so with the count of resets.
+    ''' </summary>
+    Private Sub tmrMonWD_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles tmrMonWD.Elapsed
+        ' Each read of the poll, or a tick that finds the channel free, starts the count again.
+        CntMonWD = If(MonLeyendo OrElse COM.EstaEnUso, CntMonWD + 1, 0)
+        If CntMonWD <= 4 Then Exit Sub
+        CntMonWD = 0
+        _CntBusy += 1
+        COM.Reset()
+        ' The poll clears MonLeyendo as it returns: cleared here, a new poll could start inside the stuck one.
+        Envia.Abortar()
+        lbSts.Text = String.Format(Language.GetString("vb_mon_reiniciado"), _CntBusy)
     End Sub
 
     ''' <summary>A big display of one monitored variable (FormBigMon), on the selected row; the monitor's polls feed it.</summary>
@@ -778,7 +800,7 @@ Partial Public Class frmEdit
     End Sub
 
     ''' <summary>A PLC found ("model_ROM_version.DSC") becomes the active project's: its ID, model and ROM.</summary>
-    Private Sub frmBPLC_ID_Modelo(ByVal ID As Byte, ByVal DefROM As String) Handles frmBPLC.ID_Modelo
+    Private Sub frmBPLC_ID_Modelo(ByVal ID As Byte, ByVal DefROM As String) Handles frmBPLC.ID_Modelo, frmBusMin.ID_Modelo
         If AC Is Nothing Then Exit Sub
         Dim Ar() As String = Split(Path.GetFileNameWithoutExtension(DefROM), "_")
         If Ar.Length < 3 OrElse Not AC.cbCPU.Items.Contains(Ar(0)) Then

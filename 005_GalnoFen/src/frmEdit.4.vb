@@ -403,5 +403,30 @@ Partial Public Class frmEdit
         End If
     End Sub
 
+    ''' <summary>
+    ''' The Edit menu's items follow the code page: undo and redo as the page can, cut and copy with
+    ''' a selection, paste with text on the clipboard (or into the calculator), and no editing while
+    ''' the page is read-only (debug monitor). Ladder and document pages keep them all.
+    ''' </summary>
+    Private Sub mnEdit_DropDownOpening(sender As Object, e As System.EventArgs) Handles mnEdit.DropDownOpening
+        If Me.MdiChildren.Length = 0 Then Exit Sub
+        AC = CType(Me.ActiveMdiChild, frmEditor)
+        Dim P = AC.PaginaTexto()
+        If P Is Nothing Then Exit Sub
+        Dim Sel As Boolean = P.ActiveTextAreaControl.SelectionManager.HasSomethingSelected
+        UndoToolStripMenuItem.Enabled = P.EnableUndo And Not P.IsReadOnly
+        RedoToolStripMenuItem.Enabled = P.EnableRedo And Not P.IsReadOnly
+        CutToolStripMenuItem.Enabled = Sel And Not P.IsReadOnly
+        CopyToolStripMenuItem.Enabled = Sel
+        PasteToolStripMenuItem.Enabled = Clipboard.ContainsText And (txtEval.Focused Or Not P.IsReadOnly)
+    End Sub
+
+    ' Closed, the items answer their shortcut keys again, whatever the page held when it opened.
+    Private Sub mnEdit_DropDownClosed(sender As Object, e As System.EventArgs) Handles mnEdit.DropDownClosed
+        For Each I As ToolStripItem In {UndoToolStripMenuItem, RedoToolStripMenuItem, CutToolStripMenuItem, CopyToolStripMenuItem, PasteToolStripMenuItem}
+            I.Enabled = True
+        Next
+    End Sub
+
 
 End Class

@@ -284,7 +284,8 @@ Public Class frmeditLang
         "vb_no_hay_bios",
         "vb_ver_actualizar",
         "vb_caducaEla",
-        "vb_NoHayCOMs"
+        "vb_NoHayCOMs",
+        "vb_mon_reiniciado"
     }
 
     ''' <summary>
@@ -377,7 +378,8 @@ Public Class frmeditLang
         "No se halla el BIOS {0} correspondiente al modelo {1}",
         "Verifique si hay una actualización para este software",
         "Caduca en: {0}{1}",
-        "No hay puertos serie"
+        "No hay puertos serie",
+        "Monitor: sin respuesta, canal reiniciado ({0})"
     }
 
 
@@ -471,7 +473,8 @@ Public Class frmeditLang
         "Can not find BIOS {0} corresponding to model {1}",
         "Check if there is an update for this software",
         "Expires in: {0}{1}",
-        "No serial ports"
+        "No serial ports",
+        "Monitor: no answer, channel reset ({0})"
     }
 
 
@@ -565,7 +568,8 @@ Public Class frmeditLang
         "Não é possível encontrar o BIOS {0} correspondente ao modelo {1}",
         "Verifique se há uma atualização para este software",
         "Expira em: {0}{1}",
-        "Sem portas seriais"
+        "Sem portas seriais",
+        "Monitor: sem resposta, canal reiniciado ({0})"
     }
 
     ''' <summary>

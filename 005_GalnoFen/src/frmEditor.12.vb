@@ -59,7 +59,7 @@ Partial Public Class frmEditor
 
     End Sub
 
-    Private Sub tabPanel_MouseEnter(sender As Object, e As EventArgs) Handles tabPanel.MouseEnter
+    Private Sub tabPanel_MouseEnter(sender As Object, e As EventArgs) Handles tabPanel.MouseEnter, tpSnipet.MouseEnter
         RightPanel_Expand()
     End Sub
 

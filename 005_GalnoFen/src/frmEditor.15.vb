@@ -401,6 +401,12 @@ Partial Public Class frmEditor
         MekeChanged(0)
     End Sub
 
+    ''' <summary>A typed ID (as the list writes it) selects its item, so it becomes the project's as a chosen one does.</summary>
+    Private Sub cbIdPLC_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbIdPLC.TextChanged
+        Dim i As Integer = cbIdPLC.Items.IndexOf(cbIdPLC.Text)
+        If i >= 0 And i <> cbIdPLC.SelectedIndex Then cbIdPLC.SelectedIndex = i
+    End Sub
+
     ''' <summary>An edit in a variable table starts: its old value and name are kept, unless the table is locked.</summary>
     Private Sub Grids_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles grdV.CellBeginEdit, grdM.CellBeginEdit, grdI.CellBeginEdit, grdQ.CellBeginEdit, grdAI.CellBeginEdit, grdAQ.CellBeginEdit, grdSM.CellBeginEdit, grdTP.CellBeginEdit, grdCT.CellBeginEdit, grdCte.CellBeginEdit
         If LockGrd Then e.Cancel = True : Exit Sub
@@ -422,10 +428,35 @@ Partial Public Class frmEditor
     End Sub
 
     ''' <summary>A click in a variable table makes it and its row the ones the table's menu and keys work on.</summary>
-    Private Sub Grids_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdV.CellClick, grdM.CellClick, grdI.CellClick, grdQ.CellClick, grdAI.CellClick, grdAQ.CellClick, grdSM.CellClick, grdTP.CellClick, grdCT.CellClick, grdCte.CellClick
+    Private Sub Grids_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grdV.CellClick, grdM.CellClick, grdI.CellClick, grdQ.CellClick, grdAI.CellClick, grdAQ.CellClick, grdSM.CellClick, grdTP.CellClick, grdCT.CellClick, grdCte.CellClick, grdV.CellContentClick, grdM.CellContentClick, grdI.CellContentClick, grdQ.CellContentClick, grdAI.CellContentClick, grdAQ.CellContentClick, grdSM.CellContentClick, grdTP.CellContentClick, grdCT.CellContentClick, grdCte.CellContentClick
         EQU_GridSel = CType(sender, DataGridView)
         _dgv_DgvMouseDown = EQU_GridSel
         _dgv_RowMouseDown = e.RowIndex
+    End Sub
+
+    ''' <summary>A row reached with the keyboard, as one clicked, is the one the table's menu works on (the shown table only, not one being filled).</summary>
+    Private Sub Grids_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grdV.CurrentCellChanged, grdM.CurrentCellChanged, grdI.CurrentCellChanged, grdQ.CurrentCellChanged, grdAI.CurrentCellChanged, grdAQ.CurrentCellChanged, grdSM.CurrentCellChanged, grdTP.CurrentCellChanged, grdCT.CurrentCellChanged, grdCte.CurrentCellChanged, grdV.SelectionChanged, grdM.SelectionChanged, grdI.SelectionChanged, grdQ.SelectionChanged, grdAI.SelectionChanged, grdAQ.SelectionChanged, grdSM.SelectionChanged, grdTP.SelectionChanged, grdCT.SelectionChanged, grdCte.SelectionChanged
+        Dim G As DataGridView = CType(sender, DataGridView)
+        If G.CurrentCell Is Nothing OrElse G IsNot GetActive_VarGrd() Then Exit Sub
+        Grids_CellClick(G, New DataGridViewCellEventArgs(G.CurrentCell.ColumnIndex, G.CurrentCell.RowIndex))
+    End Sub
+
+    ''' <summary>While the monitor runs its tables can't be edited, unless View > Allow changes with the monitor on is checked.</summary>
+    Private Sub Grids_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles grdV.KeyPress, grdM.KeyPress, grdI.KeyPress, grdQ.KeyPress, grdAI.KeyPress, grdAQ.KeyPress, grdSM.KeyPress, grdTP.KeyPress, grdCT.KeyPress, grdCte.KeyPress
+        If Not GL.FrmMain.cmdMonitor.Checked Or GL.FrmMain.mnPermitirModificarConMonitorActivo.Checked Then Exit Sub
+        e.Handled = True
+        CType(sender, DataGridView).CancelEdit()
+    End Sub
+
+    ''' <summary>The row under the mouse shows its name and description in a tool tip, as a variable in the code does.</summary>
+    Private Sub Grids_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles grdV.MouseMove, grdM.MouseMove, grdI.MouseMove, grdQ.MouseMove, grdAI.MouseMove, grdAQ.MouseMove, grdSM.MouseMove, grdTP.MouseMove, grdCT.MouseMove, grdCte.MouseMove
+        Dim G As DataGridView = CType(sender, DataGridView)
+        Dim Fila As Integer = G.HitTest(e.X, e.Y).RowIndex
+        If Fila = _dgv_LastRow Then Exit Sub
+        _dgv_LastRow = Fila
+        If Fila < 0 OrElse CStr(G(e_ColsVars.Desc, Fila).Value) = "" Then ToolTip1.Hide(G) : Exit Sub
+        ToolTip1.ToolTipTitle = CStr(G(e_ColsVars.Nombre, Fila).Value)
+        ToolTip1.Show(CStr(G(e_ColsVars.Desc, Fila).Value), G, e.X + 16, e.Y + 16, 2000)
     End Sub
 
     ''' <summary>Ctrl+C, Ctrl+X, Ctrl+V and Delete in a variable table copy, cut, paste and delete its variables as its menu does.</summary>
@@ -448,7 +479,7 @@ Partial Public Class frmEditor
         MekeChanged(0)
     End Sub
 
-    Private Sub Grids_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles grdV.MouseEnter, grdM.MouseEnter, grdI.MouseEnter, grdQ.MouseEnter, grdAI.MouseEnter, grdAQ.MouseEnter, grdSM.MouseEnter, grdTP.MouseEnter, grdCT.MouseEnter, grdCte.MouseEnter
+    Private Sub Grids_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles grdV.MouseEnter, grdM.MouseEnter, grdI.MouseEnter, grdQ.MouseEnter, grdAI.MouseEnter, grdAQ.MouseEnter, grdSM.MouseEnter, grdTP.MouseEnter, grdCT.MouseEnter, grdCte.MouseEnter, tabVars.MouseEnter, tpConfiguración.MouseEnter
         RightPanel_Autocerrado()
     End Sub
 
@@ -922,6 +953,29 @@ Partial Public Class frmEditor
 
     Private Sub mnRehacerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnRehacerToolStripMenuItem.Click
         Redo()
+    End Sub
+
+    ''' <summary>
+    ''' The page's menu, as the Edit menu: undo and redo as the page can, cut and copy with a
+    ''' selection, paste with text on the clipboard, the items that take a word with one selected or
+    ''' at the caret, and no editing (comments included) while the page is read-only (debug monitor).
+    ''' </summary>
+    Private Sub ContextMenuRtf1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuRtf1.Opening
+        Dim P As TextEditorControl = PaginaTexto()
+        If P Is Nothing Then Exit Sub
+        Dim Sel As Boolean = P.ActiveTextAreaControl.SelectionManager.HasSomethingSelected
+        Dim Palabra As Boolean = SeleccionOPalabra() <> ""
+        mnDeshacerToolStripMenuItem.Enabled = P.EnableUndo And Not P.IsReadOnly
+        mnRehacerToolStripMenuItem.Enabled = P.EnableRedo And Not P.IsReadOnly
+        mnCortarToolStripMenuItem.Enabled = Sel And Not P.IsReadOnly
+        mnCopiarToolStripMenuItem.Enabled = Sel
+        mnPegarToolStripMenuItem.Enabled = Clipboard.ContainsText And Not P.IsReadOnly
+        mnComentarSelecto.Enabled = Not P.IsReadOnly
+        mnRemoverComentario.Enabled = Not P.IsReadOnly
+        mnAgregarComoEQU.Enabled = Sel
+        mnBuscarEnInstrucciones.Enabled = Sel
+        mnBuscarEQU.Enabled = Palabra
+        mnBuscarTextoEnTodas.Enabled = Palabra
     End Sub
 
     ''' <summary>Copy, cut, paste, undo and redo act on the current page, whichever kind it is.</summary>

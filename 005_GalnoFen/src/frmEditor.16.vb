@@ -14,6 +14,7 @@ Partial Public Class frmEditor
         ' A help window shows its browser only.
         If MDI_Is = frmEdit.e_MDI.IsHlp Then scEditor.Visible = False : pnlRightPanel.Visible = False : wbHlp.Visible = True
         Language = New frmeditorLang(My.Settings.idioma)
+        cmdPrjInf.Text = Language.GetString("vb_infomacionProyecto")
         Prj = New ProjDesc
         Cmpl = New CompilaCPx.Compila(My.Settings.idioma)
         Rtf1 = New List(Of ICSharpCode.TextEditor.TextEditorControl) From {Rtf_1}
@@ -730,6 +731,12 @@ Partial Public Class frmEditor
         Me.SplitContainer1.SplitterDistance = 380
         Me.SplitContainer1.Panel1.Controls.Add(Me.tabCode)
         Me.SplitContainer1.Panel2.Controls.Add(Me.tabVars)
+        ' The tables' pin at their top right: checked, their panel shrinks to its tabs while the code is worked on (Rtf1_MouseEnter).
+        Me.chkSplitContainer1ColapsedMode.Appearance = Appearance.Button
+        Me.chkSplitContainer1ColapsedMode.SetBounds(Me.SplitContainer1.Panel2.Width - 24, 0, 22, 22)
+        Me.chkSplitContainer1ColapsedMode.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+        Me.SplitContainer1.Panel2.Controls.Add(Me.chkSplitContainer1ColapsedMode)
+        Me.chkSplitContainer1ColapsedMode.BringToFront()
         Me.tabCode.Dock = DockStyle.Fill
         Me.tabCode.TabPages.Add(Me.TabPage13)
         Me.TabPage13.Text = "Main" : Me.TabPage13.Name = "Main"
@@ -762,6 +769,10 @@ Partial Public Class frmEditor
             Campos(k).Location = New System.Drawing.Point(10 + (k Mod 2) * 220, 20 + (k \ 2) * 30)
             Me.gbPLC.Controls.Add(Campos(k))
         Next
+        ' Beside the model and ROM: the project's information, and Label2 (no code gives it a text, so it shows none).
+        Me.cmdPrjInf.AutoSize = True : Me.cmdPrjInf.Location = New System.Drawing.Point(450, 20)
+        Me.Label2.AutoSize = True : Me.Label2.Location = New System.Drawing.Point(450, 50)
+        Me.gbPLC.Controls.AddRange({Me.cmdPrjInf, Me.Label2})
         Me.tpComunicación.Text = "Comunicación"
         Me.tabVars.TabPages.Add(Me.tpComunicación)
         Me.tpComunicación.Controls.Add(Me.tabCOM) : Me.tabCOM.Dock = DockStyle.Fill

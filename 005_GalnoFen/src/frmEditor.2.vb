@@ -66,7 +66,7 @@ Partial Public Class frmEditor
 	''' Dim at class level declares a Private field, the same as the Private fields around it.
 	''' </summary>
 	Dim _dgv_LastAction As e_dgv_LastAction
-	Private _dgv_LastRow As Integer
+	Private _dgv_LastRow As Integer = -1
 
 	''' <summary>
 	''' _dgv_RowMouseDown is an Integer and starts at 0, which is also the index of the first row.

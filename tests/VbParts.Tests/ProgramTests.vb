@@ -696,9 +696,11 @@ Public Class ProgramTests
         F.AC.opStpb2.Checked = True
         F.AC.txtDemCom2.Text = "7"
         F.AC.nmPassPrg.Value = 1234
+        ' The PLC's ID typed in its box (the combo's own text box).
+        CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F.AC.cbIdPLC), TextBox).Text = "007"
         F.CompilarToolStripMenuItem.PerformClick()
         Dim Tmp As String = File.ReadAllText(Dir & "cmpl.tmp")
-        For Each K In {"BUDCOM2=19200", "PARCOM2=e", "STPCOM2=2", "DEMCOM2=7", "PassProg=1234"}
+        For Each K In {"BUDCOM2=19200", "PARCOM2=e", "STPCOM2=2", "DEMCOM2=7", "PassProg=1234", "ID=7" & vbCrLf}
             Assert.Contains(K, Tmp)
         Next
         F.mnSave.PerformClick()
@@ -784,6 +786,14 @@ Public Class ProgramTests
         Assert.Equal(Color.Yellow, G(5, 1).Style.BackColor)
         F.mnSave.PerformClick()
         Assert.Contains("V2_var = v2¨int¨¨0¨" & Color.Yellow.ToArgb, File.ReadAllText(Dir & "P1.cp1"))
+        ' After a click on the first row, the last one reached with the keyboard is the one the menu shows in hex and deletes.
+        Pick(0)
+        PressKey(G, Keys.Down)
+        PressKey(G, Keys.Down)
+        F.AC.mnHexView.PerformClick()
+        Assert.Equal({"D", "D", "H"}, Enumerable.Range(0, 3).Select(Function(i) CStr(G(7, i).Value)).ToArray)
+        F.AC.mnEliminarEQU.PerformClick()
+        Assert.Equal({"V0_var=0:int_32", "V2_var=2:int_16"}, Rows())
         F.AC.mnEliminarTodasVars.PerformClick()
         Assert.Empty(Rows())
         F.AC._Modificado = False
