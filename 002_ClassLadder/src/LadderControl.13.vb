@@ -115,8 +115,8 @@ Partial Public Class LadderControl
         Dim ix As Integer, iy As Integer
         Dim CllLnk As CellLink
 
-        For iy = 0 To LadderGrid.Rows.GetRowCount(DataGridViewElementStates.None) - 1
-            For ix = 0 To LadderGrid.Columns.GetColumnCount(DataGridViewElementStates.None) - 1
+        For iy = 0 To LadderGrid.RowCount - 1
+            For ix = 0 To LadderGrid.ColumnCount - 1
 
                 CllLnk = LadderGrid.Item(ix, iy).Tag
 
@@ -167,8 +167,8 @@ Partial Public Class LadderControl
         Dim ix As Integer, iy As Integer
         Dim CllLnk As CellLink
 
-        For iy = 0 To LadderGrid.Rows.GetRowCount(DataGridViewElementStates.None) - 1
-            For ix = 0 To LadderGrid.Columns.GetColumnCount(DataGridViewElementStates.None) - 1
+        For iy = 0 To LadderGrid.RowCount - 1
+            For ix = 0 To LadderGrid.ColumnCount - 1
 
                 CllLnk = LadderGrid.Item(ix, iy).Tag
 

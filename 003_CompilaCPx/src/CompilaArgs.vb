@@ -35,6 +35,11 @@ Partial Public Class Compila
         Dim T As String = Arg.Trim.ToLower
         For p As Integer = 0 To AreaPrefixes.Length - 1
             If Not T.StartsWith(AreaPrefixes(p)) Then Continue For
+            If PrefixAreas(p) = Area_de_EQU.Cte Then
+                ' A constant's value is any number: negative, or with decimals for a float.
+                EQ.Area = Area_de_EQU.Cte : EQ.IEC_Name = T : EQ.Nombre = "" : EQ.IsCte = True : EQ.NumBytes = 2 : EQ.ModbusArea = Tipo_de_EQU.Cte
+                Return Double.TryParse(T.Substring(1), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, EQ.Valor)
+            End If
             Dim Parts() As String = T.Substring(AreaPrefixes(p).Length).Split("."c)
             Dim Dir, Bit As Integer
             If Parts.Length > 2 OrElse Not Integer.TryParse(Parts(0), Dir) OrElse Dir < 0 Then Return False
@@ -46,12 +51,6 @@ Partial Public Class Compila
             EQ.nBit = CByte(Bit)
             EQ.Talla = If(EQ.IsBool, E_Talla.Digital, E_Talla.Entero)
             EQ.NumBytes = 2
-            If EQ.Area = Area_de_EQU.Cte Then
-                EQ.IsCte = True
-                EQ.Valor = Dir
-                EQ.ModbusArea = Tipo_de_EQU.Cte
-                Return Not EQ.IsBool
-            End If
             EQ.Direc = Dir
             EQ.Valor = Dir
             EQ.DirecAbs = Desc.OffsetOfArea(EQ.Area) + Dir
@@ -78,7 +77,7 @@ Partial Public Class Compila
         If ar Is Nothing Then Return True
         If L.IndexOf("="c) < 0 Then Return False
         Dim EQ As New Modelo_EQU
-        If Not ParseAddress(ar(1).Trim, EQ) OrElse EQ.IsCte Then Return False
+        If Not ParseAddress(ar(1).Trim, EQ) Then Return False
         Select Case ar(2).Trim.ToLower
             Case "bool"
                 If Not EQ.IsBool Then Return False

@@ -187,6 +187,8 @@ Public Class FormAddAsEQU
             If Talla = 2 Or Talla = 3 Then Talla = E_Talla._16
         End If
 
+        ' The tables as they stand (typed rows, marks) go to the list first, as the tables are made again from it below.
+        GL.FrmMain.AC.Grid2EQU()
         For i As Integer = 1 To Cantidad
             Dim nmb As String
             Dim xxx As String

@@ -25,6 +25,8 @@ Public Class FormListaInst
     Private Sub FormListaInst_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Handlers must be attached before the form loads, or the grid stays empty.
         RaiseEvent li_LLenarme()
+        ' The first instruction, current as the list opens, is the pick until the user moves.
+        dgInst_CurrentCellChanged(dgInst, EventArgs.Empty)
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
         Me.Dispose()

@@ -663,7 +663,10 @@ Partial Public Class frmEdit
         Dim P = PaginaActiva()
         If Texto = "" OrElse P Is Nothing Then Exit Sub
         With P.ActiveTextAreaControl
-            .Document.Insert(.Caret.Offset, Texto)
+            Dim Ini As Integer = .Caret.Offset
+            .Document.Insert(Ini, Texto)
+            ' The caret goes after what was inserted, so a second insert follows the first.
+            .Caret.Position = .Document.OffsetToPosition(Ini + Texto.Length)
         End With
     End Sub
 

@@ -169,7 +169,7 @@ Partial Public Class frmEdit
 
         Me.SuspendLayout()
         If ff.LadderWizard Then
-            NuevoFormMDI(True, e_MDI.IsLdr, CStr(ff.LadderWizard))
+            NuevoFormMDI(True, e_MDI.IsLdr, ff.Nombre)
         Else
             NuevoFormMDI(True, e_MDI.IsCod, ff.Nombre)
         End If

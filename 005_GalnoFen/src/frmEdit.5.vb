@@ -99,7 +99,7 @@ Partial Public Class frmEdit
             Catch ex As Exception
 
             End Try
-            PushUltimo(Nmdi.Prj.RutaProyecto & Nmdi.Prj.NombreProyecto)
+            PushUltimo(fle.Ruta & fle.NombreArchivo)
             Nmdi.Text = Nmdi.Prj.NombreProyecto
         Else
             ' The load failed, so the empty window created for it is discarded.

@@ -304,7 +304,11 @@ Partial Public Class frmEdit
 
             With AC
                 AC._Compilado = .Cmpl.CompilarAhora(True, False)
-                If AC._Compilado = False Then .GotoLine(.Cmpl.UltimoError.NumLinea - 1)
+                ' The caret goes to the first bad line of a page, as a double click on its message takes it.
+                If AC._Compilado = False Then
+                    .lstCmpl.SelectedIndex = .lstCmpl.Items.Cast(Of Object).ToList.FindIndex(Function(M) M.ToString.StartsWith("Lin_"))
+                    .lstCmpl_DoubleClick(.lstCmpl, EventArgs.Empty)
+                End If
             End With
 
             ' The debug map window is refreshed only when it is still open, because it reads the

@@ -35,7 +35,7 @@ Partial Public Class frmEditor
 
 #Region "Lista de Completación"
 
-    Private Sub lstCmpl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstCmpl.DoubleClick
+    Friend Sub lstCmpl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstCmpl.DoubleClick
 
         Dim Pos As Integer = lstCmpl.SelectedIndex()
         Dim Fin As Integer
@@ -378,6 +378,8 @@ Partial Public Class frmEditor
         Dim C As Integer = CInt(Grd.ColumnCount - 1)
         ' Swap is sized to the column count. Only slots for columns other than C are filled.
         Dim Swap(C) As Object
+        ' The cells' styles (a row's colour mark) move with their values.
+        Dim Estilo(C) As DataGridViewCellStyle
 
         R = CInt(Grd.Item(3, nR).Value)
         ' Column 3 is skipped in both passes, so its value stays on its own row while every other
@@ -405,6 +407,7 @@ Partial Public Class frmEditor
             Swap(j) = Grd.Item(j, z).Value      'Backup item up
 
             Grd.Item(j, z).Value = Grd.Item(j, Nr).Value    'Pasar Up
+            Estilo(j) = Grd.Item(j, z).Style : Grd.Item(j, z).Style = Grd.Item(j, Nr).Style
 
         Next
 
@@ -415,6 +418,7 @@ Partial Public Class frmEditor
             End If
 
             Grd.Item(j, Nr).Value = Swap(j) 'Pasar Down
+            Grd.Item(j, Nr).Style = Estilo(j)
 
         Next
 

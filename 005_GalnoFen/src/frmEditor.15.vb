@@ -137,7 +137,7 @@ Partial Public Class frmEditor
     Private Function ComposeEquForSave(ByVal i As Integer) As String
         Dim E As Modelo_EQU = Cmpl.EQU.ValorEQU(i)
         Dim A As Integer = CInt(E.Area)
-        Dim Addr As String = If(A >= 0 And A <= 9, AreaLetras(A), "") & If(E.Area = Area_de_EQU.Cte, E.Valor.ToString, E.Direc.ToString)
+        Dim Addr As String = If(A >= 0 And A <= 9, AreaLetras(A), "") & If(E.Area = Area_de_EQU.Cte, E.Valor.ToString(Globalization.CultureInfo.InvariantCulture), E.Direc.ToString)
         If E.IsBool Then Addr &= "." & E.nBit
         Dim Tipo As String = If(E.IsBool, "bool", If(E.Talla = E_Talla.Largo, "lng", If(E.Talla = E_Talla.Real, "sng", "int")))
         Dim Desc As String = If(E.Desc, "").Replace(" ", "&")
@@ -523,6 +523,8 @@ Partial Public Class frmEditor
     Private Sub FinDeEdicion(ByVal G As DataGridView, ByVal Fila As Integer, ByVal Col As Integer)
         If Fila >= G.RowCount Then Exit Sub
         Dim R As DataGridViewRow = G.Rows(Fila)
+        ' An edit that changed nothing (Mono also begins one when a value is typed for the monitor) is not checked and does not mark the project.
+        If CStr(R.Cells(Col).Value) = _CellOldVal Then Exit Sub
         If Col = e_ColsVars.Nombre Then
             Dim N As String = Trim(CStr(R.Cells(Col).Value))
             If N = "" Then Exit Sub
@@ -680,9 +682,6 @@ Partial Public Class frmEditor
         Return Txt
     End Function
 
-    ' The (page, line) of each line of [SECTION PROGRAM], for GotoLine.
-    Private LineasCompiladas As New List(Of Point)
-
     ''' <summary>
     ''' Writes the compiler's input, cmpl.tmp in the project's folder, as Compila.LoadFuente reads
     ''' it: [DESCRIPTION] (PLC, channels, password, alternate functions), the variables, the
@@ -704,7 +703,7 @@ Partial Public Class frmEditor
         Next
         S.Append(vbCrLf).Append("[SECTION EQU]").Append(vbCrLf)
         For i As Integer = 0 To Cmpl.EQU.Count - 1
-            If Cmpl.EQU.ValorEQU(i).Area <> Area_de_EQU.Cte Then S.Append(ComposeEquForSave(i)).Append(vbCrLf)
+            S.Append(ComposeEquForSave(i)).Append(vbCrLf)
         Next
         S.Append("[SECTION IO]").Append(vbCrLf).Append(ExpM.PackForSave())
         Dim IOP As String = ExpP.CompileIOHex(), IOS As String = ExpS.CompileIOHex()
@@ -737,7 +736,6 @@ Partial Public Class frmEditor
             S.Append("[SECTION GSM2]").Append(vbCrLf).Append(BitConverter.ToString(GSM2.Bin).Replace("-", "")).Append(vbCrLf)
         End If
         S.Append("[SECTION PROGRAM]").Append(vbCrLf)
-        LineasCompiladas.Clear()
         For t As Integer = 0 To tabCode.TabPages.Count - 1
             Dim Lineas As String()
             If Rtf1(t) IsNot Nothing Then
@@ -751,7 +749,6 @@ Partial Public Class frmEditor
             End If
             For y As Integer = 0 To Lineas.Length - 1
                 S.Append(y.ToString("00000")).Append(t.ToString("000")).Append(" ").Append(Lineas(y)).Append(vbCrLf)
-                LineasCompiladas.Add(New Point(t, y))
             Next
         Next
         Try
@@ -762,15 +759,6 @@ Partial Public Class frmEditor
         End Try
         Return True
     End Function
-
-    ''' <summary>Goes to a line of the compiled program (0-based over all pages, as the compiler counts).</summary>
-    Public Sub GotoLine(ByVal n As Integer)
-        If n < 0 Or n >= LineasCompiladas.Count Then Exit Sub
-        Dim P As Point = LineasCompiladas(n)
-        If P.X >= tabCode.TabPages.Count Then Exit Sub
-        tabCode.SelectedIndex = P.X
-        If Rtf1(P.X) IsNot Nothing Then Rtf1(P.X).ActiveTextAreaControl.JumpTo(P.Y)
-    End Sub
 
     ''' <summary>
     ''' Opens a program that is not a project: a compiler source ([DESCRIPTION] CPU= and [SECTION
@@ -790,6 +778,8 @@ Partial Public Class frmEditor
         Prj.RutaProyecto = Path.GetDirectoryName(NM) & Path.DirectorySeparatorChar
         Prj.NombreProyecto = Path.GetFileNameWithoutExtension(NM) & ".cp1"
         Prj.TipoArchivoProyecto = ProjDesc.E_ArchivoProyecto.Programa
+        ' The default PLC, unless the file's [DESCRIPTION] names another.
+        Prj.CPU = "CP121" : Prj.ROM = "276"
         Do While tabCode.TabPages.Count > 0
             RemoveTab(0, False)
         Loop
@@ -816,7 +806,6 @@ Partial Public Class frmEditor
                         Pags(t).Append(If(L.Length > 9, L.Substring(9), "")).Append(vbCrLf)
                 End Select
             Next
-            AsumePrjCfg()
         Else
             Pags(0) = New StringBuilder(Txt)
         End If
@@ -825,6 +814,7 @@ Partial Public Class frmEditor
             AddTab(If(P.Key = 0, "Main", If(P.Key < Nombres.Count, Nombres(P.Key), "Sub" & P.Key)), e_TipoCodigo.IL, False, ProjDesc.e_int_prg.Ninguna)
             Rtf1(Rtf1.Count - 1).Text = P.Value.ToString
         Next
+        AsumePrjCfg()
         Prj.SUBs.RemoveAt(0) : Prj.SubInt.RemoveAt(0)
         FinLoad()
         Return True

@@ -797,9 +797,6 @@ Partial Public Class frmEditor
             P.Controls.Add(Demoras(k))
             ComPages(k).Controls.Add(P)
         Next
-        For Each Cb As ComboBox In {Me.cbBaudiosCom2, Me.cbBaudiosCom3, Me.cbBaudiosCom4}
-            Cb.Items.AddRange({"1200", "2400", "4800", "9600", "19200", "38400", "57600", "115200"})
-        Next
         Me.opParN.Text = "N" : Me.opParO.Text = "O" : Me.opParE.Text = "E" : Me.opStpb1.Text = "1" : Me.opStpb2.Text = "2"
         Me.opParN3.Text = "N" : Me.opParO3.Text = "O" : Me.opParE3.Text = "E" : Me.opStpb13.Text = "1" : Me.opStpb23.Text = "2"
         Me.opParN4.Text = "N" : Me.opParO4.Text = "O" : Me.opParE4.Text = "E" : Me.opStpb14.Text = "1" : Me.opStpb24.Text = "2"

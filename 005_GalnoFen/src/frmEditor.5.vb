@@ -594,7 +594,6 @@ Partial Public Class frmEditor
             .txtNombre.ReadOnly = True
             .nmCantidad.Enabled = False
 
-            .MaxItemsArea = Area
             Select Case Area
                 Case ClassEQU.ClassEQU.Area_de_EQU.V
                     Grid = grdV
@@ -645,8 +644,9 @@ Partial Public Class frmEditor
             If .opReal.Checked Then Talla = ClassEQU.ClassEQU.E_Talla.Real32
 
             ' The bit is passed as its index in the combo list, which is -1 when the typed text is
-            ' not one of the items.
-            FAddAsEQU.AñadirEQU(.txtNombre.Text.Trim, System.Convert.ToInt32(.nmCantidad.Value),
+            ' not one of the items. The ladder's one name is added, whatever room the area's count
+            ' leaves in the quantity box.
+            FAddAsEQU.AñadirEQU(.txtNombre.Text.Trim, 1,
                                 .cbBit.Items.IndexOf(.cbBit.Text),
                                 System.Convert.ToInt32(.nmDir.Value),
                                 .opTipo(._OpSel).Tag,

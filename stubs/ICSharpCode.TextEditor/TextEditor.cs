@@ -78,7 +78,10 @@ namespace ICSharpCode.TextEditor
     public class TextArea : RichTextBox
     {
         readonly Timer recolor = new Timer { Interval = 150 };
-        bool coloring;
+        bool coloring, undoing;
+        // The box's changes, each as (index, text before, text after), and the text after the last one.
+        readonly Stack<Tuple<int, string, string>> undo = new Stack<Tuple<int, string, string>>(), redo = new Stack<Tuple<int, string, string>>();
+        string last = "";
         internal int UpdateLevel;
 
         internal TextArea(TextAreaControl owner)
@@ -118,8 +121,32 @@ namespace ICSharpCode.TextEditor
         {
             base.OnTextChanged(e);
             if (coloring) return;
+            string now = Text;
+            int p = 0, s = 0;
+            while (p < last.Length && p < now.Length && last[p] == now[p]) p++;
+            while (s < last.Length - p && s < now.Length - p && last[last.Length - 1 - s] == now[now.Length - 1 - s]) s++;
+            if (!undoing && last != now) { undo.Push(Tuple.Create(p, last.Substring(p, last.Length - p - s), now.Substring(p, now.Length - p - s))); redo.Clear(); }
+            last = now;
             Doc.OnDocumentChanged();
             if (UpdateLevel == 0) { recolor.Stop(); recolor.Start(); }
+        }
+
+        public new bool CanUndo => undo.Count > 0;
+        public new bool CanRedo => redo.Count > 0;
+        public new void ClearUndo() { undo.Clear(); redo.Clear(); last = Text; }
+        public new void Undo() => Change(undo, redo, false);
+        public new void Redo() => Change(redo, undo, true);
+
+        /// <summary>Takes back (or makes again) the last change of one stack and keeps it on the other.</summary>
+        void Change(Stack<Tuple<int, string, string>> from, Stack<Tuple<int, string, string>> to, bool again)
+        {
+            if (from.Count == 0 || ReadOnly) return;
+            var c = from.Pop();
+            undoing = true;
+            Select(c.Item1, (again ? c.Item2 : c.Item3).Length);
+            SelectedText = again ? c.Item3 : c.Item2;
+            undoing = false;
+            to.Push(c);
         }
 
         protected override void OnSelectionChanged(EventArgs e)

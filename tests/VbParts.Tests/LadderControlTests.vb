@@ -199,6 +199,10 @@ Public Class LadderControlTests
         L.BookmarkToogle()
         Assert.Equal(1, L.BookmarkCout)
         Assert.Equal(New Point(1, 1), L.BookmarkGet(0))
+        ' Next goes back to the bookmarked cell from another.
+        L.LadderGrid.CurrentCell = L.LadderGrid(5, 1)
+        L.BookmarkNext()
+        Assert.Equal(1, L.LadderGrid.CurrentCell.ColumnIndex)
         L.BookmarkToogle()
         Assert.Equal(0, L.BookmarkCout)
     End Sub

@@ -236,8 +236,9 @@ Public Class ProgramTests
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Listing.ActiveTextAreaControl.TextArea, {EventArgs.Empty})
         Assert.Equal(1, F.AC.Rtf1(0).ActiveTextAreaControl.Caret.Line)
         F.SeeDbgFile.Close()
-        F.AC.Rtf1(0).Text = "LD Digital_Input_0.0" & vbCrLf & "FOO 1"
-        F.CompilarToolStripMenuItem.PerformClick()
+        F.AC.Rtf1(0).Text = "LD Digital_Input_0.0" & vbCrLf & "FOO 1" & vbCrLf & "END"
+        F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
+        F.mnCompilarToolStrip.PerformClick()
         Assert.False(F.AC._Compilado)
         Assert.Contains(F.AC.lstCmpl.Items.Cast(Of Object), Function(M) M.ToString.Contains("FOO"))
         ' The caret is left on the bad line, and a double click on the message brings it back there.
@@ -304,6 +305,14 @@ Public Class ProgramTests
         Assert.Equal("LD X", Page.Text)
         F.RedoToolStripMenuItem.PerformClick()
         Assert.Equal("LD XLD X", Page.Text)
+        ' Pasted at the start of a page, Undo gives back the page as it was and Redo pastes again.
+        Page.Text = "ST Y"
+        F.PasteToolStripMenuItem.PerformClick()
+        Assert.Equal("LD XST Y", Page.Text)
+        F.UndoToolStripMenuItem.PerformClick()
+        Assert.Equal("ST Y", Page.Text)
+        F.RedoToolStripMenuItem.PerformClick()
+        Assert.Equal("LD XST Y", Page.Text)
         ' Case and indent of the selection.
         Page.Text = "ld x" & vbCrLf & "st y"
         F.SelectAllToolStripMenuItem.PerformClick()
@@ -389,7 +398,15 @@ Public Class ProgramTests
         SetArg(9, 0, "Motor")
         L.SeleccionarCelda(New Point(3, 1))
         L.cmdInsRight.PerformClick()
-        SetArg(3, 0, "Digital_Input_0.1")
+        ' A contact's new name is declared in the area the user picks (another, then back to the inputs proposed), at the next free word.
+        Answer(Of FormAddAsEQU)(Sub(D)
+                                    D.RadioButton1.Checked = True
+                                    D.RadioButton3.Checked = True
+                                    D.opBool.Checked = True
+                                    D.cbBit.Text = "0"
+                                    D.cmdAdd.PerformClick()
+                                End Sub)
+        SetArg(3, 0, "Paro")
         Answer(Of ClassLadder.FormEditType)(Sub(D)
                                                 D.lstvVar.Items.Cast(Of ListViewItem).First(Function(I) I.Text = "TON").Selected = True
                                                 D.cmdOk.PerformClick()
@@ -400,9 +417,10 @@ Public Class ProgramTests
         SetArg(5, 1, "100")
         Assert.Equal("Motor", CStr(F.AC.grdM.Rows(0).Cells(0).Value))
         Dim Drawn As String = L.BlocksToIL(0)
-        Assert.Contains("LD Digital_Input_0.0 #@;0;0;9;0" & vbCrLf & "AND Digital_Input_0.1 #@;0;0;7;0" & vbCrLf & "TON 0,100 #@;0;0;5;0" & vbCrLf & "ST Motor #@;0;0;1;0", Drawn)
+        Assert.Contains("LD Digital_Input_0.0 #@;0;0;9;0" & vbCrLf & "AND Paro #@;0;0;7;0" & vbCrLf & "TON 0,100 #@;0;0;5;0" & vbCrLf & "ST Motor #@;0;0;1;0", Drawn)
         F.mnSave.PerformClick()
         Assert.Contains("Motor = m0.0", File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("Paro = i1.0", File.ReadAllText(Dir & "P1.cp1"))
         F.AC.Close()
         F.mnLastFile1.PerformClick()
         Assert.Equal(Drawn, F.AC.Ldr1(0).BlocksToIL(0))
@@ -507,10 +525,19 @@ Public Class ProgramTests
         ' A counter of the running PLC (the stand-in's register 0 counts while in RUN) moves in the V table.
         Dim R As DataGridViewRow = F.AC.grdV.Rows(F.AC.grdV.Rows.Add())
         R.Cells(0).Value = "Cuenta" : R.Cells(1).Value = "0"
-        F.AC.Grid2EQU()
+        F.CompilarToolStripMenuItem.PerformClick()
         F.AC.tabVars.SelectedIndex = 0
-        F.cmdModoRUN.PerformClick()
         Dim Cuenta = Function() CInt(Val(CStr(R.Cells(5).Value)))
+        ' A value typed for it leaves the project compiled: the edit of its name that Mono begins with the key ends unchanged.
+        F.AC.grdV.CurrentCell = R.Cells(0)
+        F.AC.grdV.BeginEdit(False)
+        Answer(Of frmInputMonVal)(Sub(D) D.cmdOK.PerformClick())
+        GetType(Form).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyPressEventArgs("7"c)})
+        Assert.True(WaitFor(Function() Cuenta() = 7), Cuenta().ToString)
+        F.AC.grdV.EndEdit()
+        Application.DoEvents()
+        Assert.True(F.AC.Cmpl.EstaCompilado)
+        F.cmdModoRUN.PerformClick()
         Assert.True(WaitFor(Function() Cuenta() > 0))
         Dim First As Integer = Cuenta()
         Assert.True(WaitFor(Function() Cuenta() > First))
@@ -626,15 +653,25 @@ Public Class ProgramTests
 
     Private Sub VariableInTable()
         Dim F As frmEdit = Start()
-        Dim Dir As String = NewProject(F, "INC Cuenta" & vbCrLf & "END")
+        Dim Dir As String = NewProject(F, "INC Cuenta" & vbCrLf & "MOV Limite, Cuenta" & vbCrLf & "END")
         Dim G As DataGridView = F.AC.grdV
         Dim R As DataGridViewRow = G.Rows(G.Rows.Add())
         R.Cells(0).Value = "Cuenta"
         R.Cells(1).Value = "3"
+        ' A constant typed in its table.
+        F.AC.tabVars.SelectedIndex = 9
+        For Each Celda In {F.AC.grdCte(0, 0), F.AC.grdCte(1, 0)}
+            F.AC.grdCte.CurrentCell = Celda
+            F.AC.grdCte.BeginEdit(True)
+            F.AC.grdCte.EditingControl.Text = If(Celda.ColumnIndex = 0, "Limite", "150")
+            F.AC.grdCte.EndEdit()
+            Application.DoEvents()
+        Next
         F.CompilarToolStripMenuItem.PerformClick()
         Assert.True(F.AC._Compilado, String.Join(vbLf, F.AC.lstCmpl.Items.Cast(Of Object)))
         F.mnSave.PerformClick()
         Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("Limite = #150", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
 
@@ -763,10 +800,14 @@ Public Class ProgramTests
     Private Sub TableMenu()
         Dim F As frmEdit = Start()
         Dim Dir As String = NewProject(F, "END")
+        ' A constant typed in its table is kept through the commands on the V table.
+        Dim Cte As DataGridViewRow = F.AC.grdCte.Rows(F.AC.grdCte.Rows.Add())
+        Cte.Cells(0).Value = "Limite"
+        Cte.Cells(1).Value = "150"
         F.AC.tabVars.SelectedIndex = 0
         Dim G As DataGridView = F.AC.grdV
         Answer(Of FormAddAsEQU)(Sub(D)
-                                    D.nmCantidad.Value = 3
+                                    D.nmCantidad.Value = 4
                                     D.cmdAdd.PerformClick()
                                 End Sub)
         F.AC.mnAñadirVariablesAEsteSector.PerformClick()
@@ -775,17 +816,21 @@ Public Class ProgramTests
                        G.CurrentCell = G(0, Row)
                        ClickCell(G, 0, Row, 2, 2)
                    End Sub
+        ' The mark stays on its row through delete, move and renumber.
+        Pick(2)
+        F.AC.mnMarcarAmarillo.PerformClick()
+        Pick(3)
+        PressKey(G, Keys.Delete)
         Pick(2)
         F.AC.mnSubirEQU.PerformClick()
         Pick(0)
         F.AC.mnTodasTipo_int_32.PerformClick()
         F.AC.mnReasignarDireccionesdesde0.PerformClick()
         Assert.Equal({"V0_var=0:int_32", "V2_var=2:int_16", "V1_var=3:int_16"}, Rows())
-        Pick(1)
-        F.AC.mnMarcarAmarillo.PerformClick()
         Assert.Equal(Color.Yellow, G(5, 1).Style.BackColor)
         F.mnSave.PerformClick()
         Assert.Contains("V2_var = v2¨int¨¨0¨" & Color.Yellow.ToArgb, File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("Limite = #150", File.ReadAllText(Dir & "P1.cp1"))
         ' After a click on the first row, the last one reached with the keyboard is the one the menu shows in hex and deletes.
         Pick(0)
         PressKey(G, Keys.Down)
@@ -1383,7 +1428,7 @@ Public Class ProgramTests
         Assert.Contains("Digital_Output_0.3", F.cbEQU.Items.Cast(Of String))
         F.cbEQU.Text = "Digital_Output_0.3"
         F.mnPegarEQUPrg.PerformClick()
-        Assert.Contains("Digital_Output_0.3", Page.Text)
+        Assert.Contains("MOVDigital_Output_0.3", Page.Text)
         ' Insert > jump destination offers the page's labels.
         Page.Text = "Fin:" & vbCrLf & Page.Text
         F.mnInsertarDestinoDeSalto.PerformClick()
@@ -1645,6 +1690,15 @@ Public Class ProgramTests
         Dim F As frmEdit = Start()
         F.mnLastFile1.PerformClick()
         Assert.Contains("ST q0.0", F.AC.Rtf1(0).Text)
+        ' Opened with File > Open, the file itself goes to the recent list, and Save as makes it a project.
+        F.AC.Close()
+        AnswerFile(Prog)
+        F.OpenToolStripMenuItem.PerformClick()
+        Assert.Equal(Prog, F.mnLastFile1.Tag)
+        Dim Saved As String = Path.ChangeExtension(Prog, ".cp1")
+        AnswerFile(Saved)
+        F.mnSaveAs.PerformClick()
+        Assert.Contains("[Principal]" & vbCrLf & "LD i0.0", File.ReadAllText(Saved))
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1690,6 +1744,7 @@ Public Class ProgramTests
             T.Start()
             ' The program runs as the user starts it (mono WinEdit.exe): the helper warns, and on OK ends it before it copies.
             Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
+            Assert.True(WaitFor(Function() File.ReadAllText("/proc/" & Programa.Id & "/maps").Contains("WinEdit.exe"), 20000))
             F.cmdChkUpdate.PerformClick()
             Assert.True(Pulsar("Download", Function() Boton("Antes.de.continuar") IsNot Nothing))
             Assert.True(Pulsar("OK", Function() Programa.HasExited))
