@@ -756,24 +756,39 @@ Partial Public Class frmEditor
         ' The ROM's fixed variables: no row is added or removed there.
         Me.grdSM.AllowUserToAddRows = False
         Me.grdSM.AllowUserToDeleteRows = False
-        Me.TabPage12.Text = "Mensajes"
+        Me.TabPage12.Text = "Messages"
         Me.TabPage12.Controls.Add(Me.lstCmpl) : Me.lstCmpl.Dock = DockStyle.Fill
         Me.lstCmpl.ContextMenuStrip = Me.cmsLstCmpl
         Me.tabVars.TabPages.Add(Me.TabPage12)
-        Me.tpConfiguración.Text = "Configuración"
+        Me.tpConfiguración.Text = "Configuration"
         Me.tabVars.TabPages.Add(Me.tpConfiguración)
         Me.tpConfiguración.Controls.Add(Me.gbPLC)
         Me.gbPLC.Dock = DockStyle.Fill
-        Dim Campos As Control() = {Me.cbCPU, Me.cbROMPLC, Me.cbIdPLC, Me.nmBaudiosMon, Me.nmPassPrg, Me.chkHidePassPrg, Me.txtHidePassPrg, Me.chkArchivosTxtCsv, Me.txtDemCom1, Me.picPLC}
+        ' Each field of the PLC group after its caption, the label declared beside it (a check box or button carries its own).
+        Dim Campos As Control() = {Me.cbCPU, Me.cbROMPLC, Me.cbIdPLC, Me.nmBaudiosMon, Me.nmPassPrg, Me.chkHidePassPrg, Me.chkArchivosTxtCsv, Me.cmdFuncionesAlternativas}
+        Dim Rotulos As Label() = {Me.Label9, Me.Label1, Me.Label2, Me.Label19, Me.Label10, Nothing, Nothing, Nothing}
+        Dim Textos As String() = {"PLC model", "ROM", "PLC ID", "Monitor baud rate", "Program password", "Hide the password", "Ladder translation files", "Alternate functions"}
         For k As Integer = 0 To Campos.Length - 1
-            Campos(k).Location = New System.Drawing.Point(10 + (k Mod 2) * 220, 20 + (k \ 2) * 30)
+            Dim X As Integer = 10 + (k Mod 2) * 300, Y As Integer = 20 + (k \ 2) * 30
+            Dim Rotulo As Control = If(Rotulos(k), Campos(k))
+            Rotulo.Text = Textos(k) : Rotulo.AutoSize = True
+            If Rotulos(k) IsNot Nothing Then
+                Rotulos(k).Location = New System.Drawing.Point(X, Y + 4)
+                Me.gbPLC.Controls.Add(Rotulos(k))
+                X += 120
+            End If
+            Campos(k).Location = New System.Drawing.Point(X, Y)
             Me.gbPLC.Controls.Add(Campos(k))
         Next
-        ' Beside the model and ROM: the project's information, and Label2 (no code gives it a text, so it shows none).
-        Me.cmdPrjInf.AutoSize = True : Me.cmdPrjInf.Location = New System.Drawing.Point(450, 20)
-        Me.Label2.AutoSize = True : Me.Label2.Location = New System.Drawing.Point(450, 50)
-        Me.gbPLC.Controls.AddRange({Me.cmdPrjInf, Me.Label2})
-        Me.tpComunicación.Text = "Comunicación"
+        ' The password's hidden box lies over its number; the monitor's rate has its Apply button; the project's information and the PLC's picture on the right.
+        Me.txtHidePassPrg.Bounds = Me.nmPassPrg.Bounds : Me.txtHidePassPrg.UseSystemPasswordChar = True
+        Me.cmdAplicarBaudiosMon.Text = "Apply" : Me.cmdAplicarBaudiosMon.AutoSize = True
+        Me.cmdAplicarBaudiosMon.Location = New System.Drawing.Point(Me.nmBaudiosMon.Right + 6, Me.nmBaudiosMon.Top - 2)
+        Me.cmdPrjInf.AutoSize = True : Me.cmdPrjInf.Location = New System.Drawing.Point(620, 20)
+        Me.picPLC.Location = New System.Drawing.Point(620, 55)
+        Me.gbPLC.Controls.AddRange({Me.txtHidePassPrg, Me.cmdAplicarBaudiosMon, Me.cmdPrjInf, Me.picPLC})
+        Me.txtHidePassPrg.BringToFront()
+        Me.tpComunicación.Text = "Communication"
         Me.tabVars.TabPages.Add(Me.tpComunicación)
         Me.tpComunicación.Controls.Add(Me.tabCOM) : Me.tabCOM.Dock = DockStyle.Fill
         Me.tabCOM.TabPages.AddRange({Me.tabCOM1, Me.tabCOM2, Me.tabCOM3, Me.tabCOM4})
@@ -786,15 +801,19 @@ Partial Public Class frmEditor
         For k As Integer = 0 To 3
             ComPages(k).Text = "COM" & (k + 1)
             Dim P As New FlowLayoutPanel With {.Dock = DockStyle.Fill}
+            ' Each setting after its caption.
+            Dim Rotulo = Sub(Texto As String) P.Controls.Add(New Label With {.Text = Texto, .AutoSize = True, .Margin = New Padding(8, 8, 3, 3)})
             If k > 0 Then
-                P.Controls.Add(Bauds(k))
+                Rotulo("Baud rate") : P.Controls.Add(Bauds(k))
                 For Each Grupo As RadioButton() In {Paridad(k), Parada(k)}
+                    Rotulo(If(Grupo Is Paridad(k), "Parity", "Stop bits"))
                     Dim G As New FlowLayoutPanel With {.AutoSize = True}
                     G.Controls.AddRange(Grupo)
+                    Array.ForEach(Grupo, Sub(R) R.AutoSize = True)
                     P.Controls.Add(G)
                 Next
             End If
-            P.Controls.Add(Demoras(k))
+            Rotulo("Delay") : P.Controls.Add(Demoras(k))
             ComPages(k).Controls.Add(P)
         Next
         Me.opParN.Text = "N" : Me.opParO.Text = "O" : Me.opParE.Text = "E" : Me.opStpb1.Text = "1" : Me.opStpb2.Text = "2"
