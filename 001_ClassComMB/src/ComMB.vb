@@ -384,6 +384,9 @@ Public Class ComMB
 
         RaiseEvent SockEvent("ErrorReceived: " & e.Message)
 
+        ' A refused or failed connection fails the request, as a timeout does.
+        RaiseEvent ErrorComunication(0, Nothing)
+
     End Sub
 
     Private Sub WS_ReceiveProgress(ByVal sender As Object, ByVal e As Winsock_Orcas.WinsockReceiveProgressEventArgs) Handles WS.ReceiveProgress
@@ -845,20 +848,21 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-                COM.ReadTimeout = -1 '
-                COM.WriteTimeout = -1
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
+                    COM.ReadTimeout = -1 '
+                    COM.WriteTimeout = -1
                     COM.Open()
 
                 Catch ex As Exception
@@ -1003,18 +1007,18 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
                     COM.Open()
                 Catch ex As Exception
 
@@ -1120,18 +1124,18 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
                     COM.Open()
                 Catch ex As Exception
 
@@ -1230,18 +1234,18 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
                     COM.Open()
                 Catch ex As Exception
                     GL.Sts.EnviandoPaq = False
@@ -1351,18 +1355,18 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
                     COM.Open()
                 Catch ex As Exception
                     GL.Sts.EnviandoPaq = False
@@ -1491,21 +1495,20 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-                COM.ReadTimeout = -1
-                COM.WriteTimeout = -1
-
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
+                    COM.ReadTimeout = -1
+                    COM.WriteTimeout = -1
                     COM.Open()
                 Catch ex As Exception
                     GL.Sts.EnviandoPaq = False
@@ -1630,13 +1633,13 @@ Public Class ComMB
         GL.Sts.EnviandoPaq = True
         GL.Sts.ComS = e_Sts_Comunicacion.EnviandoIdent
 
+        ' NuevaCfg stays set: the serial or the Ethernet branch below reopens its port or socket.
         If GL.Sts.NuevaCfg Then
             Try
                 If COM.IsOpen Then COM.Close()
             Catch ex As Exception
 
             End Try
-            GL.Sts.NuevaCfg = False
         End If
 
         Tx = MB.PackRd(ID, SubId, 0, clsModBusRTUEth.ModBus1.AreasModBus.DeviceIdent, _Protocolo)
@@ -1654,21 +1657,20 @@ Public Class ComMB
 
             If Not COM.IsOpen Then
 
-                COM.BaudRate = GL.COM.Baudios
-                COM.Parity = GL.COM.Paridad
-                COM.StopBits = GL.COM.StopBits
-                COM.DataBits = 8
-                COM.PortName = "COM" + GL.COM.Puerto.ToString
-                COM.ReceivedBytesThreshold = 1
-                COM.DiscardNull = False
-                COM.ReadBufferSize = 512
-                COM.WriteBufferSize = 256
-                COM.DtrEnable = True
-                COM.ReadTimeout = -1
-                COM.WriteTimeout = -1
-
-
+                ' A setting the port refuses (Mono's SerialPort refuses some) fails as the port's opening does.
                 Try
+                    COM.BaudRate = GL.COM.Baudios
+                    COM.Parity = GL.COM.Paridad
+                    COM.StopBits = GL.COM.StopBits
+                    COM.DataBits = 8
+                    COM.PortName = "COM" + GL.COM.Puerto.ToString
+                    COM.ReceivedBytesThreshold = 1
+                    COM.DiscardNull = False
+                    COM.ReadBufferSize = 512
+                    COM.WriteBufferSize = 256
+                    COM.DtrEnable = True
+                    COM.ReadTimeout = -1
+                    COM.WriteTimeout = -1
                     COM.Open()
                 Catch ex As Exception
                     GL.Sts.EnviandoPaq = False

@@ -474,8 +474,8 @@ Public Class FormBuscaPLC
         Dim l As Integer = 20 - s1.Length
         If GL.FrmMain.MdiChildren.Length > 0 Then
             Dim fe As frmEditor = CType(GL.FrmMain.ActiveMdiChild, frmEditor)
-            If fe.Cmpl.IdPLC <> ID Then
-                s = Space(l) & "!= " & fe.Cmpl.IdPLC.ToString & " @ " & fe.Prj.NombreProyecto
+            If fe.Prj.IdPLC <> ID Then
+                s = Space(l) & "!= " & fe.Prj.IdPLC.ToString & " @ " & fe.Prj.NombreProyecto
             End If
         End If
         MsgDele(s1 & s)
@@ -663,7 +663,7 @@ Public Class FormBuscaPLC
         cmdBuscar.Enabled = False
         cmdExit.Enabled = False
         ' The project name uses hh, a 12-hour clock hour.
-        GL.FrmMain.MakeNewProject(_Modelo, _ROM, "New_" & Now.ToString("ddMMyyyy_hhmmss"), True, 0)
+        GL.FrmMain.MakeNewProject(_Modelo, _ROM, "New_" & Now.ToString("ddMMyyyy_hhmmss"), True, ID)
         Me.Dispose()
     End Sub
 End Class

@@ -81,7 +81,7 @@ Public Class clsEnviaPrg
         Fallo = True
     End Sub
 
-    Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication
+    Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication, COM.ErrorCRC
         Fallo = True
     End Sub
 

@@ -25,6 +25,7 @@ Partial Public Class frmEdit
         Else
             COM.Medio = ComMB.e_Medios.Serie
             COM.Puerto = GL.COM.PuertoSerie
+            COM.StopBits = 1
             If Baudios > 0 Then COM.Baudios = Baudios
         End If
         Envia.COM = COM
@@ -50,7 +51,9 @@ Partial Public Class frmEdit
         AbrirCOM(Baudios)
         Cursor = Cursors.WaitCursor
         COM.WhaitForEver = mnIgnorarTiempoDeEsperaEnEnvio.Checked
-        Envia.EnviarPrograma(CByte(If(ID < 0, IdDelPLC(), ID)), File.ReadAllBytes(Bin))
+        ' The ID sent to is the one Envia_TransaccionConcluida1 puts back in RUN.
+        _prg_ID_PLC = CByte(If(ID < 0, IdDelPLC(), ID))
+        Envia.EnviarPrograma(_prg_ID_PLC, File.ReadAllBytes(Bin))
         COM.WhaitForEver = False
         Cursor = Cursors.Default
     End Sub
@@ -77,13 +80,23 @@ Partial Public Class frmEdit
     ''' <summary>Puts the PLC in RUN.</summary>
     Public Sub PLC_RUN(ByVal Baudios As Integer, ByVal ID As Integer)
         AbrirCOM(Baudios)
-        If Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), True) AndAlso AC IsNot Nothing Then AC.AddCmpMsg(Language.GetString("vb_modoRunEnviado"), False)
+        If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), True) Then
+            COM_ErrorComunication(0, Nothing)
+        ElseIf AC IsNot Nothing Then
+            AC.AddCmpMsg(Language.GetString("vb_modoRunEnviado"), False)
+        End If
     End Sub
 
     ''' <summary>Stops the PLC (programming mode).</summary>
     Private Sub PLC_Stop(ByVal ID As Integer)
         AbrirCOM(If(AC Is Nothing, 0, AC.Cmpl.BaudiosProg))
-        Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False)
+        If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False) Then COM_ErrorComunication(0, Nothing)
+    End Sub
+
+    ''' <summary>An exchange with the PLC that failed (no answer, a bad one, or no channel): the program's message in the status bar, as the monitor gives it.</summary>
+    Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication, COM.ErrorCRC
+        If InvokeRequired Then BeginInvoke(New Action(Of Integer, Byte())(AddressOf COM_ErrorComunication), nRxBytes, RxBytes) : Exit Sub
+        lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), If(AC Is Nothing, "", AC.Prj.CPU))
     End Sub
 
     Private Sub cmdModoRUN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdModoRUN.Click
@@ -164,7 +177,8 @@ Partial Public Class frmEdit
     ''' <summary>Asks the PLC who it is (device identification, object 1: the model).</summary>
     Private Sub mnInterrogarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnInterrogarToolStripMenuItem.Click
         IdentObjeto = 1
-        AbrirCOM(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg)).DeviceIdentification(IdDelPLC(), 1)
+        ' A port that can't be opened fails at once, with no event.
+        If AbrirCOM(If(AC Is Nothing, 9600, AC.Cmpl.BaudiosProg)).DeviceIdentification(IdDelPLC(), 1) = ComMB.e_Sts_Conexion.Falla Then COM_ErrorComunication(0, Nothing)
     End Sub
 
     Private IdentObjeto As Integer
@@ -739,7 +753,10 @@ Partial Public Class frmEdit
         Dim Regs As New List(Of KeyValuePair(Of Integer, Short))
         For Each L As String In File.ReadAllLines(Fic)
             Dim P() As String = L.Split(" "c)
-            If P.Length >= 2 Then Regs.Add(New KeyValuePair(Of Integer, Short)(CInt(P(0)), CShort(P(1))))
+            Dim R As UShort, V As Short
+            ' A file that isn't a memory file (a register and its value a line) is refused, and nothing is written.
+            If P.Length <> 2 OrElse Not UShort.TryParse(P(0), R) OrElse Not Short.TryParse(P(1), V) Then AC.AddCmpMsg("(X) " & Language.GetString("vb_no_recono") & " " & Fic, False) : Exit Sub
+            Regs.Add(New KeyValuePair(Of Integer, Short)(R, V))
         Next
         ' Consecutive registers go in blocks of up to 100.
         Dim k As Integer = 0
@@ -785,6 +802,7 @@ Partial Public Class frmEdit
             GL.COM.CanalPrg = clsEnviaPrg.e_Canal.Serie
             GL.COM.PuertoSerie = N
         End If
+        AbrirCOM(0)
         ddCom.Text = Nombre
         lbSts.BackColor = SystemColors.Control
         lbSts.Text = Nombre

@@ -493,6 +493,10 @@ Partial Public Class frmEdit
         Cursor.Current = Cursors.Default
 
         If Recibido.Length = 0 Then Exit Sub
+        ' With no project open, the program received goes into a new one, asked for here (SalvaRec
+        ' saves it in the active project's folder); with none made, nothing is saved.
+        If WC Is Nothing Then GL.FrmMain.mnNewWin.PerformClick() : WC = Envia.Parent.ActiveMdiChild
+        If WC Is Nothing Then Exit Sub
 
         Msg = GL.FrmMain.Language.GetString("vb_salvar_bin")
         If Envia.Parent.MdiChildren.Length > 0 Then
@@ -579,10 +583,10 @@ Partial Public Class frmEdit
         ' With no active editor nothing runs, not even the abort handler for error states.
         If IsNothing(GL.FrmMain.AC) Then Exit Sub
         GL.FrmMain.AC.AddCmpMsg(Msg, False)
-        ' After a good Modbus transfer the PLC is put back in RUN. Enviado_Modbus_Ok is also in
-        ' the list below, so the abort handler runs after that.
+        ' After a good Modbus transfer the PLC sent to is put back in RUN. Enviado_Modbus_Ok is
+        ' also in the list below, so the abort handler runs after that.
         If Sts = e_situaciones.Enviado_Modbus_Ok Then
-            GL.FrmMain.PLC_RUN(Envia.Baudios, 0)  '03/01/2011
+            GL.FrmMain.PLC_RUN(Envia.Baudios, GL.FrmMain._prg_ID_PLC)  '03/01/2011
         End If
         If Sts = e_situaciones.ErrEnvio Or Sts = e_situaciones.ErrorCom Or Sts = e_situaciones.SinRta Or Sts = e_situaciones.Enviado_Modbus_Ok Or _
            Sts = e_situaciones.ErrEnvio Or Sts = e_situaciones.SinArchivo Or Sts = e_situaciones.PuertoOcupado Then

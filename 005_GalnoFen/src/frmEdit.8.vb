@@ -108,6 +108,8 @@ Partial Public Class frmEdit
         GL.COM.IP = F.IP
         GL.COM.IpPort = F.IpPort
         GL.COM.AlargueTiempo = F.txtAlargueTiempo.Value_Int32
+        ' The channel is remade on the new settings (other windows use it as it is).
+        AbrirCOM(0)
         If GL.COM.CanalPrg = clsEnviaPrg.E_Canal.Serie Then
             ' Shows, for example, "COM3" for serial port 3.
             ddCom.Text = "COM" & GL.COM.PuertoSerie.ToString

@@ -29,6 +29,8 @@ Partial Public Class frmEdit
         End If
         Dim frmNew As New frmEditor(MDI_Is)
         frmNew.MdiParent = Me
+        ' Mono raises no MdiChildActivate when a child closes: its closing does what that would.
+        AddHandler frmNew.FormClosed, AddressOf frmEdit_MdiChildActivate
         ' Identificadores only grow, so a closed window's number is never given out again.
         m_ChildFormNumber += 1
         With frmNew

@@ -129,8 +129,8 @@ Public Class ProgramTests
         OnSta(AddressOf NewSaveOpen)
     End Sub
 
-    ' File > New as the user fills it: an instruction-list project P1 in a new folder, with its program text.
-    Private Shared Function NewProject(F As frmEdit, Code As String, Optional Ladder As Boolean = False) As String
+    ' File > New (or the command Comando, that asks for a new project) as the user fills it: an instruction-list project P1 in a new folder, with its program text.
+    Private Shared Function NewProject(F As frmEdit, Code As String, Optional Ladder As Boolean = False, Optional Comando As Action = Nothing) As String
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
         IO.Directory.CreateDirectory(Dir)
         Answer(Of FormNewProject)(Sub(D)
@@ -140,8 +140,8 @@ Public Class ProgramTests
                                       D.RadioButton2.Checked = Not Ladder
                                       D.cmdOK.PerformClick()
                                   End Sub)
-        F.mnNewWin.PerformClick()
-        If Not Ladder Then F.AC.Rtf1(0).Text = Code
+        If Comando Is Nothing Then F.mnNewWin.PerformClick() Else Comando()
+        If Not Ladder And Comando Is Nothing Then F.AC.Rtf1(0).Text = Code
         Return Dir
     End Function
 
@@ -282,6 +282,22 @@ Public Class ProgramTests
         Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Dir & "P1.bin"))
         ' The received program is decompiled into the editor, its operands named by area, address and bit.
         Assert.True(WaitFor(Function() F.AC.Rtf1.Any(Function(R) R IsNot Nothing AndAlso R.Text.Contains("LD i0.0_0_dig") And R.Text.Contains("ST q0_0_dig"))), String.Join("|", F.AC.Rtf1.Select(Function(R) If(R Is Nothing, "-", R.Text))) & Msgs())
+        ' Interrogate after the channel moves talks to the new one: no PLC there, and the program says so.
+        Dim NoPlc As String = String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121")
+        CanalEthernet(F, FreePort())
+        F.mnInterrogarToolStripMenuItem.PerformClick()
+        Assert.True(WaitFor(Function() F.lbSts.Text = NoPlc), F.lbSts.Text)
+        ' On a serial port (Mono opens none here) the same.
+        F.ddCom.DropDownItems.Add("COM7").PerformClick()
+        F.mnInterrogarToolStripMenuItem.PerformClick()
+        Assert.Equal(NoPlc, F.lbSts.Text)
+        ' Received with no project open, the program goes into a new one.
+        CanalEthernet(F, Port)
+        F.AC._Modificado = False
+        F.AC.Close()
+        Dim Nuevo As String = NewProject(F, Nothing, Comando:=AddressOf F.mnRecibirDelPLC.PerformClick)
+        Assert.True(WaitFor(Function() File.Exists(Nuevo & "P1.bin")))
+        Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Nuevo & "P1.bin"))
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1132,6 +1148,12 @@ Public Class ProgramTests
         AnswerFile(Dir & "v.mem")
         F.mnRecuperarMemoria.PerformClick()
         Assert.Equal(1234, Registro(Port, 5))
+        ' A file that isn't a memory file is refused, and nothing of it is written.
+        File.WriteAllText(Dir & "otro.mem", "5 7" & vbCrLf & "LD X" & vbCrLf)
+        AnswerFile(Dir & "otro.mem")
+        F.mnRecuperarMemoria.PerformClick()
+        Assert.Equal(1234, Registro(Port, 5))
+        Assert.Contains(F.Language.GetString("vb_no_recono"), F.AC.lstCmpl.Items.Cast(Of Object).Last.ToString)
         ' Erasing the flash is a developer tool the licence doesn't grant: hidden, and the program sent stays.
         F.CompilarToolStripMenuItem.PerformClick()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
@@ -1179,13 +1201,20 @@ Public Class ProgramTests
         Assert.Equal(Enviado, Largo(-1))
         ' A PLC of another ID doesn't answer: the send fails with the program's message.
         Largo(0)
-        Answer(Of Form)(Sub(D)
-                            D.Controls.OfType(Of TextBox).First.Text = "5"
-                            CType(D.AcceptButton, Button).PerformClick()
-                        End Sub, "Form")
+        Dim OtroID = Sub(N As String) Answer(Of Form)(Sub(D)
+                                                          D.Controls.OfType(Of TextBox).First.Text = N
+                                                          CType(D.AcceptButton, Button).PerformClick()
+                                                      End Sub, "Form")
+        OtroID("5")
         F.mnEnviarConOtroID.PerformClick()
         Assert.Equal(0, Largo(-1))
         Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
+        ' Sent to another ID (the PLC's, the project's being 5), that PLC is put back in RUN.
+        F.AC.Prj.IdPLC = 5
+        OtroID("1")
+        F.mnEnviarConOtroID.PerformClick()
+        Assert.Equal(Enviado, Largo(-1))
+        Assert.Equal(1, Registro(Port, &HFF00))
         ' Ignoring the waiting time, a send to the silent ID waits past its 3 s until it is aborted.
         F.mnIgnorarTiempoDeEsperaEnEnvio.PerformClick()
         F.AC.Prj.IdPLC = 5
@@ -1201,8 +1230,10 @@ Public Class ProgramTests
         Assert.InRange(Reloj.ElapsedMilliseconds, 3900, 8000)
         Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
         F.AC.Prj.IdPLC = 1
-        ' No PLC where the channel points: the same message, and the program goes on.
+        ' No PLC where the channel points: RUN says so, a send gives the same message, and the program goes on.
         CanalEthernet(F, FreePort())
+        F.cmdModoRUN.PerformClick()
+        Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), F.lbSts.Text)
         F.AC.lstCmpl.Items.Clear()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
@@ -1248,10 +1279,32 @@ Public Class ProgramTests
         B.cmdBuscar.PerformClick()
         Assert.True(WaitFor(Function() B.cmdToROM.Visible, 15000))
         Assert.Contains(B.lstRtdo.Items.Cast(Of Object), Function(L) L.ToString.Contains("CP121"))
+        ' The project's ID (1) is told apart from the PLC's.
+        Assert.Contains(B.lstRtdo.Items.Cast(Of Object), Function(L) L.ToString.StartsWith("*   ID = 3") And L.ToString.EndsWith("!= 1 @ " & F.AC.Prj.NombreProyecto))
         B.cmdToROM.PerformClick()
         Assert.Equal(3, F.AC.Prj.IdPLC)
         Assert.Equal("CP121", F.AC.cbCPU.Text)
         Assert.Equal("276", F.AC.cbROMPLC.Text)
+        ' With no project open, the PLC found makes a new one, with its ID.
+        F.AC._Modificado = False
+        F.AC.Close()
+        F.cmdBuscaPLC.PerformClick()
+        B = F.frmBPLC
+        B.chkUsEth.Checked = True
+        B.opBroad.Checked = True
+        B.cmdBuscar.PerformClick()
+        Assert.True(WaitFor(Function() B.cmdNewPrj.Visible, 15000))
+        NewProject(F, Nothing, Comando:=AddressOf B.cmdNewPrj.PerformClick)
+        Assert.Equal(3, F.AC.Prj.IdPLC)
+        ' With no PLC on the channel the search ends.
+        F.cmdBuscaPLC.PerformClick()
+        B = F.frmBPLC
+        B.chkUsEth.Checked = True
+        B.opBroad.Checked = True
+        B.txtIpPort.Text = FreePort().ToString
+        B.cmdBuscar.PerformClick()
+        Assert.True(WaitFor(Function() B.cmdBuscar.Enabled, 15000))
+        B.cmdExit.PerformClick()
         F.AC._Modificado = False
         F.Close()
     End Sub
@@ -1263,7 +1316,10 @@ Public Class ProgramTests
 
     Private Sub IdentifyNewProject()
         Dim Port As Integer = PlcEnElCanal("--id", "3")
+        ' The program starts on another channel, moved to the PLC's in Tools > Canal Programación.
+        File.WriteAllText(AppData & "WinEdit.ini", File.ReadAllText(AppData & "WinEdit.ini").Replace("IpPort=" & Port, "IpPort=" & FreePort()))
         Dim F As frmEdit = Start()
+        CanalEthernet(F, Port)
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
         Dim Taken As String = Nothing
@@ -1656,7 +1712,11 @@ Public Class ProgramTests
         Answer(Of Form)(Sub(D) CType(D.AcceptButton, Button).PerformClick(), "DialogForm")
         F.PrintToolStripButton.PerformClick()
         Assert.Equal(2, Paginas)
+        ' With the project closed there is nothing to print, and the program goes on.
         F.AC._Modificado = False
+        F.AC.Close()
+        Assert.Null(F.AC)
+        F.PrintPreviewToolStripButton.PerformClick()
         F.Close()
     End Sub
 
