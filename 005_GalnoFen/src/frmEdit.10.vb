@@ -96,8 +96,13 @@ Partial Public Class frmEdit
     ''' <summary>An exchange with the PLC that failed (no answer, a bad one, or no channel): the program's message in the status bar, as the monitor gives it.</summary>
     Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication, COM.ErrorCRC
         If InvokeRequired Then BeginInvoke(New Action(Of Integer, Byte())(AddressOf COM_ErrorComunication), nRxBytes, RxBytes) : Exit Sub
-        lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), If(AC Is Nothing, "", AC.Prj.CPU))
+        lbSts.Text = SinPLC()
     End Sub
+
+    ''' <summary>The program's no-PLC message, naming the active project's model.</summary>
+    Private Function SinPLC() As String
+        Return String.Format(Language.GetString("vb_no_hay_plc"), If(AC Is Nothing, "", AC.Prj.CPU))
+    End Function
 
     Private Sub cmdModoRUN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdModoRUN.Click
         PLC_RUN(If(AC Is Nothing, 0, AC.Cmpl.BaudiosProg), 0)
@@ -313,7 +318,7 @@ Partial Public Class frmEdit
                 If D Is Nothing Then
                     ' No answer: counted in the status bar (unless the watchdog ended the read and said so); the next poll tries again.
                     CntErrMon += 1
-                    If _CntBusy = Resets Then BeginInvoke(New Action(Sub() lbSts.Text = String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU) & " (" & CntErrMon & ")"))
+                    If _CntBusy = Resets Then BeginInvoke(New Action(Sub() lbSts.Text = SinPLC() & " (" & CntErrMon & ")"))
                     Exit For
                 End If
                 For Each It As clsMonitor.S_ItemLeer In Grp.Items
@@ -732,7 +737,7 @@ Partial Public Class frmEdit
         Dim S As New System.Text.StringBuilder
         For k As Integer = 0 To A.Value - 1 Step 100
             Dim D As Short() = Envia.Leer(IdDelPLC(), CUShort(A.Key + k), Math.Min(100, A.Value - k))
-            If D Is Nothing Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False) : Exit Sub
+            If D Is Nothing Then AC.AddCmpMsg("(X) " & SinPLC(), False) : Exit Sub
             For j As Integer = 0 To D.Length - 1
                 S.Append(A.Key + k + j).Append(" ").Append(D(j)).Append(vbCrLf)
             Next
@@ -765,7 +770,7 @@ Partial Public Class frmEdit
             Do While k + n < Regs.Count AndAlso n < 100 AndAlso Regs(k + n).Key = Regs(k).Key + n
                 n += 1
             Loop
-            If Not Envia.Escribir(IdDelPLC(), CUShort(Regs(k).Key), Regs.Skip(k).Take(n).Select(Function(R) R.Value).ToArray) Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False) : Exit Sub
+            If Not Envia.Escribir(IdDelPLC(), CUShort(Regs(k).Key), Regs.Skip(k).Take(n).Select(Function(R) R.Value).ToArray) Then AC.AddCmpMsg("(X) " & SinPLC(), False) : Exit Sub
             k += n
         Loop
         AC.AddCmpMsg("(i) " & Fic, False)
@@ -781,7 +786,7 @@ Partial Public Class frmEdit
         If AC Is Nothing Or Not _ShowDevTool Then Exit Sub
         AbrirCOM(AC.Cmpl.BaudiosProg)
         Dim ID As Byte = IdDelPLC()
-        If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & String.Format(Language.GetString("vb_no_hay_plc"), AC.Prj.CPU), False)
+        If Not (Envia.RunStop(ID, False) AndAlso Envia.Escribir(ID, clsEnviaPrg.RegLargo, {0})) Then AC.AddCmpMsg("(X) " & SinPLC(), False)
     End Sub
 
 #End Region

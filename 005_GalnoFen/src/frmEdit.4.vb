@@ -409,9 +409,7 @@ Partial Public Class frmEdit
     ''' the page is read-only (debug monitor). Ladder and document pages keep them all.
     ''' </summary>
     Private Sub mnEdit_DropDownOpening(sender As Object, e As System.EventArgs) Handles mnEdit.DropDownOpening
-        If Me.MdiChildren.Length = 0 Then Exit Sub
-        AC = CType(Me.ActiveMdiChild, frmEditor)
-        Dim P = AC.PaginaTexto()
+        Dim P = PaginaActiva()
         If P Is Nothing Then Exit Sub
         Dim Sel As Boolean = P.ActiveTextAreaControl.SelectionManager.HasSomethingSelected
         UndoToolStripMenuItem.Enabled = P.EnableUndo And Not P.IsReadOnly
