@@ -1804,10 +1804,11 @@ Public Class ProgramTests
             T.Start()
             ' The program runs as the user starts it (mono WinEdit.exe): the helper warns, and on OK ends it before it copies.
             Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
-            Assert.True(WaitFor(Function() File.ReadAllText("/proc/" & Programa.Id & "/maps").Contains("WinEdit.exe"), 20000))
+            ' Its window up beside the test's own, so that it doesn't come up over the updater's buttons as they are clicked.
+            Assert.True(WaitFor(Function() Xdo("search --onlyvisible --name ^WinEdit$ getwindowname %2") IsNot Nothing, 20000))
             F.cmdChkUpdate.PerformClick()
-            Assert.True(Pulsar("Download", Function() Boton("Antes.de.continuar") IsNot Nothing))
-            Assert.True(Pulsar("OK", Function() Programa.HasExited))
+            Assert.True(Pulsar("Download", Function() Boton("Antes.de.continuar") IsNot Nothing), "no warning")
+            Assert.True(Pulsar("OK", Function() Programa.HasExited), "not ended")
             ' Only what the server gave is installed: the descriptor and its syntax definition, as served.
             Dim Servido As Byte() = File.ReadAllBytes(Path.Combine(GL.RutaApp, "www", "winedit3", "CP121_ROM_276.xshd"))
             Assert.True(WaitFor(Function() File.Exists(Xshd) AndAlso File.ReadAllBytes(Xshd).SequenceEqual(Servido), 10000))
