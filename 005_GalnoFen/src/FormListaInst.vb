@@ -37,13 +37,15 @@ Public Class FormListaInst
     End Sub
 
     Private Sub dgInst_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgInst.CurrentCellChanged
-        ' With no selection, the previous row, column and instruction are kept.
-        If (dgInst.SelectedCells.Count = 0) Then Return
-        _LastCol = dgInst.SelectedCells(0).ColumnIndex
-        _LastRow = dgInst.SelectedCells(0).RowIndex
+        ' The current cell is the pick (the selection follows it only after this event). With no current
+        ' cell, or once the form has let go of its owner as it is disposed (the grid then moves its
+        ' current cell again), the previous row, column and instruction are kept.
+        If dgInst.CurrentCell Is Nothing OrElse Owner Is Nothing Then Return
+        _LastCol = dgInst.CurrentCell.ColumnIndex
+        _LastRow = dgInst.CurrentCell.RowIndex
         ' An empty cell yields Nothing. It is stored as an empty string and the insert button is
         ' disabled.
-        _LastIns = CStr(dgInst(dgInst.SelectedCells(0).ColumnIndex, dgInst.SelectedCells(0).RowIndex).Value)
+        _LastIns = CStr(dgInst(dgInst.CurrentCell.ColumnIndex, dgInst.CurrentCell.RowIndex).Value)
 
         If IsNothing(_LastIns) Then
             _LastIns = ""
@@ -57,7 +59,7 @@ Public Class FormListaInst
 
         ' Reads the cell again, so listeners may receive Nothing where _LastIns holds an empty
         ' string.
-        RaiseEvent li_InstInfo(CStr(dgInst(dgInst.SelectedCells(0).ColumnIndex, dgInst.SelectedCells(0).RowIndex).Value))
+        RaiseEvent li_InstInfo(CStr(dgInst(dgInst.CurrentCell.ColumnIndex, dgInst.CurrentCell.RowIndex).Value))
 
 
     End Sub

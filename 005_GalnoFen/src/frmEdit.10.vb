@@ -9,9 +9,9 @@ Imports ClassComMB
 ''' </summary>
 Partial Public Class frmEdit
 
-    ''' <summary>Adds a file to the recent list and saves the list.</summary>
+    ''' <summary>Adds a file to the recent list and saves the list. Its path takes the system's separator, as Open gives it, so a path built with "\" (Save as) makes no second entry.</summary>
     Private Sub PushUltimo(ByVal FullPath As String)
-        RecentFiles.AddFile(FullPath)
+        RecentFiles.AddFile(FullPath.Replace("\"c, Path.DirectorySeparatorChar))
         RecentFiles.SaveRecent()
     End Sub
 

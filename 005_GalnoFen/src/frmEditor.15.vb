@@ -401,10 +401,13 @@ Partial Public Class frmEditor
         MekeChanged(0)
     End Sub
 
-    ''' <summary>A typed ID (as the list writes it) selects its item, so it becomes the project's as a chosen one does.</summary>
+    ''' <summary>A typed ID, a number within the list ("5" or "005"), selects its item, so it becomes the project's as a chosen one does.</summary>
     Private Sub cbIdPLC_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbIdPLC.TextChanged
-        Dim i As Integer = cbIdPLC.Items.IndexOf(cbIdPLC.Text)
-        If i >= 0 And i <> cbIdPLC.SelectedIndex Then cbIdPLC.SelectedIndex = i
+        Dim i As Integer
+        If Not Integer.TryParse(cbIdPLC.Text, i) OrElse i < 1 OrElse i > cbIdPLC.Items.Count OrElse i - 1 = cbIdPLC.SelectedIndex Then Exit Sub
+        cbIdPLC.SelectedIndex = i - 1
+        ' The item's text replaces the typed one; the caret goes to its end, so a next digit adds to the number.
+        cbIdPLC.SelectionStart = cbIdPLC.Text.Length
     End Sub
 
     ''' <summary>An edit in a variable table starts: its old value and name are kept, unless the table is locked.</summary>
@@ -778,8 +781,8 @@ Partial Public Class frmEditor
         Prj.RutaProyecto = Path.GetDirectoryName(NM) & Path.DirectorySeparatorChar
         Prj.NombreProyecto = Path.GetFileNameWithoutExtension(NM) & ".cp1"
         Prj.TipoArchivoProyecto = ProjDesc.E_ArchivoProyecto.Programa
-        ' The default PLC, unless the file's [DESCRIPTION] names another.
-        Prj.CPU = "CP121" : Prj.ROM = "276"
+        ' The default PLC (ID 1, as a new project's), unless the file's [DESCRIPTION] names another model or ROM.
+        Prj.CPU = "CP121" : Prj.ROM = "276" : Prj.IdPLC = 1
         Do While tabCode.TabPages.Count > 0
             RemoveTab(0, False)
         Loop

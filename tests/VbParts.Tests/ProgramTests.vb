@@ -188,6 +188,10 @@ Public Class ProgramTests
         F.OpenToolStripMenuItem.PerformClick()
         Assert.Equal("Copia.cp1", F.AC.Text)
         Assert.Equal("LD X" & vbCrLf & "OUT Y" & vbCrLf, F.AC.Rtf1(0).Text)
+        ' Saved as and opened again, the project is one entry of the recent list.
+        AnswerFile(Dir & "Otro.cp1")
+        F.OpenToolStripMenuItem.PerformClick()
+        Assert.Single(File.ReadAllLines(AppData & "Recientes.ini"), Function(L) L.Replace("\", "/").StartsWith(Dir & "Otro.cp1" & vbTab))
         F.Close()
     End Sub
 
@@ -749,11 +753,15 @@ Public Class ProgramTests
         F.AC.opStpb2.Checked = True
         F.AC.txtDemCom2.Text = "7"
         F.AC.nmPassPrg.Value = 1234
-        ' The PLC's ID typed in its box (the combo's own text box).
-        CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F.AC.cbIdPLC), TextBox).Text = "007"
+        ' The PLC's ID typed in its box (the combo's own text box) key by key (WM_CHAR), as a number: "1" then "12".
+        Dim Box As TextBox = CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F.AC.cbIdPLC), TextBox)
+        Box.SelectAll()
+        For Each C In "12"
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {Message.Create(Box.Handle, &H102, New IntPtr(AscW(C)), IntPtr.Zero)})
+        Next
         F.CompilarToolStripMenuItem.PerformClick()
         Dim Tmp As String = File.ReadAllText(Dir & "cmpl.tmp")
-        For Each K In {"BUDCOM2=19200", "PARCOM2=e", "STPCOM2=2", "DEMCOM2=7", "PassProg=1234", "ID=7" & vbCrLf}
+        For Each K In {"BUDCOM2=19200", "PARCOM2=e", "STPCOM2=2", "DEMCOM2=7", "PassProg=1234", "ID=12" & vbCrLf}
             Assert.Contains(K, Tmp)
         Next
         F.mnSave.PerformClick()
@@ -917,16 +925,20 @@ Public Class ProgramTests
         Assert.Contains("ST" & vbTab & "1", Msgs)
         ' The list of instructions: the one picked goes in at the caret.
         F.AC.Rtf1(0).ActiveTextAreaControl.JumpTo(0)
-        F.mnListarInstrucciones.PerformClick()
-        Dim L As FormListaInst = Application.OpenForms.OfType(Of FormListaInst).Single
-        Dim Cell As DataGridViewCell = L.dgInst.Rows.Cast(Of DataGridViewRow).SelectMany(Function(R) R.Cells.Cast(Of DataGridViewCell)).First(Function(C) CStr(C.Value) = "END")
-        L.dgInst.ClearSelection()
-        Cell.Selected = True
-        L.dgInst.CurrentCell = Cell
-        ' Picking one describes it from the descriptor.
-        Assert.Contains(Application.OpenForms.OfType(Of ClassInstInfo.FormMsg), Function(M) M.rtfMsg.Text.Contains("END"))
-        L.cmdInsInst.PerformClick()
-        Assert.StartsWith("ENDLD", F.AC.Rtf1(0).Text)
+        Dim Descs As Func(Of ClassInstInfo.FormMsg()) = Function() Application.OpenForms.OfType(Of ClassInstInfo.FormMsg).ToArray
+        For Each Name In {"END", "ST"}
+            F.mnListarInstrucciones.PerformClick()
+            Dim L As FormListaInst = Application.OpenForms.OfType(Of FormListaInst).Single
+            Dim Cell As DataGridViewCell = L.dgInst.Rows.Cast(Of DataGridViewRow).SelectMany(Function(R) R.Cells.Cast(Of DataGridViewCell)).First(Function(C) CStr(C.Value) = Name)
+            ' Picked as a click picks it: the current cell moves, then the selection.
+            L.dgInst.CurrentCell = Cell
+            ' Picking one describes it from the descriptor; inserting opens no other description.
+            Assert.Equal(Name, Descs().Last.iName)
+            Dim Shown As Integer = Descs().Length
+            L.cmdInsInst.PerformClick()
+            Assert.Equal(Shown, Descs().Length)
+        Next
+        Assert.StartsWith("ENDSTLD", F.AC.Rtf1(0).Text)
         For Each M In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "FormMsg").ToList
             M.Close()
         Next
@@ -1755,10 +1767,13 @@ Public Class ProgramTests
         AnswerFile(Prog)
         F.OpenToolStripMenuItem.PerformClick()
         Assert.Equal(Prog, F.mnLastFile1.Tag)
+        ' It runs on the default PLC, ID 1 as a new project's.
+        Assert.Equal("001", F.AC.cbIdPLC.Text)
         Dim Saved As String = Path.ChangeExtension(Prog, ".cp1")
         AnswerFile(Saved)
         F.mnSaveAs.PerformClick()
         Assert.Contains("[Principal]" & vbCrLf & "LD i0.0", File.ReadAllText(Saved))
+        Assert.Contains("ID=1" & vbCrLf, File.ReadAllText(Saved))
         F.AC._Modificado = False
         F.Close()
     End Sub
