@@ -596,6 +596,10 @@ Partial Public Class frmEditor
 
         End Select
 
+        ' The address box proposes the area's next free address (a constant's address is its value).
+        ' The button being checked raises this last, so its area's proposal is the one that stays.
+        If Area <> ClassEQU.ClassEQU.Area_de_EQU.Cte Then F.nmDir.Value = NextAddressFromGrid(GetActive_VarGrd(Area), F.ItemsInArea)
+
     End Sub
 
 #End Region

@@ -163,6 +163,20 @@ namespace ICSharpCode.TextEditor
             MotherTextAreaControl.OnScroll();
         }
 
+        // A double click selects the word under the mouse alone (letters, digits and '_'), not the
+        // blanks, commas and line end the box's own word selection takes with it.
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            base.OnMouseDown(e);
+            if (e.Button != MouseButtons.Left || e.Clicks != 2) return;
+            string text = Text;
+            Func<int, bool> inWord = i => i >= 0 && i < text.Length && (char.IsLetterOrDigit(text[i]) || text[i] == '_');
+            int start = GetCharIndexFromPosition(e.Location), end = start;
+            while (inWord(start - 1)) start--;
+            while (inWord(end)) end++;
+            if (end > start) Select(start, end - start);
+        }
+
         protected override void OnMouseHover(EventArgs e)
         {
             base.OnMouseHover(e);
