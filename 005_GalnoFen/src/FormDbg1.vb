@@ -358,8 +358,10 @@ Public Class FormDbg1
     Private Sub MB_ErrorComunicacion1(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles MB.ErrorComunication
         If 1 Then
             ' The error is marked and polling continues on the next tick, so a bad frame does not
-            ' stop monitoring.
+            ' stop monitoring. That tick sends the setup frame again, which a PLC that dropped and
+            ' came back has lost.
             _RxBackColor = Color.Red
+            _AddressChanged = True
             TmrMon.Start()
         End If
 
@@ -367,6 +369,7 @@ Public Class FormDbg1
     Private Sub MB_ErrorCRC(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles MB.ErrorCRC
         If 1 Then
             _RxBackColor = Color.Red
+            _AddressChanged = True
             TmrMon.Start()
         End If
     End Sub
@@ -404,7 +407,7 @@ Public Class FormDbg1
             End Try
             Exit Sub
         End If
-        ' A changed address needs the full setup frame, not the short poll.
+        ' A changed address, or a failed exchange, needs the full setup frame, not the short poll.
         If _AddressChanged Then
             _AddressChanged = False
             Recibir()

@@ -2,7 +2,7 @@ Public Class FormLic
 
     Private Sub FormLic_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Chr(27) is Escape. KeyPreview lets the form see it before its child controls.
-        If e.KeyChar = Chr(27) Then Me.Dispose()
+        If e.KeyChar = Chr(27) Then Me.Close()
     End Sub
     Private Sub FormLic_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Fall back to the assembly file name when no title attribute is set.
@@ -19,6 +19,6 @@ Public Class FormLic
     End Sub
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -81,7 +81,7 @@ Partial Public Class frmEdit
     Public Sub PLC_RUN(ByVal Baudios As Integer, ByVal ID As Integer)
         AbrirCOM(Baudios)
         If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), True) Then
-            COM_ErrorComunication(0, Nothing)
+            AvisoSinPLC()
         ElseIf AC IsNot Nothing Then
             AC.AddCmpMsg(Language.GetString("vb_modoRunEnviado"), False)
         End If
@@ -90,13 +90,19 @@ Partial Public Class frmEdit
     ''' <summary>Stops the PLC (programming mode).</summary>
     Private Sub PLC_Stop(ByVal ID As Integer)
         AbrirCOM(If(AC Is Nothing, 0, AC.Cmpl.BaudiosProg))
-        If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False) Then COM_ErrorComunication(0, Nothing)
+        If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False) Then AvisoSinPLC()
     End Sub
 
     ''' <summary>An exchange with the PLC that failed (no answer, a bad one, or no channel): the program's message in the status bar, as the monitor gives it.</summary>
     Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication, COM.ErrorCRC
         If InvokeRequired Then BeginInvoke(New Action(Of Integer, Byte())(AddressOf COM_ErrorComunication), nRxBytes, RxBytes) : Exit Sub
-        lbSts.Text = SinPLC()
+        ' An interrogation that fails is told as RUN and STOP tell theirs; the monitor's polls in the status bar.
+        If IdentObjeto > 0 Then IdentObjeto = 0 : AvisoSinPLC() Else lbSts.Text = SinPLC()
+    End Sub
+
+    ''' <summary>RUN, STOP or Interrogate that found no PLC: the program's message in the project's messages, where it stays (the status bar is rewritten while a project is open), or with none open in the status bar.</summary>
+    Private Sub AvisoSinPLC()
+        If AC IsNot Nothing Then AC.AddCmpMsg("(X) " & SinPLC(), False) Else lbSts.Text = SinPLC()
     End Sub
 
     ''' <summary>The program's no-PLC message, naming the active project's model.</summary>
@@ -203,6 +209,8 @@ Partial Public Class frmEdit
             IdentObjeto = NextMsg
             ' Asked once the channel has finished with this answer.
             BeginInvoke(New Action(Sub() COM.DeviceIdentification(IdDelPLC(), CUShort(NextMsg))))
+        Else
+            IdentObjeto = 0
         End If
     End Sub
 

@@ -29,6 +29,22 @@ Public Module PlcHelpers
         Throw New TimeoutException("PLC stand-in did not start")
     End Function
 
+    ''' <summary>The stand-in as a process of its own on Port, which can be stopped as a PLC drops (and is, at the latest, when the tests end); once it listens.</summary>
+    Public Function StartPlcProcess(Port As Integer) As Process
+        Dim P As Process = Process.Start("mono", """" & GetType(PlcStandIn.Plc).Assembly.Location & """ " & Port)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() If Not P.HasExited Then P.Kill()
+        For i = 1 To 100
+            Try
+                Using C As New TcpClient("127.0.0.1", Port)
+                End Using
+                Return P
+            Catch ex As SocketException
+                Thread.Sleep(50)
+            End Try
+        Next
+        Throw New TimeoutException("PLC stand-in did not start")
+    End Function
+
     ''' <summary>One register of the stand-in on Port: written (function 6) when Valor is 0 or more, else read (function 3). Gives the register's value.</summary>
     Public Function Registro(Port As Integer, Reg As Integer, Optional Valor As Integer = -1) As Integer
         Using C As New TcpClient("127.0.0.1", Port)

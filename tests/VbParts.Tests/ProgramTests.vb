@@ -76,6 +76,13 @@ Public Class ProgramTests
                            End Sub)
         F.AboutToolStripMenuItem.PerformClick()
         Assert.Equal("WinEdit Version 3.0.0.0", About)
+        ' Its Close label and Esc close it, and the main window answers again.
+        Answer(Of FormLic)(Sub(D) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D.Label1, {EventArgs.Empty}))
+        F.AboutToolStripMenuItem.PerformClick()
+        Assert.True(F.Enabled)
+        Answer(Of FormLic)(Sub(D) GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(D, {New KeyPressEventArgs(Chr(27))}))
+        F.AboutToolStripMenuItem.PerformClick()
+        Assert.True(F.Enabled)
         ' Help opens the help window on the shipped index page.
         F.HelpToolStripButton.PerformClick()
         Assert.Equal("HLP", F.AC.Text)
@@ -286,15 +293,17 @@ Public Class ProgramTests
         Assert.Equal(File.ReadAllBytes(Dir & "cmpl.bin"), File.ReadAllBytes(Dir & "P1.bin"))
         ' The received program is decompiled into the editor, its operands named by area, address and bit.
         Assert.True(WaitFor(Function() F.AC.Rtf1.Any(Function(R) R IsNot Nothing AndAlso R.Text.Contains("LD i0.0_0_dig") And R.Text.Contains("ST q0_0_dig"))), String.Join("|", F.AC.Rtf1.Select(Function(R) If(R Is Nothing, "-", R.Text))) & Msgs())
-        ' Interrogate after the channel moves talks to the new one: no PLC there, and the program says so.
-        Dim NoPlc As String = String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121")
+        ' Interrogate after the channel moves talks to the new one: no PLC there, and the program says so in the messages, where it stays.
+        Dim NoPlc As String = "(X) " & String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121")
         CanalEthernet(F, FreePort())
+        F.AC.lstCmpl.Items.Clear()
         F.mnInterrogarToolStripMenuItem.PerformClick()
-        Assert.True(WaitFor(Function() F.lbSts.Text = NoPlc), F.lbSts.Text)
+        Assert.Equal(NoPlc, Msgs())
         ' On a serial port (Mono opens none here) the same.
         F.ddCom.DropDownItems.Add("COM7").PerformClick()
+        F.AC.lstCmpl.Items.Clear()
         F.mnInterrogarToolStripMenuItem.PerformClick()
-        Assert.Equal(NoPlc, F.lbSts.Text)
+        Assert.Equal(NoPlc, Msgs())
         ' Received with no project open, the program goes into a new one.
         CanalEthernet(F, Port)
         F.AC._Modificado = False
@@ -1260,10 +1269,12 @@ Public Class ProgramTests
         Assert.InRange(Reloj.ElapsedMilliseconds, 3900, 8000)
         Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
         F.AC.Prj.IdPLC = 1
-        ' No PLC where the channel points: RUN says so, a send gives the same message, and the program goes on.
+        ' No PLC where the channel points: RUN and STOP say so in the messages, where it stays, a send gives the same message, and the program goes on.
         CanalEthernet(F, FreePort())
+        F.AC.lstCmpl.Items.Clear()
         F.cmdModoRUN.PerformClick()
-        Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), F.lbSts.Text)
+        F.cmdModoProg.PerformClick()
+        Assert.Equal(Enumerable.Repeat("(X) " & String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), 2), Msgs())
         F.AC.lstCmpl.Items.Clear()
         F.EnviarAlPLCToolStripMenuItem.PerformClick()
         Assert.Equal(String.Format(F.Language.GetString("vb_no_hay_plc"), "CP121"), Msgs().Last)
@@ -1650,7 +1661,10 @@ Public Class ProgramTests
     End Sub
 
     Private Sub DebugMonitor()
-        Dim Port As Integer = PlcEnElCanal()
+        ' The stand-in as a process of its own, to be stopped and started again.
+        Dim Port As Integer = FreePort()
+        Dim Plc As Process = StartPlcProcess(Port)
+        File.WriteAllText(AppData & "WinEdit.ini", "[Cfg]" & vbCrLf & "CanalProg=1" & vbCrLf & "IP=127.0.0.1" & vbCrLf & "IpPort=" & Port & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
         ' Register 3 (v3) holds 77.
         Registro(Port, 3, 77)
         Dim F As frmEdit = Start()
@@ -1670,6 +1684,14 @@ Public Class ProgramTests
         D.cmdRecibir.PerformClick()
         Assert.True(WaitFor(Function() D.txtMon1.Text = "77", 5000))
         Assert.True(IsNumeric(D.lbICnt.Text))
+        ' The PLC drops and comes back, having lost the addresses it watched: the monitor sets them up again and shows the value.
+        Plc.Kill()
+        Plc.WaitForExit()
+        WaitFor(Function() False, 1000)
+        Plc = StartPlcProcess(Port)
+        Registro(Port, 3, 55)
+        Assert.True(WaitFor(Function() D.txtMon1.Text = "55", 5000), D.txtMon1.Text)
+        Plc.Kill()
         ' The code can't be edited while it is being debugged.
         Assert.True(F.AC.Rtf1(0).IsReadOnly)
         D.cmdDetener.PerformClick()
