@@ -93,7 +93,7 @@ Partial Public Class frmEdit
         If Not Envia.RunStop(CByte(If(ID <= 0, IdDelPLC(), ID)), False) Then AvisoSinPLC()
     End Sub
 
-    ''' <summary>An exchange with the PLC that failed (no answer, a bad one, or no channel): the program's message in the status bar, as the monitor gives it.</summary>
+    ''' <summary>An exchange with the PLC that failed (no answer, a bad one, or no channel): the program's message in the status bar, as the monitor gives it, or for an interrogation in the messages.</summary>
     Private Sub COM_ErrorComunication(ByVal nRxBytes As Integer, ByVal RxBytes() As Byte) Handles COM.ErrorComunication, COM.ErrorCRC
         If InvokeRequired Then BeginInvoke(New Action(Of Integer, Byte())(AddressOf COM_ErrorComunication), nRxBytes, RxBytes) : Exit Sub
         ' An interrogation that fails is told as RUN and STOP tell theirs; the monitor's polls in the status bar.
