@@ -592,6 +592,8 @@ Partial Public Class LadderControl
         ' The stored point is a grid cell. Navigation goes through that cell's element ItmCnt and
         ' network rather than through the coordinates themselves.
         _cellLink = LadderGrid.Rows(XY.Y).Cells(XY.X).Tag
+        ' A cell of the empty rows below the networks belongs to none, and is selected itself.
+        If _cellLink.NumBlk < 0 Then Select_New_Cel(X, Y) : Exit Sub
         Dim LdrObj = Networks(_cellLink.NumBlk).Item(_cellLink.Column, _cellLink.Row2)
         Call Goto_CellXY_From_ItmCnt(LdrObj.ItmCnt, _cellLink.NumBlk)
 

@@ -34,7 +34,7 @@ Partial Public Class frmEditor
 
 #Region "Ventana"
 
-    Private Sub frmEditor_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Friend Sub frmEditor_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
         GL.FrmMain.AC = Me
         GL.FrmMain.cmdExpP.Enabled = Cmpl.Desc.ParaCmpl.ExpPar > 0
         GL.FrmMain.cmdExpan.Enabled = Cmpl.Desc.ParaCmpl.ExpMB > 0

@@ -334,9 +334,9 @@ Partial Public Class frmEdit
     Private Sub tmrGen_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrGen.Tick
         Dim Grid As DataGridView = Nothing
 
-        ' The status bar is only updated while an editor is open. With no children it keeps its
-        ' last text.
-        If MdiChildren.Length > 0 Then '08/09/2015
+        ' The status bar is only updated while an editor is open and active. With no active child
+        ' it keeps its last text.
+        If MdiChildren.Length > 0 And ActiveMdiChild IsNot Nothing Then '08/09/2015
             Dim Texto As String
             Dim Editor As frmEditor
             Editor = ActiveMdiChild
@@ -403,6 +403,8 @@ Partial Public Class frmEdit
         ' When the last child closes, this returns early and the menus keep their previous enabled
         ' state.
         If IsNothing(AC) Then Exit Sub
+        ' The child's own activation (the expansion buttons) runs too, as Mono does not always raise it.
+        AC.frmEditor_Activated(AC, e)
         ' Everything is enabled first, so switching from a help window back to a code window turns
         ' the menus on again. The HLP branch then turns them off.
         mnEdit.Enabled = True
@@ -471,6 +473,12 @@ Partial Public Class frmEdit
             End Try
         End If
 
+    End Sub
+
+    ' Mono raises no MdiChildActivate when a child is chosen in the Windows menu: once it is
+    ' active, this does what that would.
+    Private Sub WindowsMenu_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles WindowsMenu.DropDownItemClicked
+        BeginInvoke(New EventHandler(AddressOf frmEdit_MdiChildActivate), Me, EventArgs.Empty)
     End Sub
 
     Public Shared Sub Envia_ProgRecibido(ByVal Recibido() As Byte) Handles Envia.ProgRecibido

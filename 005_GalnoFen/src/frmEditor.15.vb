@@ -371,6 +371,8 @@ Partial Public Class frmEditor
             Parada(2 * k + If(Stp(k) = "2", 1, 0)).Checked = True
         Next
         nmPassPrg.Value = Prj.ProgPass
+        ' The main window's expansion buttons follow the descriptor just taken, as on activation.
+        If GL.FrmMain.ActiveMdiChild Is Me Then frmEditor_Activated(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>A model chosen in the configuration tab lists its ROMs (the descriptors <model>_ROM_<rom>.dsc beside the program) and takes the last.</summary>

@@ -31,6 +31,9 @@ Partial Public Class frmEdit
         frmNew.MdiParent = Me
         ' Mono raises no MdiChildActivate when a child closes: its closing does what that would.
         AddHandler frmNew.FormClosed, AddressOf frmEdit_MdiChildActivate
+        ' Nor when a child is clicked: its Activated does it (WindowsMenu_DropDownItemClicked when it
+        ' is chosen in the Windows menu).
+        AddHandler frmNew.Activated, AddressOf frmEdit_MdiChildActivate
         ' Identificadores only grow, so a closed window's number is never given out again.
         m_ChildFormNumber += 1
         With frmNew

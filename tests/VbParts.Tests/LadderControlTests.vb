@@ -205,6 +205,14 @@ Public Class LadderControlTests
         Assert.Equal(1, L.LadderGrid.CurrentCell.ColumnIndex)
         L.BookmarkToogle()
         Assert.Equal(0, L.BookmarkCout)
+        ' One on the empty rows below the network is gone to as well.
+        Dim Empty As Integer = L.LadderGrid.RowCount - 1
+        Assert.True(CType(L.LadderGrid(1, Empty).Tag, CellLink).NumBlk < 0)
+        L.LadderGrid.CurrentCell = L.LadderGrid(1, Empty)
+        L.BookmarkToogle()
+        L.LadderGrid.CurrentCell = L.LadderGrid(5, 1)
+        L.BookmarkPrev()
+        Assert.Equal(Empty, L.LadderGrid.CurrentCell.RowIndex)
     End Sub
 
     Private Sub OpenMenu()

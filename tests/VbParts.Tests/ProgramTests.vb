@@ -1543,6 +1543,14 @@ Public Class ProgramTests
     Private Sub ModbusExpansions()
         Dim F As frmEdit = Start()
         Dim Dir As String = NewProject(F, "END")
+        ' The toolbar's Expan follows the project's descriptor, and the project's menus come back with
+        ' it when the Windows menu leads from a help window to the project.
+        Assert.True(F.cmdExpan.Enabled)
+        F.HelpToolStripButton.PerformClick()
+        Assert.False(F.mnEdit.Enabled Or F.cmdExpan.Enabled)
+        F.WindowsMenu.DropDownItems.Cast(Of ToolStripItem).First(Function(I) I.Text.EndsWith(" P1")).PerformClick()
+        Assert.True(WaitFor(Function() F.mnEdit.Enabled And F.cmdExpan.Enabled And F.tsEditor.Visible))
+        F.MdiChildren.First(Function(C) C.Text = "HLP").Close()
         Dim Said As String = Nothing
         Answer(Of frmIOCfg)(Sub(D)
                                 Dim G As DataGridView = D.Controls.OfType(Of DataGridView).Single
