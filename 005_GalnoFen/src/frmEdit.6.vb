@@ -336,7 +336,7 @@ Partial Public Class frmEdit
 
         ' The status bar is only updated while an editor is open and active. With no active child
         ' it keeps its last text.
-        If MdiChildren.Length > 0 And ActiveMdiChild IsNot Nothing Then '08/09/2015
+        If ActiveMdiChild IsNot Nothing Then '08/09/2015
             Dim Texto As String
             Dim Editor As frmEditor
             Editor = ActiveMdiChild
