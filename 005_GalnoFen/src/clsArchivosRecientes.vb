@@ -44,7 +44,7 @@ Public Class clsArchivosRecientes
         Dim Str As Str_Archivo_Reciente
         Dim rst As Integer
 
-        If Not System.IO.File.Exists(LC.RutaApp & "Recientes.ini") Then Exit Sub
+        If Not System.IO.File.Exists(LC.RutaApp & "Recientes.ini") Then RaiseEvent HasChanged() : Exit Sub
         SR = New System.IO.StreamReader(LC.RutaApp & "Recientes.ini", System.Text.Encoding.UTF8)
 
         Try

@@ -153,10 +153,15 @@ Public Class ProgramTests
     End Function
 
     Private Sub NewSaveOpen()
+        ' A first start, with no recent list yet, offers no recent file; after a save, that one.
+        File.Delete(AppData & "Recientes.ini")
         Dim F As frmEdit = Start()
+        Dim Recientes = Function() F.mnLastFile1.Owner.Items.Cast(Of ToolStripItem).Where(Function(M) M.Name.ToLower.StartsWith("mnlastfile") And M.Available)
+        Assert.Empty(Recientes())
         Dim Dir As String = NewProject(F, "LD X" & vbCrLf & "OUT Y")
         F.AC.MekeChanged(0)
         F.mnSave.PerformClick()
+        Assert.Equal({F.mnLastFile1}, Recientes())
         Dim Saved As String = Path.Combine(Dir, "P1.cp1")
         Assert.Contains("[Principal]" & vbCrLf & "LD X" & vbCrLf & "OUT Y", File.ReadAllText(Saved))
         F.AC.Close()
