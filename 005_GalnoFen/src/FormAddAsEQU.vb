@@ -208,8 +208,8 @@ Public Class FormAddAsEQU
             Else
                 nmb = Nombre & xxx
             End If
-            ' One name with no numbering start (StartDir < 0: a name the ladder uses) is declared as it is.
-            If StartDir < 0 And Cantidad = 1 Then nmb = Nombre
+            ' One name with no % is declared as it is, as the numbering start only matters for more than one.
+            If Cantidad = 1 And ppp < 0 Then nmb = Nombre
 
             ' Items take consecutive addresses from Dirección, and 32-bit and Real sizes double
             ' the result. For example, Dirección 10 and i = 3 give 12, or 24 for lng.
@@ -224,6 +224,7 @@ Public Class FormAddAsEQU
 
         Dim grd As DataGridView = GL.FrmMain.AC.GetActive_VarGrd(CType(Area, Integer))
         GL.FrmMain.AC.Equs2Grid(CType(-1, frmEditor.e_VarArea))
+        GL.FrmMain.AC.MekeChanged(0)
 
     End Sub
 

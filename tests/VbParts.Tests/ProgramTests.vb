@@ -706,7 +706,7 @@ Public Class ProgramTests
         F.mnSave.PerformClick()
         Assert.Contains("Cuenta = v3", File.ReadAllText(Dir & "P1.cp1"))
         Assert.Contains("Limite = #150", File.ReadAllText(Dir & "P1.cp1"))
-        ' A word of the page, double-clicked, added as two variables with the dialog's options as they come: named by the word alone, at the table's next free addresses.
+        ' A word of the page, double-clicked, added as two variables, then with the dialog's options as they come: named by the word alone, numbered only for two, at the table's next free addresses.
         F.AC.Rtf1(0).Text = "LD Sensor" & vbCrLf & "END"
         Dim Area As ICSharpCode.TextEditor.TextArea = F.AC.Rtf1(0).ActiveTextAreaControl.TextArea
         Dim At As Point = Area.GetPositionFromCharIndex(5)
@@ -714,16 +714,21 @@ Public Class ProgramTests
             GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Area, {New MouseEventArgs(MouseButtons.Left, Clicks, At.X + 2, At.Y + 2, 0)})
         Next
         Dim Nombre As String = Nothing
-        Answer(Of FormAddAsEQU)(Sub(D)
-                                    Nombre = D.txtNombre.Text
-                                    D.nmCantidad.Value = 2
-                                    D.cmdAdd.PerformClick()
-                                End Sub)
-        F.AC.mnAgregarComoEQU.PerformClick()
-        Assert.Equal("Sensor", Nombre)
+        F.AC._Modificado = False
+        For Each Cantidad As Integer In {2, 1}
+            Dim Items As Integer = Cantidad
+            Answer(Of FormAddAsEQU)(Sub(D)
+                                        Nombre = D.txtNombre.Text
+                                        D.nmCantidad.Value = Items
+                                        D.cmdAdd.PerformClick()
+                                    End Sub)
+            F.AC.mnAgregarComoEQU.PerformClick()
+            Assert.Equal("Sensor", Nombre)
+        Next
         F.mnSave.PerformClick()
         Assert.Contains("Sensor0 = v4¨", File.ReadAllText(Dir & "P1.cp1"))
         Assert.Contains("Sensor1 = v5¨", File.ReadAllText(Dir & "P1.cp1"))
+        Assert.Contains("Sensor = v6¨", File.ReadAllText(Dir & "P1.cp1"))
         F.Close()
     End Sub
 
