@@ -870,7 +870,7 @@ Partial Public Class frmEditor
 
     Private Shared Sub PonerTextos(ByVal Items As ToolStripItemCollection)
         For Each I As ToolStripItem In Items
-            If I.Text = "" Then I.Text = I.Name.Replace("ToolStripMenuItem", "").Replace("mn", "")
+            If I.Text = "" Then I.Text = System.Text.RegularExpressions.Regex.Replace(I.Name.Replace("ToolStripMenuItem", "").Replace("mn", "").Replace("_", " "), "(?<=\p{Ll})(?=\p{Lu})|(?<=\p{Lu})(?=\p{Lu}\p{Ll}{2})", " ").Trim
             If TypeOf I Is ToolStripMenuItem Then PonerTextos(CType(I, ToolStripMenuItem).DropDownItems)
         Next
     End Sub
