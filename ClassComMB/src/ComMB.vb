@@ -177,7 +177,9 @@ Public Class ComMB
                         'Aún no llegó nada!!!
                         'El puerto debería responder en menos del tiempo de espera calculado
                         If COM.BytesToRead > 0 Then
+                            Dim nErr As Long = ErRxCnt
                             ProcesarRx()
+                            If ErRxCnt < nErr Then Exit Sub
                         Else
                             COM.DiscardInBuffer()
                             pRx = 0
@@ -196,7 +198,9 @@ Public Class ComMB
                         Else
                             If Buff.Length = 0 Then
                             Else
+                                Dim nErr As Long = ErRxCnt
                                 ProcesarRx(Buff)
+                                If ErRxCnt < nErr Then Exit Sub
                             End If
                         End If
 
@@ -801,14 +805,14 @@ Public Class ComMB
         End If
 
         Dim B(1) As Byte
-        Dim k As Integer = (Dato.Length / 2) - 1 '0 to ...
+        Dim k As Integer = (Dato.Length + 1) \ 2 - 1 '0 to ...
         Dim Dt(k) As Short
 
         j = 0
 
         For k = 0 To Dato.Length - 1 Step 2 'Steps (convert bytes to shorts)
             B(0) = Dato(k)
-            B(1) = Dato(k + 1)
+            If k + 1 < Dato.Length Then B(1) = Dato(k + 1) Else B(1) = 0
             Dt(j) = BitConverter.ToInt16(B, 0)
             j += 1
         Next
@@ -868,6 +872,7 @@ Public Class ComMB
                 Catch ex As Exception
                     'AGREGADO EL 15-0-2013
                     GL.Sts.EnviandoPaq = False
+                    _Ocupado = False
                     GL.Sts.EsperandoRta = False
                     Try
                         COM.Dispose()
@@ -1437,13 +1442,13 @@ Public Class ComMB
 
     Default Public Property Wr0x(ByVal Direccion As Integer) As Byte
         Get
-            Return MemWr4x.Peek.Valor
+            Return MemWr0x.Peek.Valor
         End Get
         Set(ByVal value As Byte)
 
             If Direccion < 0 Or Direccion > 255 Then Exit Property
 
-            If MemWr4x.Count > 255 Then
+            If MemWr0x.Count > 255 Then
                 Exit Property
             End If
             Dim x As Modelo_WrQueue0x
@@ -1521,6 +1526,7 @@ Public Class ComMB
                     End Try
                     _LastMsg = "Falla al abrir el puerto " & COM.PortName & ". " & ex.Message
 
+                    _Ocupado = False
                     _Sts_Conexion = e_Sts_Conexion.Falla
                     Return e_Sts_Conexion.Falla
                 End Try
@@ -1983,6 +1989,8 @@ Public Class ComMB
         Dim Buff() As Byte
 
         If Enmarcha Then Exit Sub
+        Enmarcha = True
+        Try
 
         Dim Ind, largo As Integer
 
@@ -2216,7 +2224,7 @@ Public Class ComMB
 
                 uRtaCRCP = BitConverter.GetBytes(CRC)
 
-                If Not uRtaCRCP(1) = Buff(Buff.Length - 2) And Not uRtaCRCP(0) = Buff(Buff.Length - 1) And _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.RTU Then
+                If (Not uRtaCRCP(1) = Buff(Buff.Length - 2) Or Not uRtaCRCP(0) = Buff(Buff.Length - 1)) And _Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.RTU Then
 
                     RaiseEvent ErrorCRC(Buff.Length, Buff)
 
@@ -2407,6 +2415,9 @@ Public Class ComMB
                 _Ocupado = False
             End If
         End If
+        Finally
+            Enmarcha = False
+        End Try
     End Sub
 
 

@@ -107,25 +107,29 @@ Public Class ComMBTests
 
     <Fact>
     Public Sub BadCrc_RaisesErrorCRC()
-        ' A peer answering RTU frames (the framing of a serial gateway) with a broken CRC.
-        Dim L As New TcpListener(IPAddress.Loopback, 0)
-        L.Start()
-        Dim Peer As New Threading.Thread(Sub()
-                                             Using S = L.AcceptTcpClient.GetStream
-                                                 Dim B(63) As Byte
-                                                 S.Read(B, 0, 64)
-                                                 S.Write({1, 3, 2, 0, 5, 0, 0}, 0, 7)
-                                                 Threading.Thread.Sleep(500)
-                                             End Using
-                                         End Sub) With {.IsBackground = True}
-        Peer.Start()
-        Dim C = Connect(CType(L.LocalEndpoint, IPEndPoint).Port)
-        C.Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.RTU
-        Dim Bad As Byte() = Nothing
-        AddHandler C.ErrorCRC, Sub(N, B) Bad = B
-        C.Leer(1, 0, 1, ComMB.AreasModBus.x4)
-        Assert.True(WaitFor(Function() Bad IsNot Nothing))
-        Assert.Equal(7, Bad.Length)
-        L.Stop()
+        ' A peer answering RTU frames (the framing of a serial gateway) with a broken CRC: both
+        ' bytes wrong, or only the second one (78 47 is right).
+        For Each Frame As Byte() In {New Byte() {1, 3, 2, 0, 5, 0, 0}, New Byte() {1, 3, 2, 0, 5, &H78, 0}}
+            Dim L As New TcpListener(IPAddress.Loopback, 0)
+            L.Start()
+            Dim Peer As New Threading.Thread(Sub()
+                                                 Using S = L.AcceptTcpClient.GetStream
+                                                     Dim B(63) As Byte
+                                                     S.Read(B, 0, 64)
+                                                     S.Write(Frame, 0, 7)
+                                                     Threading.Thread.Sleep(500)
+                                                 End Using
+                                             End Sub) With {.IsBackground = True}
+            Peer.Start()
+            Dim C = Connect(CType(L.LocalEndpoint, IPEndPoint).Port)
+            C.Protocolo = clsModBusRTUEth.ModBus1.e_Protocolo.RTU
+            Dim Bad As Byte() = Nothing
+            AddHandler C.ErrorCRC, Sub(N, B) Bad = B
+            C.Leer(1, 0, 1, ComMB.AreasModBus.x4)
+            Assert.True(WaitFor(Function() Bad IsNot Nothing))
+            Assert.Equal(7, Bad.Length)
+            C.ReleaseCOM()
+            L.Stop()
+        Next
     End Sub
 End Class
