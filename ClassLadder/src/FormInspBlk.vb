@@ -147,6 +147,7 @@ Public Class FormInspBlk
         lbFilBlk.Text = iLin.ToString
         lbFilLdr.Text = (Y_LDR + iLin - 1).ToString
         X = txtBlk.SelectionStart - iPos
+        If X > BLK.X_Bound - 1 Then X = BLK.X_Bound - 1
         ' Undoes the mirrored order. For example, with X_Bound 10, a caret before the first
         ' character gives X = 9.
         X = BLK.X_Bound - X - 1
