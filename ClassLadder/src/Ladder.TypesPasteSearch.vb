@@ -279,13 +279,13 @@ Partial Public Class Ladder
                 For EQlnk = 4 To ArrNdo.Length - 1  'Le mete el resto de argumentos
                     If ArrNdo(EQlnk) = "" Then : Continue For : Else : SNT.Args.Add(ArrNdo(EQlnk)) : End If
                 Next
-                ' The counter advances and SetUndo runs before the level checks, so an exit below
-                ' still uses up a number.
+                ' The levels are checked first, so only a real paste uses up a number and an undo step.
+                If nr(0).Level = 0 OrElse (nr(0).Level = 1 AndAlso CInt(ArrNdo(0)) <> 1) OrElse (nr(0).Level > 1 AndAlso CInt(ArrNdo(0)) < 2) Then Exit Sub
                 _ItmCnt += 1
                 SetUndo()
                 Select Case nr(0).Level
                     Case 0 'Esta inscrita en la raiz
-                        If nr(0).Level <> CInt(ArrNdo(0)) Then Exit Sub 'Si no coinciden los niveles
+                        Exit Sub 'En la raiz no se inserta ningun nodo
                     Case 1 'Esta inscrita en el Level 1
                         If nr(0).Level <> CInt(ArrNdo(0)) Then Exit Sub 'Si no coinciden los niveles
                         ' A lone "nul" placeholder branch is filled in place, keeping its Name,
@@ -356,6 +356,7 @@ Partial Public Class Ladder
         Select Case SNt.Args.Count
             Case 0
             Case 1
+                If IsNumeric(SNt.Args(0)) Then Exit Sub ' Si es un numero , no hacemos nada
                 RaiseEvent BucarEquGrid(SNt.Args(0).ToLower)
             Case Else
                 For i = 0 To SNt.Args.Count - 1
