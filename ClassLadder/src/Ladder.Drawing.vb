@@ -50,6 +50,8 @@ Partial Public Class Ladder
         ' The same font face and size are used for measuring and for drawing at the end, so
         ' measured widths match the drawn text.
         Dim CaracteristicaTxt As Font = New Font("Arial", 8)
+        Dim Gr As Graphics = dgvLdr.CreateGraphics()
+        Try
 
         DtGr = dgvLdr
         c = DtGr.FirstDisplayedScrollingColumnIndex
@@ -94,15 +96,15 @@ Partial Public Class Ladder
                     ' In monitor mode the cell is not cleared to white, so whatever is already
                     ' painted there stays under the drawing.
                     If _MonitorOn = False Then _
-                        DtGr.CreateGraphics().FillRectangle(Brushes.White, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 0, vPto2.Y - vPto1.Y - 0)
+                        Gr.FillRectangle(Brushes.White, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 0, vPto2.Y - vPto1.Y - 0)
                     If dgvLdr(i, y).Selected Then
                         ' Only the first selected cell met in a pass gets the yellow fill, because
                         ' _iResaltar is cleared on first use.
-                        If _iResaltar Then _iResaltar = False : DtGr.CreateGraphics().FillRectangle(Brushes.Yellow, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 0, vPto2.Y - vPto1.Y - 0)
+                        If _iResaltar Then _iResaltar = False : Gr.FillRectangle(Brushes.Yellow, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 0, vPto2.Y - vPto1.Y - 0)
                         P.Width = 1
                         P.Color = Color.Black
                         P.DashStyle = Drawing2D.DashStyle.Dot
-                        DtGr.CreateGraphics().DrawRectangle(P, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 1, vPto2.Y - vPto1.Y - 1)
+                        Gr.DrawRectangle(P, vPto1.X + 0, vPto1.Y + 0, vPto2.X - vPto1.X - 1, vPto2.Y - vPto1.Y - 1)
                     End If
                     ' Pen state carries over from cell to cell. Color and dash style are restored
                     ' here, but width is not, so drawing helpers set the width they need.
@@ -171,7 +173,7 @@ Partial Public Class Ladder
                         texti = myeval(0)
                         Select Case PrpBlk.Drw
                             Case 1 : vPto3.Y += 8
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 ' This centers the label in the column. With a width of 80 and a
                                 ' text width of 30, the offset is 25. A label wider than the
@@ -182,17 +184,17 @@ Partial Public Class Ladder
                                 Draw_LD(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
                             Case 2 : Draw_LDN(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
                                 vPto3.Y += 8
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 3 : Draw_ST(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
                                 vPto3.Y += 12
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 4 : Draw_STN(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
                                 vPto3.Y += 12
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 5 : Draw_RT(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
@@ -200,7 +202,7 @@ Partial Public Class Ladder
                             Case 10 : Draw_TP(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll) : texti = texti + "," + vbCrLf + myeval(1)
                             Case 11 : Draw_TON(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll) : texti = texti + "," + vbCrLf + myeval(1)  'TON : Timer de Retardo a la conexión
                             Case 12 : Draw_TOF(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll) : texti = texti + "," + vbCrLf + myeval(1) 'TOF : Timer de Retardo a la desconexión
-                            Case 31 : Draw_TP_C(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll) : texti = texti + "," + vbCrLf + myeval(1) : DtGr.CreateGraphics().DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65) 'TP por bit del mapeo de cpu de la ccc030
+                            Case 31 : Draw_TP_C(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll) : texti = texti + "," + vbCrLf + myeval(1) : Gr.DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65) 'TP por bit del mapeo de cpu de la ccc030
                             Case 57 : Draw_TPD(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : texti = texti + "," + vbCrLf + myeval(1)
 
                             Case 15 : Draw_EQ(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
@@ -219,32 +221,32 @@ Partial Public Class Ladder
                                 'FUNCION CALL PARA EL TRANSFERBLOCK O PARA LLAMAR A OTRO LADDER
                             Case 21 : Draw_CAL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 22 : Draw_CALC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 23 : Draw_CALNC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 28 : Draw_JMP(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 29 : Draw_JMPC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 30 : Draw_JMPNC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 vPto3.Y += 60
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
 
@@ -255,99 +257,99 @@ Partial Public Class Ladder
 
                                 'EL ORDEN LIGERAMENTE ES EXTRAÑO, CTU, CTU->, <-CTD, CTD, PERO ES PARA MEJORA DE VELOCIDAD
                                 'EN EL CALCULO DE LAS SECCIONES PARA EVALUAR LAS CONDICIONES
-                            Case 14 : Draw_CTU(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : texti = texti + "," + vbCrLf + myeval(1) : DtGr.CreateGraphics().DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
-                            Case 13 : Draw_CTD(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : texti = texti + "," + vbCrLf + myeval(1) : DtGr.CreateGraphics().DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
+                            Case 14 : Draw_CTU(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : texti = texti + "," + vbCrLf + myeval(1) : Gr.DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
+                            Case 13 : Draw_CTD(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : texti = texti + "," + vbCrLf + myeval(1) : Gr.DrawString(myeval(2), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
                             Case 32 : Draw_ADD(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 33 : Draw_SUB(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 35 : Draw_DIV(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 34 : Draw_MUL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
 
                             Case 37 : Draw_R(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                                 vPto3.Y += 15
                             Case 36 : Draw_S(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                                 vPto3.Y += 15
 
-                            Case 38 : Draw_CMOV(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
+                            Case 38 : Draw_CMOV(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + 6, vPto1.Y + 65)
                             Case 39 : Draw_MOD(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 40 : Draw_NOT(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                             Case 41 : Draw_MOVE(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
-                                objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt)
+                                objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt)
                                 textLenght = CInt(objSize.Width)
-                                DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght) / 2), vPto1.Y + 65)
+                                Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght) / 2), vPto1.Y + 65)
                             Case 42 : Draw_ABS(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
-                                objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt)
+                                objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt)
                                 textLenght = CInt(objSize.Width)
-                                DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght) / 2), vPto1.Y + 65)
+                                Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght) / 2), vPto1.Y + 65)
                             Case 44 : Draw_DEC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 45 : Draw_INC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 46 : Draw_CDEC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case 47 : Draw_CINC(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
 
                             Case 48 : vPto3.Y += 8
-                                objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt)
+                                objSize = Gr.MeasureString(texti, CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                                 Draw_LDT(vPto1.X, vPto1.Y, vPto2.X, vPto2.Y, Cll)
 
-                            Case 49 : Draw_RTL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2) 'PARA LA ROTACION A LA IZQUIERDA
-                            Case 50 : Draw_RTR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2) 'PARA LA ROTACION A LA DERECHA
+                            Case 49 : Draw_RTL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2) 'PARA LA ROTACION A LA IZQUIERDA
+                            Case 50 : Draw_RTR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2) 'PARA LA ROTACION A LA DERECHA
                                 'PARA EL DESPLAZAMIENTO
-                            Case 51 : Draw_SHL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
-                            Case 52 : Draw_SHR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
+                            Case 51 : Draw_SHL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
+                            Case 52 : Draw_SHR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                                 'Media
-                            Case 53 : Draw_FAVG(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Valor Medio ponderado
-                            Case 54 : Draw_STDVT(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'DESVIACION TIPICA
+                            Case 53 : Draw_FAVG(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Valor Medio ponderado
+                            Case 54 : Draw_STDVT(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'DESVIACION TIPICA
                                 'Tratamiento de datos
-                            Case 55 : Draw_FIFO(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Pila
-                            Case 56 : Draw_FILL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = DtGr.CreateGraphics().MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Llenar
+                            Case 55 : Draw_FIFO(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Pila
+                            Case 56 : Draw_FILL(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X = vPto1.X : objSize = Gr.MeasureString(myeval(1), CaracteristicaTxt) : textLenght = CInt(objSize.Width) : Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto1.X + ((DtGr.Columns(i).Width - textLenght)), vPto1.Y + 65) 'Llenar
                             Case 43 : Draw_SCALE(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y)
                                 ' The label and field 1 both start one "x" width plus 4 pixels
                                 ' right of the cell edge. The label sits at the cell top and field
                                 ' 1 is 10 pixels lower.
-                                objSize = DtGr.CreateGraphics().MeasureString("x", CaracteristicaTxt)
+                                objSize = Gr.MeasureString("x", CaracteristicaTxt)
                                 Dim textLenght As Integer = CInt(objSize.Width)
                                 vPto3.X = vPto1.X + textLenght + 4
-                                DtGr.CreateGraphics().DrawString(myeval(1), CaracteristicaTxt, Br, vPto3.X, vPto1.Y + 10)
-                            Case 58 : Draw_XOR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = DtGr.CreateGraphics().MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
+                                Gr.DrawString(myeval(1), CaracteristicaTxt, Br, vPto3.X, vPto1.Y + 10)
+                            Case 58 : Draw_XOR(P, vPto1.X, vPto1.Y, vPto2.X, vPto2.Y) : objSize = Gr.MeasureString(texti, CaracteristicaTxt) : Dim textLenght As Integer = CInt(objSize.Width) : vPto3.X += ((DtGr.Columns(i).Width - textLenght) / 2)
                             Case Else
                                 ' With no known draw style, the raw block value still decides
                                 ' whether a wire shape runs through the element column.
@@ -359,7 +361,7 @@ Partial Public Class Ladder
                         ' Every element cell gets its label, including styles that never move
                         ' vPto3. Those labels land at the cell's top-left corner. Timers and
                         ' counters carry two lines here, the label and field 1.
-                        DtGr.CreateGraphics().DrawString(texti, New Font("Arial", 8), Br, vPto3)
+                        Gr.DrawString(texti, CaracteristicaTxt, Br, vPto3)
 
                     End If
                     vPto1.X += DtGr.Columns(i).Width
@@ -370,7 +372,7 @@ Partial Public Class Ladder
             ' that row cannot cover it.
             If DraInside Then
                 DraInside = False
-                DtGr.CreateGraphics().DrawString(_Blks.Item(awBLK).Desc, CaracteristicaTxt, Br, UserDraInside)
+                Gr.DrawString(_Blks.Item(awBLK).Desc, CaracteristicaTxt, Br, UserDraInside)
             End If
 
             If awBLK >= _Blks.Count Then _Lck = False : Exit Sub
@@ -385,7 +387,13 @@ Partial Public Class Ladder
             End If
         Next y
         DtGr = Nothing
-        _Lck = False
+        Finally
+            Gr.Dispose()
+            CaracteristicaTxt.Dispose()
+            Br.Dispose()
+            P.Dispose()
+            _Lck = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -397,20 +405,22 @@ Partial Public Class Ladder
         Dim DtGr As DataGridView
 
         DtGr = dgvLdr
+        Using Gr As Graphics = DtGr.CreateGraphics(), Fnt As New Font("Arial", 8)
 
         ' The width of 2 stays on the shared pen after this call returns.
         Pn.Width = 2
         ' These two short horizontal bars form the equals sign.
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 45)
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 50, X1 + 30, Y1 + 50)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 45)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 50, X1 + 30, Y1 + 50)
 
 
-        DtGr.CreateGraphics().DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
+        Gr.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
 
-        DtGr.CreateGraphics().DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
-        DtGr.CreateGraphics().DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
+        Gr.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
+        Gr.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
 
-        DtGr.CreateGraphics().DrawString("EQ", New Font("Arial", 8), Brushes.DarkGray, X1 + 35, Y1 + 41)
+        Gr.DrawString("EQ", Fnt, Brushes.DarkGray, X1 + 35, Y1 + 41)
+        End Using
         DtGr = Nothing
     End Sub
 
@@ -419,19 +429,21 @@ Partial Public Class Ladder
         Dim DtGr As DataGridView
 
         DtGr = dgvLdr
+        Using Gr As Graphics = DtGr.CreateGraphics(), Fnt As New Font("Arial", 8)
 
         Pn.Width = 2
         ' These two lines meet at X1 + 30, Y1 + 45 to form a right-pointing chevron.
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 35, X1 + 30, Y1 + 45)
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 55, X1 + 30, Y1 + 45)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 35, X1 + 30, Y1 + 45)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 55, X1 + 30, Y1 + 45)
         ' The slanted bar under the chevron makes it read as "greater or equal".
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 60, X1 + 30, Y1 + 50)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 60, X1 + 30, Y1 + 50)
 
-        DtGr.CreateGraphics().DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
+        Gr.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
 
-        DtGr.CreateGraphics().DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
-        DtGr.CreateGraphics().DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
-        DtGr.CreateGraphics().DrawString("GE", New Font("Arial", 8), Brushes.DarkGray, X1 + 35, Y1 + 41)
+        Gr.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
+        Gr.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
+        Gr.DrawString("GE", Fnt, Brushes.DarkGray, X1 + 35, Y1 + 41)
+        End Using
         DtGr = Nothing
     End Sub
 
@@ -440,17 +452,19 @@ Partial Public Class Ladder
         Dim DtGr As DataGridView
 
         DtGr = dgvLdr
+        Using Gr As Graphics = DtGr.CreateGraphics(), Fnt As New Font("Arial", 8)
 
         Pn.Width = 2
         ' This is the same chevron as in Draw_GE, without the bar.
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 35, X1 + 30, Y1 + 45)
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 55, X1 + 30, Y1 + 45)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 35, X1 + 30, Y1 + 45)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 55, X1 + 30, Y1 + 45)
 
-        DtGr.CreateGraphics().DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
+        Gr.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
 
-        DtGr.CreateGraphics().DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
-        DtGr.CreateGraphics().DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
-        DtGr.CreateGraphics().DrawString("GT", New Font("Arial", 8), Brushes.DarkGray, X1 + 35, Y1 + 41)
+        Gr.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
+        Gr.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
+        Gr.DrawString("GT", Fnt, Brushes.DarkGray, X1 + 35, Y1 + 41)
+        End Using
         DtGr = Nothing
     End Sub
 
@@ -459,19 +473,21 @@ Partial Public Class Ladder
         Dim DtGr As DataGridView
 
         DtGr = dgvLdr
+        Using Gr As Graphics = DtGr.CreateGraphics(), Fnt As New Font("Arial", 8)
 
         Pn.Width = 2
         ' These two lines meet at X1 + 15, Y1 + 45 to form a left-pointing chevron.
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 35)
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 55)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 35)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 55)
         ' The slanted bar under the chevron makes it read as "less or equal".
-        DtGr.CreateGraphics().DrawLine(Pn, X1 + 15, Y1 + 50, X1 + 30, Y1 + 60)
+        Gr.DrawLine(Pn, X1 + 15, Y1 + 50, X1 + 30, Y1 + 60)
 
-        DtGr.CreateGraphics().DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
+        Gr.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
 
-        DtGr.CreateGraphics().DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
-        DtGr.CreateGraphics().DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
-        DtGr.CreateGraphics().DrawString("LE", New Font("Arial", 8), Brushes.DarkGray, X1 + 35, Y1 + 41)
+        Gr.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40) 'entrada
+        Gr.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40) 'Salida
+        Gr.DrawString("LE", Fnt, Brushes.DarkGray, X1 + 35, Y1 + 41)
+        End Using
         DtGr = Nothing
     End Sub
 

@@ -73,4 +73,27 @@ Public Class LadderTests
             Assert.Equal({"B1 LD Marcha", "ST Motor"}, L.LDR_a_IL().Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ADrawingThatFails_LeavesLaterRedrawsRunning()
+        Dim C As New CompilaCPx.Compila("es-AR")
+        Assert.True(C.LoadDescriptor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")))
+        Using F As New Form
+            Dim L As New Ladder
+            F.Controls.Add(L)
+            L.SetCompila(C)
+            F.Show()
+            ' Block B1 whose output is a TON (style 11) with one argument, where its drawing
+            ' reads a second field.
+            L.Desempaqutar("<type:ldr>" & vbNewLine &
+                String.Join(vbNewLine, {"{}" & vbTab & "1" & vbTab & "B1" & vbTab & "x" & vbTab & "0" & vbTab & "0" & vbTab & "0",
+                                        "{1}" & vbTab & "2" & vbTab & "T0" & vbTab & "11" & vbTab & "0" & vbTab & "1" & vbTab & "T0",
+                                        "{2}" & vbTab & "3" & vbTab & "Marcha" & vbTab & "1" & vbTab & "0" & vbTab & "1" & vbTab & "Marcha"}) & vbNewLine)
+            Try
+                GetType(Ladder).GetMethod("Dibu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(L, Nothing)
+            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is IndexOutOfRangeException
+            End Try
+            Assert.False(CBool(GetType(Ladder).GetField("_Lck", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(L)))
+        End Using
+    End Sub
 End Class
