@@ -23,21 +23,23 @@ Partial Public Class Ladder
 			' The width is set on the caller's pen object, so it is still 2 when this returns.
 			Pn.Width = 2
 
-			' Flag
-			.CreateGraphics.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 35)
-			.CreateGraphics.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 55)
+			Using G As Graphics = .CreateGraphics(), F As New Font("Arial", 8)
+				' Flag
+				G.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 35)
+				G.DrawLine(Pn, X1 + 15, Y1 + 45, X1 + 30, Y1 + 55)
 
-			' Box
-			.CreateGraphics.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
+				' Box
+				G.DrawRectangle(Pn, X1 + 5, Y1 + 28, 60, 37)
 
-			' Link
-			.CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40)
-			' The box spans X1 + 5 to X1 + 65, so this stub only touches it when X2 = X1 + 70. A
-			' 90 pixel cell would leave a 20 pixel gap.
-			.CreateGraphics.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40)
+				' Link
+				G.DrawLine(Pn, X1, Y1 + 40, X1 + 5, Y1 + 40)
+				' The box spans X1 + 5 to X1 + 65, so this stub only touches it when X2 = X1 + 70. A
+				' 90 pixel cell would leave a 20 pixel gap.
+				G.DrawLine(Pn, X2 - 5, Y1 + 40, X2, Y1 + 40)
 
-			' Text
-			.CreateGraphics.DrawString("LT", New Font("Arial", 8), Brushes.DarkGray, X1 + 35, Y1 + 41)
+				' Text
+				G.DrawString("LT", F, Brushes.DarkGray, X1 + 35, Y1 + 41)
+			End Using
 		End With
 	End Sub
 
@@ -329,6 +331,7 @@ Partial Public Class Ladder
 			.CreateGraphics.DrawString("TP", New Font("Arial", 8), Brushes.DarkGray, X1 + 26, Y1 + 40)
 
 		End With
+		Pn.Dispose()
 
 	End Sub
 
@@ -362,6 +365,7 @@ Partial Public Class Ladder
 			.CreateGraphics.DrawString("TON", New Font("Arial", 8), Brushes.DarkGray, X1 + 20, Y1 + 40)
 
 		End With
+		Pn.Dispose()
 
 	End Sub
 
@@ -395,6 +399,7 @@ Partial Public Class Ladder
 			.CreateGraphics.DrawString("R", New Font("Arial", 8), _Brsh, X1 + 11, Y1 + 50)
 
 		End With
+		Pn.Dispose()
 
 	End Sub
 
@@ -478,6 +483,7 @@ Partial Public Class Ladder
 			.CreateGraphics.DrawString("TOF", New Font("Arial", 8), Brushes.DarkGray, X1 + 20, Y1 + 40)
 
 		End With
+		Pn.Dispose()
 	End Sub
 	' ###########################################################################
 	' DRAW TPD INSTRUCTION
