@@ -15,13 +15,15 @@ Partial Public Class Ladder
     Private Sub Draw_FT(ByVal Pn As Pen, ByVal X1 As Int32, ByVal Y1 As Int32, ByVal X2 As Int32, ByVal Y2 As Int32)
         With dgvLdr
             Pn.Width = 2
-            ' Every call to CreateGraphics draws straight onto the grid's surface, so the next
+            ' The Graphics from CreateGraphics draws straight onto the grid's surface, so the next
             ' repaint of the grid erases the stroke.
-            .CreateGraphics.DrawLine(Pn, X1 + 35, Y1 + 25, X1 + 35, Y2 - 25)
-            .CreateGraphics.DrawLine(Pn, X1 + 34, Y2 - 25, X1 + 41, Y2 - 33)
-            .CreateGraphics.DrawLine(Pn, X1 + 28, Y2 - 33, X1 + 35, Y2 - 25)
-            .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 27, Y1 + 40)
-            .CreateGraphics.DrawLine(Pn, X1 + 43, Y1 + 40, X2, Y1 + 40)
+            Using G As Graphics = .CreateGraphics
+                G.DrawLine(Pn, X1 + 35, Y1 + 25, X1 + 35, Y2 - 25)
+                G.DrawLine(Pn, X1 + 34, Y2 - 25, X1 + 41, Y2 - 33)
+                G.DrawLine(Pn, X1 + 28, Y2 - 33, X1 + 35, Y2 - 25)
+                G.DrawLine(Pn, X1, Y1 + 40, X1 + 27, Y1 + 40)
+                G.DrawLine(Pn, X1 + 43, Y1 + 40, X2, Y1 + 40)
+            End Using
         End With
     End Sub
 
@@ -75,6 +77,7 @@ Partial Public Class Ladder
             ' is 34.5, which is stored into Int32 as 34, since VB rounds halves to even.
             Monr.X = (X2 - X1 - SMed.Width) / 2
             dgvLdr.CreateGraphics.DrawString(Monr.Rta, MonFnt, Brushes.DarkGoldenrod, X1 + Monr.X, Y1 + Monr.Y)
+            MonFnt.Dispose()
         End If
         With dgvLdr
             Pn.Width = 3
@@ -88,6 +91,7 @@ Partial Public Class Ladder
             .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 27, Y1 + 40)
             .CreateGraphics.DrawLine(Pn, X1 + 53, Y1 + 40, X2, Y1 + 40)
         End With
+        Pn.Dispose()
     End Sub
 
     Private Sub Draw_STN(ByVal X1 As Int32, ByVal Y1 As Int32, ByVal X2 As Int32, ByVal Y2 As Int32, ByVal CL As S_CllLnk)
@@ -201,11 +205,13 @@ Partial Public Class Ladder
             dgvLdr.CreateGraphics.DrawString(Monr.Rta, MonFnt, Brushes.DarkGoldenrod, X1 + Monr.X, Y1 + Monr.Y)
         End If
         With dgvLdr
+            Dim MonClr As Color = Pn.Color
             Pn.Width = 2
             Pn.Color = _Color
             .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 30, Y1 + 40)
             .CreateGraphics.DrawLine(Pn, X1 + 40, Y1 + 40, X2, Y1 + 40)
             Pn.Width = 3
+            Pn.Color = MonClr
             .CreateGraphics.DrawLine(Pn, X1 + 30, Y1 + 25, X1 + 30, Y1 + 55)
             .CreateGraphics.DrawLine(Pn, X1 + 40, Y1 + 25, X1 + 40, Y1 + 55)
         End With
@@ -253,12 +259,14 @@ Partial Public Class Ladder
             dgvLdr.CreateGraphics.DrawString(Monr.Rta, MonFnt, Brushes.DarkGoldenrod, X1 + Monr.X, Y1 + Monr.Y)
         End If
         With dgvLdr
+            Dim MonClr As Color = Pn.Color
             Pn.Width = 2
             Pn.Color = _Color
             .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 30, Y1 + 40)
             .CreateGraphics.DrawLine(Pn, X1 + 40, Y1 + 40, X2, Y1 + 40)
             .CreateGraphics.DrawLine(Pn, X1 + 30, Y1 + 50, X1 + 40, Y1 + 30)
             Pn.Width = 3
+            Pn.Color = MonClr
             .CreateGraphics.DrawLine(Pn, X1 + 30, Y1 + 25, X1 + 30, Y1 + 55)
             .CreateGraphics.DrawLine(Pn, X1 + 40, Y1 + 25, X1 + 40, Y1 + 55)
         End With
