@@ -19,22 +19,25 @@ Partial Public Class Ladder
             Pn.Width = 2
             ' Drawing through CreateGraphics is not kept by the grid. A repaint of dgvLdr erases
             ' it, so the symbols must be drawn again after each paint.
-            .CreateGraphics.DrawRectangle(Pn, X1 + 10, Y1 + 27, 50, 37)
-            .CreateGraphics.DrawLine(Pn, X1, Y1 + 40, X1 + 10, Y1 + 40)
-            .CreateGraphics.DrawLine(Pn, X2 - 10, Y1 + 40, X2, Y1 + 40)
-            ' The arrow at X1 + 29 points down into the box, and the one at X1 + 41 points up out
-            ' of it.
-            .CreateGraphics.DrawLine(Pn, X1 + 29, Y1 + 15, X1 + 29, Y1 + 27)
-            .CreateGraphics.DrawLine(Pn, X1 + 23, Y1 + 21, X1 + 29, Y1 + 27)
-            .CreateGraphics.DrawLine(Pn, X1 + 34, Y1 + 21, X1 + 28, Y1 + 27)
-            .CreateGraphics.DrawLine(Pn, X1 + 41, Y1 + 15, X1 + 41, Y1 + 27)
-            .CreateGraphics.DrawLine(Pn, X1 + 36, Y1 + 20, X1 + 40, Y1 + 16)
-            .CreateGraphics.DrawLine(Pn, X1 + 45, Y1 + 20, X1 + 40, Y1 + 15)
-            Dim _Ft As New Font("Arial", 8)
-            .CreateGraphics.DrawString("+1", _Ft, _Brsh, X1 + 35, Y1 + 27)
-            .CreateGraphics.DrawString("+0", _Ft, _Brsh, X1 + 35, Y1 + 49)
-            .CreateGraphics.DrawString("1", _Ft, Brushes.DarkGray, X1 + 10, Y1 + 27)
-            .CreateGraphics.DrawString("0", _Ft, Brushes.DarkGray, X1 + 10, Y1 + 49)
+            Using G As Graphics = .CreateGraphics
+                G.DrawRectangle(Pn, X1 + 10, Y1 + 27, 50, 37)
+                G.DrawLine(Pn, X1, Y1 + 40, X1 + 10, Y1 + 40)
+                G.DrawLine(Pn, X2 - 10, Y1 + 40, X2, Y1 + 40)
+                ' The arrow at X1 + 29 points down into the box, and the one at X1 + 41 points up out
+                ' of it.
+                G.DrawLine(Pn, X1 + 29, Y1 + 15, X1 + 29, Y1 + 27)
+                G.DrawLine(Pn, X1 + 23, Y1 + 21, X1 + 29, Y1 + 27)
+                G.DrawLine(Pn, X1 + 34, Y1 + 21, X1 + 28, Y1 + 27)
+                G.DrawLine(Pn, X1 + 41, Y1 + 15, X1 + 41, Y1 + 27)
+                G.DrawLine(Pn, X1 + 36, Y1 + 20, X1 + 40, Y1 + 16)
+                G.DrawLine(Pn, X1 + 45, Y1 + 20, X1 + 40, Y1 + 15)
+                Using _Ft As New Font("Arial", 8)
+                    G.DrawString("+1", _Ft, _Brsh, X1 + 35, Y1 + 27)
+                    G.DrawString("+0", _Ft, _Brsh, X1 + 35, Y1 + 49)
+                    G.DrawString("1", _Ft, Brushes.DarkGray, X1 + 10, Y1 + 27)
+                    G.DrawString("0", _Ft, Brushes.DarkGray, X1 + 10, Y1 + 49)
+                End Using
+            End Using
         End With
 
     End Sub
@@ -368,7 +371,7 @@ Partial Public Class Ladder
                         DrawFromTo.BlkEnd = 0
                         DrawFromTo.RowEnd = 0
                     Else
-                        DrawFromTo.BlkEnd = _Blks.Count - 0
+                        DrawFromTo.BlkEnd = _Blks.Count - 1
                         DrawFromTo.RowEnd = _Blks.Item(_Blks.Count - 1).Alto
                     End If
                 End If
