@@ -383,7 +383,7 @@ Partial Public Class Ladder
             ' A sole top-level branch is turned into a NUL placeholder instead of being removed,
             ' so the root keeps one branch.
             If ndP.Nodes.Count <= 1 Then
-                NtgP.Args.Clear()
+                NtgP.Args = New List(Of String)
                 NtgP.Args.Add("NUL")
                 NtgP.Args.Add("")
                 NtgP.NoVar = True
@@ -392,9 +392,9 @@ Partial Public Class Ladder
                 Nds(0).Tag = NtgP
             Else
                 'mover nivel de nodos anterior a la posición del nodo eliminado
-                For i1 = Nds(0).Nodes.Count - 1 To 0 Step -1
-                    ' The loop runs backward because each move removes a node from Nds(0).Nodes.
-                    MoverRama(Nds(0).Nodes(i1), ndP.Nodes(Nds(0).Index + 1))
+                For i1 = 0 To Nds(0).Nodes.Count - 1
+                    ' The first child is taken each time because each move removes a node from Nds(0).Nodes.
+                    MoverRama(Nds(0).Nodes(0), ndP.Nodes(Nds(0).Index + 1))
                 Next
                 ' Removal is by Name, so the node's name must equal Valor.ToString.
                 ndP.Nodes(CllLnk.Valor.ToString).Remove()
@@ -403,7 +403,7 @@ Partial Public Class Ladder
             ' A childless sole child at level 2 is likewise replaced by a NUL placeholder, drawn
             ' as LD rather than ST.
             If Nds(0).Nodes.Count = 0 And Nds(0).Level = 2 And Nds(0).Parent.Nodes.Count = 1 Then
-                NtgP.Args.Clear()
+                NtgP.Args = New List(Of String)
                 NtgP.Args.Add("NUL")
                 NtgP.Args.Add("")
                 NtgP.NoVar = True
@@ -412,10 +412,10 @@ Partial Public Class Ladder
                 Nds(0).Tag = NtgP
             Else
                 'mover nivel de nodos anterior a la posición del nodo eliminado
-                For i1 = Nds(0).Nodes.Count - 1 To 0 Step -1
+                For i1 = 0 To Nds(0).Nodes.Count - 1
                     ' Children move up and are appended after the parent's existing children; then
                     ' the node itself is removed.
-                    MoverRama(Nds(0).Nodes(i1), ndP)
+                    MoverRama(Nds(0).Nodes(0), ndP)
                 Next
                 ndP.Nodes(CllLnk.Valor.ToString).Remove()
             End If
