@@ -59,6 +59,7 @@ Partial Public Class Ladder
                     Pos = dgvLdr.PointToScreen(Pnt)
                     dgvLdr.ContextMenuStrip.Show(Pos)
                 Case Keys.F1
+                    If (_MoSt.Col < 0) Or (_MoSt.Row < 0) Then Exit Sub
                     Dim LnkB As S_CllLnk = dgvLdr(_MoSt.Col, _MoSt.Row).Tag
                     Dim Nodos As TreeNode() = trvLdr.Nodes.Find(LnkB.Valor.ToString, True)
                     If Nodos.Length = 0 Then Exit Sub
@@ -96,6 +97,7 @@ Partial Public Class Ladder
     ''' </summary>
     Private Sub cmsLdr_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsLdr.Opening
         'Ocultar todos los elementos del menú
+        mnAñadirBloque.Visible = False
         mnLógica.Visible = False
         mnLD_AND.Visible = False
         mnLD_ANDN.Visible = False
@@ -586,6 +588,7 @@ Partial Public Class Ladder
             N.Args.Add(.NombreEQU)
             .Dispose()
         End With
+        SetUndo()
         ' The new branch is added as a sibling of the selected node, under the same parent.
         Dim Nodos As TreeNode() = trvLdr.Nodes.Find(Celda.Valor.ToString, True)
         Dim PNode As TreeNode
@@ -598,6 +601,7 @@ Partial Public Class Ladder
                 Nodos(0).Tag = N
                 trvLdr.Refresh()
                 _Blks = ListBlocks()
+                RaiseEvent Modificado(NumTab)
                 Exit Sub
             End If
         End If
@@ -653,6 +657,7 @@ Partial Public Class Ladder
             N.Args.Add(.NombreEQU)
             .Dispose()
         End With
+        SetUndo()
         Dim Nodos As TreeNode() = trvLdr.Nodes.Find(Celda.Valor.ToString, True)
         Dim PNode As TreeNode
         PNode = Nodos(0).Parent
