@@ -58,6 +58,7 @@ Partial Public Class Ladder
                     NodT.Args.Add(.NombreEQU)
                     .Dispose()
                 End With
+                SetUndo()
 
                 ' The key is the numeric string given to each node, so the search covers all
                 ' levels. Busq(0) is read directly, so a node with that key is expected to exist.
@@ -70,6 +71,7 @@ Partial Public Class Ladder
                     Busq(0).Tag = NodT
                     trvLdr.Refresh()
                     _Blks = ListBlocks()
+                    RaiseEvent Modificado(NumTab)
                     Exit Sub
                 End If
                 ' The counter is incremented before use so the new node's Name never repeats a key
@@ -80,6 +82,7 @@ Partial Public Class Ladder
                 Nodo.Nodes.Item(Nodo.Nodes.Count - 1).Tag = NodT
                 trvLdr.Refresh()
                 _Blks = ListBlocks()
+                RaiseEvent Modificado(NumTab)
             End If
         End With
     End Sub
@@ -112,7 +115,7 @@ Partial Public Class Ladder
         MnObj2arg(mnTOFF, E_DrawAs.TOF)
     End Sub
     Private Sub mnTP_C_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnTP_C.Click
-        MnObj3arg(mnTOFF, E_DrawAs._TP_C, False)
+        MnObj3arg(mnTP_C, E_DrawAs._TP_C, False)
     End Sub
     Private Sub mnTPD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnTPD.Click
         MnObj2arg(mnTPD, E_DrawAs._TPD)
