@@ -496,7 +496,7 @@ Partial Public Class LadderControl
     ''' native compiler: a grid layout and an instruction list. Even grid columns hold connection
     ''' elements and odd columns hold instructions. Each row is scanned from right to left. The
     ''' first missing-argument error returns at once. A compiler "ERROR" reply raises CodingError
-    ''' and the loop goes on to the next network.
+    ''' and returns at once.
     ''' </summary>
     Public Function BlocksToIL(ByVal nTab As Integer) As String
         Dim IL_csv, IL_txt, Item As String
@@ -858,6 +858,8 @@ Partial Public Class LadderControl
 
                     RaiseEvent CodingError(BlocksToIL)
 
+                    Return BlocksToIL
+
                 Else
                     'Array del Bloque
                     BlocksToIL &= Me.Name & "@" & LdrNet.Nombre & " " & Item & vbCrLf & vbCrLf
@@ -865,8 +867,19 @@ Partial Public Class LadderControl
 
             Catch ex As Exception
                 ' Failures inside this block, including a reply MsgErrTransl cannot parse, are
-                ' shown in a message box. The loop then goes on to the next network.
+                ' shown in a message box and then returned as an error for this network.
                 MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace, ex.Source, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+                BlocksToIL = "/E\@"
+                BlocksToIL &= "_" & "0"
+                BlocksToIL &= "_" & "0"
+                BlocksToIL &= "_" & NumBlk.ToString
+                BlocksToIL &= "_" & nTab.ToString
+                BlocksToIL &= ":Error: " & ex.Message & ". Bloque: " & LdrNet.Nombre
+
+                RaiseEvent CodingError(BlocksToIL)
+
+                Return BlocksToIL
             End Try
 
         Next NumBlk
