@@ -195,7 +195,7 @@ Partial Public Class LadderControl
                                 Dim MH, MH2 As Boolean
                                 MH = MenuCableadoHayDerecha(.UpperRow, .Column)
                                 MH2 = MenuCableadoHayDerecha(.LowerRow, .Column)
-                                mnConectarArriba.Visible = Not (MH Or MH2)
+                                mnConectarArriba.Visible = Not MH
                             End If
                         End If
                     End With
@@ -213,10 +213,8 @@ Partial Public Class LadderControl
         MenuCableadoHayDerecha = True
         Dim R As DataGridViewRow
         R = LadderGrid.Rows(Fil)
-        ' The scan ends at index Count - 1 - Col, not at the last cell. With 10 cells and Col = 3
-        ' it checks indices 4 to 6, and from Col = 5 on it checks nothing, so the result stays
-        ' True.
-        For I = Col + 1 To R.Cells.Count - 1 - Col
+        ' The scan runs from the cell after Col up to the last cell of the row.
+        For I = Col + 1 To R.Cells.Count - 1
             Dim CllLnkDerecha As CellLink
             CllLnkDerecha = CType(R.Cells.Item(I).Tag, CellLink)
             Select Case CllLnkDerecha.Valor
@@ -326,6 +324,7 @@ Partial Public Class LadderControl
         IdBlk += 1
         Networks.Insert(IdBlk, Blk)
         RetagCells()
+        lstBlksRefresh()
         SetUndoBlkByErase(IdBlk)
         DibuAll()
         RaiseEvent Modificado(Me.Name)
@@ -339,7 +338,6 @@ Partial Public Class LadderControl
         _mouseState.Col = Po.X
         _mouseState.Row = Po.Y
         SeleccionarCelda(Po, True, False)
-        lstBlksRefresh()
     End Sub
 
     Private Sub mnAñadirBloque_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnAñadirBloque.Click, cmdNewNet.Click
