@@ -459,7 +459,7 @@ Partial Public Class LadderControl
         End If
 
         py = SearchInserY(Blk, _cellLink.Column, py)
-        If py < 0 Then
+        If py = -1 OrElse (py < 0 AndAlso Blk.Alto > Blk.Item.GetUpperBound(1)) Then
             RaiseEvent LLenoVertical()
             Exit Sub
         End If
