@@ -39,7 +39,7 @@ Partial Public Class LadderControl
 
         LdrNet = Networks(_cellLink.NumBlk)
         ' A full network takes no new object, but an existing one can still be edited.
-        If LdrNet.Alto >= LdrNet.Item.GetUpperBound(0) And Not EditMode Then
+        If LdrNet.Alto >= LdrNet.Item.GetUpperBound(1) And Not EditMode Then
             RaiseEvent LLenoVertical()
             Exit Sub
         End If
