@@ -363,6 +363,7 @@ Partial Public Class LadderControl
                 For NumLoop As Integer = 0 To ItmLdr.Args.Count - 1
                     Ca &= ItmLdr.Args(NumLoop) & vbTab
                 Next
+            Case Else : Exit Sub
         End Select
         Clipboard.SetText(Ca, TextDataFormat.Text)
 
