@@ -60,7 +60,7 @@ Partial Public Class LadderControl
         If cll.Column < 0 Or cll.Row2 < 0 Then Exit Sub
 
         aTextClip = Split(sTextClip, vbCrLf)
-        If aTextClip.Length < 5 Then Exit Sub
+        If aTextClip.Length < 6 Then Exit Sub
 
         NewObj.Tipo = CInt(aTextClip(1))
         NewObj.DrawAs = CInt(aTextClip(2))
@@ -153,7 +153,7 @@ Partial Public Class LadderControl
                                     End If
                                 Next
 
-                                For n = _mouseState.Col To LadderGrid.Rows.Count - 1   'buscar objeto a pegar hacia la derecha de la entrada al cableado
+                                For n = _mouseState.Col To LadderGrid.Columns.Count - 1   'buscar objeto a pegar hacia la derecha de la entrada al cableado
                                     clH = LadderGrid.Item(n, NewX).Tag  'el elemento de la fila actual del cable
                                     If clH.Column = 1 Then
                                         NewY = n
@@ -162,8 +162,8 @@ Partial Public Class LadderControl
                                 Next
 
                                 clH = LadderGrid.Item(NewY, NewX).Tag
-                                cll.Column = NewY - _mouseState.Col
-                                cll.Row2 = NewX
+                                cll.Column = _cellLink.Column + 1
+                                cll.Row2 = clH.Row2
 
                             End If
 
@@ -300,7 +300,7 @@ Partial Public Class LadderControl
 
             ' One rename is enough, because AutoNameBlkOnAdd returns a name no network has.
             For Each Net As s_LdrNet In Networks
-                If Net.Nombre = NNet.Nombre Then
+                If String.Compare(Net.Nombre, NNet.Nombre, True) = 0 Then
                     NNet.Nombre = AutoNameBlkOnAdd(NNet.Nombre)
                     Exit For
                 End If
@@ -363,7 +363,7 @@ Partial Public Class LadderControl
                 If cll.NumBlk < 0 Then
 
                     For Each Net As s_LdrNet In Networks
-                        If Net.Nombre = NNet.Nombre Then
+                        If String.Compare(Net.Nombre, NNet.Nombre, True) = 0 Then
                             NNet.Nombre = AutoNameBlkOnAdd(NNet.Nombre)
                             Exit For
                         End If
@@ -466,6 +466,7 @@ Partial Public Class LadderControl
             Case 0
 
             Case 1
+                If IsNumeric(Inst.Args(0)) Then Exit Sub
                 RaiseEvent BucarEquGrid(Inst.Args(0).ToLower)
 
             Case Else
@@ -557,6 +558,9 @@ Partial Public Class LadderControl
             Next
         Next
 
+        FontB.Dispose()
+        FontN.Dispose()
+
         frm.dgvLdr.Visible = True
 
         frm.Show()
@@ -598,11 +602,11 @@ Partial Public Class LadderControl
         End If
 
 
-        For IdxLd = CllValIni.Row2 + 1 To CllValFin.Row2 - 1
+        For IdxLd = MenuCableadoL.UpperRow + 1 To MenuCableadoL.LowerRow - 1
             Cll = LadderGrid.Item(MenuCableadoL.Column, IdxLd).Tag
             Cll.Valor = E_DrawAs._Ninguno
             LadderGrid.Item(MenuCableadoL.Column, IdxLd).Tag = Cll
-            sLdr.Item(CllValIni.Column, IdxLd).DrawAs = E_DrawAs._Ninguno
+            sLdr.Item(CllValIni.Column, Cll.Row2).DrawAs = E_DrawAs._Ninguno
             Dibu(LadderGrid.Item(MenuCableadoL.Column, IdxLd))
         Next
 
@@ -652,11 +656,11 @@ Partial Public Class LadderControl
         End If
 
 
-        For IdxLd = CllValIni.Row2 + 1 To CllValFin.Row2 - 1
+        For IdxLd = MenuCableadoH.UpperRow + 1 To MenuCableadoH.LowerRow - 1
             Cll = LadderGrid.Item(MenuCableadoH.Column, IdxLd).Tag
             Cll.Valor = E_DrawAs._Ninguno
             LadderGrid.Item(MenuCableadoH.Column, IdxLd).Tag = Cll
-            sLdr.Item(CllValIni.Column, IdxLd).DrawAs = E_DrawAs._Ninguno
+            sLdr.Item(CllValIni.Column, Cll.Row2).DrawAs = E_DrawAs._Ninguno
             Dibu(LadderGrid.Item(MenuCableadoH.Column, IdxLd))
         Next
 
