@@ -479,6 +479,7 @@ Partial Public Class LadderControl
                     LadderGrid.Rows(_mouseState.Row).Cells(_mouseState.Col - 2).Tag = LnkCll
                     LdrNet.Item(LnkCll.Column, LnkCll.Row2) = LdrObj
                     IsOK = True
+                    Dibu(LadderGrid.Item(_mouseState.Col - 2, _mouseState.Row))   'To draw
                     Goto_CellXY_From_BlkXY(LnkCll.Column, LnkCll.Row2, LnkCll.NumBlk)
                 End If
             End If
