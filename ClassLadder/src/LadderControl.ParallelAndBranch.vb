@@ -227,6 +227,7 @@ Partial Public Class LadderControl
                                     Ldr.Item(2, k).DrawAs = E_DrawAs.CornerUp
                                     ' The symbol in the row above is changed so it continues down
                                     ' into the new corner.
+                                    If k > 0 Then
                                     Select Case Ldr.Item(2, k - 1).DrawAs
                                         Case E_DrawAs.CornerDown
                                             Ldr.Item(2, k - 1).DrawAs = E_DrawAs.TeeDown
@@ -249,6 +250,7 @@ Partial Public Class LadderControl
 
 
                                     End Select
+                                    End If
 
                             End Select
 
@@ -317,6 +319,9 @@ Partial Public Class LadderControl
         ' stored.
         If (_CellEvt.X And &H1) = 1 Then
             _cellLink = CType(LadderGrid(_CellEvt.X, _CellEvt.Y).Tag, CellLink)
+            If _cellLink.NumBlk < 0 Or _cellLink.NumBlk >= Networks.Count Then
+                Exit Sub
+            End If
             Dim Ldr As s_LdrNet
             Ldr = Networks(_cellLink.NumBlk)
 
@@ -365,6 +370,7 @@ Partial Public Class LadderControl
                     ' row 0 at grid row 10 and Alto going from 3 to 4 inserts at grid row 13.
                     If FilasLlenas >= Ldr.Alto Then
                         Ldr.Alto += 1
+                        SrcY = Ldr.Alto - 1
 
                         ' This is the grid row of network row 0.
                         Y_UpperFreeSpace = BlockToGridCoordinates(Ldr.Ancho - 1, 0, _cellLink.NumBlk).Y
