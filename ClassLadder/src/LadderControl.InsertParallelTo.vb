@@ -576,9 +576,6 @@ Partial Public Class LadderControl
             Exit Sub
         End If
 
-        '-- guarda UNDO
-        SetUndoItm(Me._cellLink.NumBlk)
-
         ' The new block starts as _ADD with two "???" arguments. ArgToDraw = 2 matches that count.
         NewObj = New s_LdrObj
         NewObj.Args = New List(Of String)
