@@ -277,6 +277,7 @@ Partial Public Class LadderControl
         cmdInsRight.Enabled = False
         cmdInsParallel.Enabled = False
         cmdInsBlk.Enabled = False
+        mnInsBloque.Enabled = False
         cmdInsDelete.Enabled = False
         cmdInsInfo.Enabled = False
         cmdInsModificar.Enabled = False
@@ -410,7 +411,7 @@ Partial Public Class LadderControl
         Dim ret As Boolean = False
 
         ' A walk past the left edge ends as not joined.
-        If Xi < 0 Then Return False
+        If Xi < 0 Or Xi >= LadderGrid.ColumnCount Or Yi >= LadderGrid.RowCount Then Return False
         CXY = LadderGrid(Xi, Yi).Tag
         If Cells.Count > 0 Then
             If CXY.Column = _cellLink.Column Then
