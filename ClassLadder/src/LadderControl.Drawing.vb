@@ -444,11 +444,11 @@ Partial Public Class LadderControl
 
         Dx = LadderGrid.Columns(Dx).Tag.ColStartX
 
-        ' X is this column's start, plus the row-header width and the hidden part of the first
-        ' visible column, less that first column's start. With starts 300 and 200, row headers 40
-        ' and 15 hidden, X = 300 + 40 + 15 - 200 = 155.
+        ' X is this column's start, plus the row-header width, less the hidden part of the first
+        ' visible column and that first column's start. With starts 300 and 200, row headers 40
+        ' and 15 hidden, X = 300 + 40 - 15 - 200 = 125.
         Param.CellLocationX = ColLnk.ColStartX +
-            LadderGrid.RowHeadersWidth +
+            LadderGrid.RowHeadersWidth -
             LadderGrid.FirstDisplayedScrollingColumnHiddenWidth - Dx
 
         ' Y counts every row from the first displayed one down as this cell's height. With height
@@ -461,6 +461,7 @@ Partial Public Class LadderControl
         Param.Cell = Cell
 
         _cellBitmap = New Bitmap(Cell.Size.Width, Cell.Size.Height)
+        If Param.Grf IsNot Nothing Then Param.Grf.Dispose()
         Param.Grf = Graphics.FromImage(_cellBitmap)
         Param.Grf.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
