@@ -199,7 +199,9 @@ Partial Public Class LadderControl
                         C2.Valor = E_DrawAs.TeeUp
                 End Select
                 LadderGrid.Item(R.ColDesp_R + 1, J).Tag = C2
-                objdelRung.Item(C2.Column, C2.Row2).DrawAs = C2.Valor
+                If C2.Column >= 0 And C2.Row2 >= 0 Then
+                    objdelRung.Item(C2.Column, C2.Row2).DrawAs = C2.Valor
+                End If
 
             Else 'Aquí va lo mismo a la inversa
                 Select Case C2.Valor
