@@ -63,14 +63,14 @@ Partial Public Class LadderControl
                 If Xa > Xo Then Result = DescablearEnBLK(Xa, Ya - 1, Xa, Ya, nBlk, OrgW)
             Case E_DrawAs.Contact
                 Obj.DrawAs = E_DrawAs._Ninguno
-                If Ya > Yo Then
+                If Xa > Xo Then
                     Result = DescablearEnBLK(Xa + 1, Ya, Xa, Ya, nBlk, OrgW)
                 Else
                     Result = DescablearEnBLK(Xa - 1, Ya, Xa, Ya, nBlk, OrgW)
                 End If
             Case E_DrawAs.HorizontalLine
                 Obj.DrawAs = E_DrawAs._Ninguno
-                If Ya > Yo Then
+                If Xa > Xo Then
                     Result = DescablearEnBLK(Xa + 1, Ya, Xa, Ya, nBlk, OrgW)
                 Else
                     Result = DescablearEnBLK(Xa - 1, Ya, Xa, Ya, nBlk, OrgW)
