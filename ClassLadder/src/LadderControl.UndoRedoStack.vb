@@ -62,6 +62,7 @@ Partial Public Class LadderControl
         ' with the list.
         LDRNetAux = New s_LdrNet
         ' NumBlk must be a valid index into Networks or this throws.
+        If uStk.NumBlk < Networks.Count Then
         LDRNet = Networks.Item(uStk.NumBlk)
         LDRNetAux.Alto = LDRNet.Alto
         LDRNetAux.Ancho = LDRNet.Ancho
@@ -75,6 +76,7 @@ Partial Public Class LadderControl
                 LDRNetAux.Item(col, fila) = CloneBlkItm(Networks.Item(uStk.NumBlk).Item(col, fila))
             Next
         Next
+        End If
 
         '-------------Ejecutar el REDO
         LDRNet = New s_LdrNet
@@ -89,10 +91,9 @@ Partial Public Class LadderControl
 
             Case e_UndoType.RestoreBlock
                 ' The inverse of RestoreBlock is recorded as DeleteBlock, and the stored network
-                ' replaces the one at that index.
+                ' is inserted at that index.
                 SetUndo(e_UndoType.DeleteBlock, LDRNetAux, uStk.NumBlk)
                 LDRNetAux = CType(uStk.Obj, s_LdrNet)
-                Networks.RemoveAt(uStk.NumBlk)
                 Networks.Insert(uStk.NumBlk, LDRNetAux)
             Case e_UndoType.DeleteBlock
                 ' The inverse of a delete is RestoreBlock, holding the copy taken above; the block
@@ -305,10 +306,12 @@ Partial Public Class LadderControl
         If str.StartsWith("[LDR-2]") Then
             Dim tipo As s_LdrObj
             Dim stk As String()
-            ' Splits only on CRLF. Text without a second CRLF-separated line makes stk(1) out of
-            ' range, and a non-numeric second line makes CInt throw.
-            stk = Split(str, vbCrLf)
-            tipo.Tipo = CInt(stk(1))
+            Dim numTipo As Integer
+            ' Splits on CRLF or LF. Text without a second line, or with a non-numeric second
+            ' line, is not a ladder object.
+            stk = str.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+            If stk.Length < 2 OrElse Not Integer.TryParse(stk(1).Trim(), numTipo) Then Return e_ObjTyp.NO_LDR
+            tipo.Tipo = numTipo
             ' Salida is tested before Entrada, so an object carrying both flags counts as an
             ' output.
             If (tipo.Tipo And e_LdrObjTyp.Salida) = e_LdrObjTyp.Salida Then Return e_ObjTyp.Out_Obj

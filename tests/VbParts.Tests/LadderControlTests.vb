@@ -268,6 +268,10 @@ Public Class LadderControlTests
                                    End Sub)
         L.SeleccionarCelda(New Point(1, 1))
         L.cmdInsNetAbove.PerformClick()
+        ' Undone and done again, the new network comes back in its place.
+        L._Undo()
+        L._Redo()
+        Assert.Equal({"Antes", "Net_1"}, L.Blocks.Select(Function(N) N.Nombre))
         Answer(Of FormNuevoBloque)(Sub(F)
                                        F.txtNombre.Text = "Despues"
                                        F.cmdAceptar.PerformClick()
