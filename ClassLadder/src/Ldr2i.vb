@@ -303,7 +303,7 @@ Public Class Ldr2i
       Nd = _EndNode(k)
       UpdateTag(Nd)
       Nnd = Nd.Tag
-      S = "" : B = ""
+      S = "" : B = "" : sn = 1
 
       If Nnd.NoVar Then
         ' A leading "nul" produces no instruction, so the sector label waits for the first output
@@ -401,6 +401,9 @@ Public Class Ldr2i
             _InstNeutra = True
           Case Else
             ' instrucciones normales restantes 
+            Fragmento = Nnd.DrawStyle.ToString
+            If Fragmento.StartsWith("_") Then Fragmento = Fragmento.Substring(1)
+            B &= Fragmento
         End Select
         If Nnd.Args.Count > 0 Then B &= " " & Nnd.Args(0)
         For i As Integer = 1 To Nnd.Args.Count - sn
@@ -583,19 +586,19 @@ Public Class Ldr2i
     _Code = ""
     For n As Integer = 0 To A.Length - 3
       If A(n).StartsWith("LD") And A(n + 1).StartsWith("LD") And A(n + 2).StartsWith("ORP") Then
-        A(n + 2) = "" : A(n + 1) = A(n + 1).Replace("LD", "OR")
+        A(n + 2) = "" : A(n + 1) = "OR" & A(n + 1).Substring(2)
       End If
       If A(n).StartsWith("LD") And A(n + 1).StartsWith("LDN") And A(n + 2).StartsWith("ORP") Then
-        A(n + 2) = "" : A(n + 1) = A(n + 1).Replace("LD", "ORN")
+        A(n + 2) = "" : A(n + 1) = "ORN" & A(n + 1).Substring(3)
       End If
       If A(n).StartsWith("LD") And A(n + 1).StartsWith("LDT") And A(n + 2).StartsWith("ORP") Then
-        A(n + 2) = "" : A(n + 1) = A(n + 1).Replace("LD", "ORT")
+        A(n + 2) = "" : A(n + 1) = "ORT" & A(n + 1).Substring(3)
       End If
       If A(n).StartsWith("LDN") And A(n + 1).StartsWith("LD") And A(n + 2).StartsWith("ORP") Then
-        A(n + 2) = "" : A(n + 1) = A(n + 1).Replace("LD", "OR")
+        A(n + 2) = "" : A(n + 1) = "OR" & A(n + 1).Substring(2)
       End If
       If A(n).StartsWith("LD") And A(n + 1).StartsWith("ORP") Then
-        A(n + 1) = "" : A(n) = A(n).Replace("LD", "OR")
+        A(n + 1) = "" : A(n) = "OR" & A(n).Substring(2)
       End If
     Next
     For n As Integer = 0 To A.Length - 1

@@ -75,6 +75,36 @@ Public Class LadderTests
     End Sub
 
     <Fact>
+    Public Sub Comparison_TranslatedWithItsName_AndBlockTextUnpacked()
+        Dim C As New CompilaCPx.Compila("es-AR")
+        Assert.True(C.LoadDescriptor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")))
+        Assert.True(C.EquAdd("Cuenta = v0¨int¨¨0¨-1¨-16777216¨0¨"))
+        Assert.True(C.EquAdd("Motor = q0.1¨bool¨¨0¨-1¨-16777216¨0¨"))
+        Using F As New Form
+            Dim L As New Ladder
+            F.Controls.Add(L)
+            L.SetCompila(C)
+            F.Show()
+            ' Block B1: output ST Motor fed by the comparison Cuenta = 5 (_EQ, style 15).
+            Dim T As String = "<type:ldr>" & vbNewLine &
+                String.Join(vbNewLine, {"{}" & vbTab & "1" & vbTab & "B1" & vbTab & "arranque" & vbTab & "0" & vbTab & "0" & vbTab & "0",
+                                        "{1}" & vbTab & "2" & vbTab & "Motor" & vbTab & "3" & vbTab & "0" & vbTab & "1" & vbTab & "Motor",
+                                        "{2}" & vbTab & "3" & vbTab & "x" & vbTab & "15" & vbTab & "0" & vbTab & "2" & vbTab & "Cuenta" & vbTab & "5"}) & vbNewLine
+            L.Desempaqutar(T)
+            Assert.Equal({"B1 EQ Cuenta, 5", "ST Motor"}, L.LDR_a_IL().Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries))
+        End Using
+        ' A pasted block whose second output hangs from the root, and a "nul" placeholder that
+        ' keeps its NoVar mark.
+        Dim N As TreeNode = New PackLadder(New TreeView).DesempaquetaRama(String.Join(vbNewLine,
+            {"{}" & vbTab & "1" & vbTab & "B1" & vbTab & "x" & vbTab & "0" & vbTab & "0" & vbTab & "0",
+             "{1}" & vbTab & "2" & vbTab & "Motor" & vbTab & "3" & vbTab & "0" & vbTab & "1" & vbTab & "Motor",
+             "{2}" & vbTab & "3" & vbTab & "nul" & vbTab & "1" & vbTab & "-1" & vbTab & "0",
+             "{1}" & vbTab & "4" & vbTab & "Luz" & vbTab & "3" & vbTab & "0" & vbTab & "1" & vbTab & "Luz"}))
+        Assert.Equal(2, N.Nodes.Count)
+        Assert.True(CType(N.Nodes(0).Nodes(0).Tag, Ladder.S_NodeTag).NoVar)
+    End Sub
+
+    <Fact>
     Public Sub ADrawingThatFails_LeavesLaterRedrawsRunning()
         Dim C As New CompilaCPx.Compila("es-AR")
         Assert.True(C.LoadDescriptor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CP121_ROM_276.dsc")))
