@@ -472,6 +472,7 @@ Public Class PackLadder
                     ' Parents are found by Name, and the first match wins. Names must
                     ' therefore be unique within the branch, as RenumerarNombres makes them.
                     Nodos = NodoBase.Nodes.Find(s, True)
+                    If Nodos.Length = 0 AndAlso s = NodoBase.Name Then Nodos = New TreeNode() {NodoBase}
                     If Nodos.Length = 0 Then Throw New ApplicationException("Nodo no hallado")
                     NodoAct = Nodos(0)
                 End If
@@ -481,7 +482,7 @@ Public Class PackLadder
                 NodoAct.Nodes.Item(j).Name = vv(1)
                 Tag.Args = New List(Of String)
                 Tag.DrawStyle = CInt(vv(3))
-                If vv(7) = "" Then
+                If vv(4) = "" Then
                     Tag.NoVar = False
                 Else
                     Tag.NoVar = CBool(vv(4))
