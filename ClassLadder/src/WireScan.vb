@@ -69,6 +69,7 @@ Public Class WireScan
         Nodos = New Generic.List(Of s_Nodo)
         RowStart = CellFrom.RowIndex
         Hallado = False
+        MaxY = 0
 
         With GetClosedSize
 
@@ -236,6 +237,9 @@ Public Class WireScan
                                 _Nodo = Nodos.Item(Y)
                                 Nodos.RemoveAt(Y)
                                 LNK = CType(DGV.Item(_Nodo.Column, _Nodo.Row).Tag, LadderControl.CellLink)
+                                X = _Nodo.Column
+                                Y = _Nodo.Row
+                                MaxY = Y
 
                                 Select Case _Nodo.Direction
 
