@@ -409,7 +409,7 @@ Partial Public Class Compila
         Code.Lin = Code.Lin.Trim
         If OnLbl Then
             ' A labelled line must hold a space or tab after the label.
-            i = Code.Lin.IndexOf(" ")
+            i = Code.Lin.IndexOfAny(New Char() {" "c, ControlChars.Tab})
             If i < 0 Then i = Code.Lin.IndexOf(vbTab)
             Str = Code.Lin.Substring(0, i)
             Txt = Code.Lin.Substring(i + 1)
