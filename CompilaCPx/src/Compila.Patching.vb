@@ -90,7 +90,7 @@ Partial Public Class Compila
 							Dim vl As Integer
 							If dicDef.TryGetValue(k(0).ToLower, vl) Then
 								vl = lf.Item(vl)
-							ElseIf IsNumeric(k(0)) Then
+							ElseIf IsNumeric(k(0)) OrElse IsHexNum(k(0)) Then
 								vl = CInt("&h" & k(0))
 							Else
 								' An operand that is neither a defined name nor numeric skips the
@@ -140,14 +140,14 @@ Partial Public Class Compila
 								If IsInternalVar(v(c)) Then
 									tmpVL.Add(ReplaceOPs(v(c)))
 								Else
-									If IsNumeric(v(c)) Then
+									If IsNumeric(v(c)) OrElse (IsHexNum(v(c)) AndAlso dicDef.ContainsKey(v(c).ToLower) = False) Then
 										tmpVL.Add(CInt("&h" & v(c)))
 									Else
 										Dim vl As Integer
 										If dicDef.TryGetValue(v(c).ToLower, vl) Then
 											tmpVL.Add(lf.Item(vl))
 										Else
-											' An operand that is no section name, not IsNumeric
+											' An operand that is no section name, not numeric or hex
 											' and not yet defined counts as 0, with no error.
 											tmpVL.Add(0)
 										End If
@@ -272,14 +272,22 @@ Partial Public Class Compila
 		Select Case VN.ToLower
 			' Names listed here resolve through ReplaceOPs in assignment lines; any other name is
 			' looked up among assignment names.
-			Case "zcode", "zcoms", "zexpmb", "zexppa", "zexpse", "zgsm", "zints", "zmenu", "zqei", "zres2", "zaltfnc", "zres3", "zres4", "zres5", "zres6", "zres7", "zres8", "zres9", "ztaccu", "zxhead"
+			Case "zcode", "zcoms", "zexpmb", "zexppa", "zexpse", "zres1", "zgsm", "zints", "zmenu", "zqei", "zres2", "zaltfnc", "zres3", "zanalconf", "zres4", "zres5", "zres6", "zres7", "zres8", "zres9", "ztaccu", "zxhead"
 				Return True
-			Case "szcode", "szcoms", "szexpmb", "szexppa", "szexpse", "szgsm", "szints", "szmenu", "szqei", "szres2", "szaltfnc", "szres3", "szres4", "szres5", "szres6", "szres7", "szres8", "szres9", "sztaccu", "szxhead"
+			Case "szcode", "szcoms", "szexpmb", "szexppa", "szexpse", "szres1", "szgsm", "szints", "szmenu", "szqei", "szres2", "szaltfnc", "szres3", "szanalconf", "szres4", "szres5", "szres6", "szres7", "szres8", "szres9", "sztaccu", "szxhead"
 				Return True
 			Case Else
 				Return False
 		End Select
 
+	End Function
+
+	Private Function IsHexNum(S As String) As Boolean
+		If S = "" Then Return False
+		For Each ch As Char In S
+			If Uri.IsHexDigit(ch) = False Then Return False
+		Next
+		Return True
 	End Function
 
 	''' <summary>
