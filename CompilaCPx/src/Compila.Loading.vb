@@ -79,6 +79,7 @@ Partial Public Class Compila
         INIFUENTE.IniFile = Arch
 
         fl = New StreamReader(Arch, System.Text.Encoding.Default)
+        Try
 
         Modo = 0
         cntch = 0
@@ -436,7 +437,9 @@ Partial Public Class Compila
                     End Select
             End Select
         Loop
-        fl.Close()
+        Finally
+            fl.Close()
+        End Try
 
         INIFUENTE = Nothing
         ' The collected IO bytes become the data-memory expression; with no IO section the list is
@@ -514,7 +517,7 @@ Partial Public Class Compila
         O = Tb + T + CStr(InstCnt.Item(0))
 
 
-        For J = 0 To InstCnt.Count - 1
+        For J = 1 To InstCnt.Count - 1
             ' The tab count depends on name length (under 4: three, 4 to 7: two, over 7: one) to
             ' line up the counts in one column.
             Tb = InsNames.Item(J).ToString
