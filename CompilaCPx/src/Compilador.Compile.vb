@@ -40,12 +40,13 @@ Partial Public Class Compila
 		RaiseEvent MsgCmpl(Language.GetString("vb_recavandoDatos"))
 		Fname = Desc.ParaCmpl.ModeloPLC & ", BIOS " & Desc.ParaCmpl.BIOS.ToString
 		RaiseEvent MsgCmpl(" " & Fname)
-		RaiseEvent MsgCmpl(" " & Localization.Fuente.Length.ToString & Language.GetString("vb_lineas"))
 		If IsNothing(Localization.Fuente) Then Return False
+		RaiseEvent MsgCmpl(" " & Localization.Fuente.Length.ToString & Language.GetString("vb_lineas"))
 
 		' The listing is written to cmpl.dbg beside the source and is overwritten on each compile.
 		Fname = Path.GetDirectoryName(Localization.ArchivoFuente) & "\cmpl.dbg"
 		DbgStrm = New StreamWriter(Fname, False, Encoding.Default)
+		Try
 		DbgStrm.WriteLine(Now.ToString)
 		DbgStrm.WriteLine("PLC: " & Desc.ParaCmpl.ModeloPLC & "   ROM: " & Desc.ParaCmpl.BIOS.ToString)
 		DbgStrm.WriteLine("")
@@ -99,7 +100,7 @@ Partial Public Class Compila
 			' directive appears more than once, the last one wins.
 			If dato(0).StartsWith("#") Then
 				If dato(0).ToLower = "#patchme" Then
-					PatFile = dato(1)
+					If dato.Length > 1 Then PatFile = dato(1)
 					Continue For
 				End If
 			End If
@@ -1008,6 +1009,7 @@ Partial Public Class Compila
 				' The size is taken before the save result is checked.
 				_PrgTamFinal = CP22x.PRG_bin.Length
 				If Not rto Then
+					Localization.Esta_Compilado = False
 					UltimoError.Msg = CP22x.LastErr
 					RaiseEvent MsgCmpl(CP22x.LastErr)
 					Return False
@@ -1038,5 +1040,8 @@ Partial Public Class Compila
 			Return False
 		End If
 		Return True
+		Finally
+			DbgStrm.Close()
+		End Try
 	End Function
 End Class
