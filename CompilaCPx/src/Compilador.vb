@@ -199,10 +199,14 @@ Partial Public Class Compila
                     Continue For
                 End If
             Next
+            Dim TallasIni As New List(Of Integer)(MaxTallas)
+            Dim MsgIni As String = R.Msg
             ' Each stored key is used as a template and rebuilt from the actual arguments. The
             ' first rebuilt signature found in SubInstr wins, so dictionary key order decides
             ' between several fitting forms.
             For Each str As String In Inst.SubInstr.Keys
+                MaxTallas = New List(Of Integer)(TallasIni)
+                R.Msg = MsgIni
                 str = str.ToUpper
                 Dim Args() As String = Split(str, "__")
                 Args = Split(Args(1), ",")
@@ -313,7 +317,7 @@ Partial Public Class Compila
                         Dim k As Integer
                         For k = 0 To MaxTallas.Count - 1
                             ' Only constants get a new byte count. Talla is set to match that
-                            ' count: 1 gives NOINDICA, 2 gives INT and 4 gives LNG.
+                            ' count: 1 gives NOINDICA, 2 gives INT and 4 gives LNG, or keeps SNG for a real.
                             If MaxTallas(k) > 0 Then
                                 Dim eq As Modelo_EQU = R.EQs(k)
                                 eq.NumBytes = MaxTallas(k)
@@ -323,7 +327,7 @@ Partial Public Class Compila
                                     Case 2
                                         eq.Talla = E_Talla.INT
                                     Case 4
-                                        eq.Talla = E_Talla.LNG
+                                        If eq.Talla <> E_Talla.SNG Then eq.Talla = E_Talla.LNG
                                 End Select
                                 R.EQs(k) = eq
                             End If
@@ -333,6 +337,7 @@ Partial Public Class Compila
                 End If
             Next
             'no encajan los argumentos 
+            R.Msg = MsgIni
             Return R
         End If
         Return R
