@@ -430,15 +430,15 @@ Partial Public Class Compila
                     EQ.Area = CType(Vr.Area, ClassEQU.ClassEQU.Area_de_EQU)
                     FA = EQ.Area
                     Select Case FA
-                        Case ClassEQU.ClassEQU.Area_de_EQU.V : EQ.DirecAbs = Desc.OffsetAreaV : EQ.IEC_Name = "v" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.M : EQ.DirecAbs = Desc.OffsetAreaM : EQ.IEC_Name = "m" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.I : EQ.DirecAbs = Desc.OffsetAreaI : EQ.IEC_Name = "i" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.Q : EQ.DirecAbs = Desc.OffsetAreaQ : EQ.IEC_Name = "q" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.AI : EQ.DirecAbs = Desc.OffsetAreaAI : EQ.IEC_Name = "ai" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.AQ : EQ.DirecAbs = Desc.OffsetAreaAQ : EQ.IEC_Name = "aq" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.SM : EQ.DirecAbs = Desc.OffsetAreaSM : EQ.IEC_Name = "sm" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.TP : EQ.DirecAbs = Desc.OffsetAreaTP : EQ.IEC_Name = "tp" & EQ.Direc.ToString
-                        Case ClassEQU.ClassEQU.Area_de_EQU.CT : EQ.DirecAbs = Desc.OffsetAreaCT : EQ.IEC_Name = "ct" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.V : EQ.DirecAbs = Desc.OffsetAreaV + EQ.Direc : EQ.IEC_Name = "v" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.M : EQ.DirecAbs = Desc.OffsetAreaM + EQ.Direc : EQ.IEC_Name = "m" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.I : EQ.DirecAbs = Desc.OffsetAreaI + EQ.Direc : EQ.IEC_Name = "i" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.Q : EQ.DirecAbs = Desc.OffsetAreaQ + EQ.Direc : EQ.IEC_Name = "q" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.AI : EQ.DirecAbs = Desc.OffsetAreaAI + EQ.Direc : EQ.IEC_Name = "ai" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.AQ : EQ.DirecAbs = Desc.OffsetAreaAQ + EQ.Direc : EQ.IEC_Name = "aq" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.SM : EQ.DirecAbs = Desc.OffsetAreaSM + EQ.Direc : EQ.IEC_Name = "sm" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.TP : EQ.DirecAbs = Desc.OffsetAreaTP + EQ.Direc : EQ.IEC_Name = "tp" & EQ.Direc.ToString
+                        Case ClassEQU.ClassEQU.Area_de_EQU.CT : EQ.DirecAbs = Desc.OffsetAreaCT + EQ.Direc : EQ.IEC_Name = "ct" & EQ.Direc.ToString
                     End Select
                     EQ.DecFlt = Vr.Decimals
                     ' The description follows the UI language. en-US and es-ES pick their own
@@ -477,7 +477,7 @@ Partial Public Class Compila
                     ' NumBytes is 2 for both boolean and word variables, whatever Talla says.
                     EQ.NumBytes = 2
                     EQ.Sensor = ""
-                    EQ.Valor = 0
+                    EQ.Valor = EQ.Direc
                     EQ.Ver_B_color = Vr.ColorBack
                     EQ.Ver_F_color = Vr.ColorFront
                     EQ.Ver_como = CType(Vr.ViewAs, ClassEQU.ClassEQU.e_Ver_como)
