@@ -128,7 +128,7 @@ Public Class MnStr
             Dim i As Integer
             Dim pss As Boolean = False
             For i = 0 To LC.Items.Count - 1
-                If LC.Items.Item(i).Level <> "TODOS" Then
+                If LC.Items.Item(i).Level = "SUPERVISOR" Or LC.Items.Item(i).Level = "ADMINISTRADOR" Or LC.Items.Item(i).Level = "ADMIN" Then
                     pss = True
                 End If
             Next
@@ -393,7 +393,7 @@ Public Class MnStr
         Dim item As MnStr.S_MenuItem
         'tiene ki computar primero si hay passw..xki si se kiere ypasar..el sist lo detecta cuando se va a mirar el msg0
         For iit = 0 To LC.Items.Count - 1
-            If LC.Items.Item(iit).Level <> "TODOS" Then
+            If LC.Items.Item(iit).Level = "SUPERVISOR" Or LC.Items.Item(iit).Level = "ADMINISTRADOR" Or LC.Items.Item(iit).Level = "ADMIN" Then
                 MENU.WPass = 1
                 item.Msg = "PASSW"
                 item.Level = "TODOS"
@@ -659,7 +659,7 @@ Public Class MnStr
         BwEQ = BuscaEQ(Mi.Var)
         ' A failure returns at once: entries added so far stay in the lists and the header count
         ' is not written.
-        If IsNothing(BwEQ) Or LC.EQU.IndexOf(BwEQ) < 0 And LC.EQU.IndexOfFx(BwEQ) Then
+        If IsNothing(BwEQ) Or LC.EQU.IndexOf(BwEQ) < 0 And LC.EQU.IndexOfFx(BwEQ) < 0 Then
             LC.UltimoError = "variable no hallada: " & Mi.Var
             Return False
         End If
@@ -742,7 +742,7 @@ sigue:
         Dim BwEQ As ClassEQU.ClassEQU.Modelo_EQU
 
         BwEQ = BuscaEQ(Mi.Var)
-        If IsNothing(BwEQ) Or LC.EQU.IndexOf(BwEQ) < 0 And LC.EQU.IndexOfFx(BwEQ) Then
+        If IsNothing(BwEQ) Or LC.EQU.IndexOf(BwEQ) < 0 And LC.EQU.IndexOfFx(BwEQ) < 0 Then
             LC.UltimoError = "variable no hallada: " & Mi.Var
             Return False
         End If
@@ -758,13 +758,17 @@ sigue:
                 Else
                     Tcmp.MaxVal = CShort(Mi.MaxVal)
                 End If
+                Tcmp.MinVal = CInt(Mi.MinVal)
                 Tcmp.vSize = e_vSize.int_16
             Case ClassEQU.ClassEQU.E_Talla.int_32 'lint
                 Tcmp.MaxVal = CInt(Mi.MaxVal)
+                Tcmp.MinVal = CInt(Mi.MinVal)
                 Tcmp.vSize = e_vSize.int_32
             Case ClassEQU.ClassEQU.E_Talla.flt 'float
                 EBt = BitConverter.GetBytes(CType(Mi.MaxVal, Single))
                 Tcmp.MaxVal = BitConverter.ToInt32(EBt, 0)
+                EBt = BitConverter.GetBytes(CType(Mi.MinVal, Single))
+                Tcmp.MinVal = BitConverter.ToInt32(EBt, 0)
                 Tcmp.vSize = e_vSize.flt
         End Select
 
@@ -784,7 +788,7 @@ sigue:
         Dim sz As Byte()
         Dim item As MnStr.S_MenuItem
         For iit = 0 To LC.Items.Count - 1
-            If LC.Items.Item(iit).Level <> "TODOS" Then
+            If LC.Items.Item(iit).Level = "SUPERVISOR" Or LC.Items.Item(iit).Level = "ADMINISTRADOR" Or LC.Items.Item(iit).Level = "ADMIN" Then
                 MENU.WPass = 1
                 If (LC.MnFlgs And e_FlagsMenu.LCD) = e_FlagsMenu.LCD Then
                     item.Msg = "PASSWORD"

@@ -47,6 +47,13 @@ Public Class MnStrTests
         Assert.Equal("SUPERVISOR", R.Item(1).Level)
         Assert.Equal("Alarma", R.Item(1).Var)
         Assert.Equal(4321, R.PassAdmin)
+
+        ' An item for everyone, as an English project stores it, asks for no password.
+        Dim E = Menu(New EQU)
+        E.AddItem("TEMPERATURA" & vbTab & "EVERYONE" & vbTab & "Consigna" & vbTab & "300")
+        Assert.True(E.Compila())
+        Assert.Equal(2, BitConverter.ToUInt16(E.CompiledMenuBytes, 4))
+        Assert.Equal(0, BitConverter.ToInt16(E.CompiledMenuBytes, 6))
     End Sub
 
     <Fact>
