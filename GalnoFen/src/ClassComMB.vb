@@ -393,9 +393,9 @@ Public Class ClsExp_S
         Dim Sal = New List(Of Byte)
         Dim B As s_IO_Bin
 
-        ' _ExpCount is the cached value, so callers must refresh it through Count, IO_Exps or
-        ' UnpackFile first. CompileIOHex does this by calling Count before this.
-        If _ExpCount = 0 Then Return Nothing
+        ' The count is refreshed here through Count, so entries set through the indexer are
+        ' included.
+        If Count = 0 Then Return Nothing
         ' Header of two bytes, the entry count and 0. Each entry then adds 24 bytes in the order
         ' of s_IO_Bin, so two entries give 2 + 48 = 50 bytes.
         Sal.Add(Count)
@@ -549,6 +549,9 @@ Public Class ClsExp_S
             ExpS(_ExpCount) = Campos
             _ExpCount += 1
         Next
+        For i = _ExpCount To ExpS.Length - 1
+            ExpS(i).Name = ""
+        Next
     End Sub
 #End Region
 End Class
@@ -565,7 +568,7 @@ Public Class RegionFoldingStrategy
             Dim ll As Integer = document.TextLength
             Dim o As Integer = lineSegment.Offset
             Dim c As Char
-            While o < ll AndAlso (document.GetCharAt(o) = " "c OrElse c = vbTab)
+            While o < ll AndAlso (document.GetCharAt(o) = " "c OrElse document.GetCharAt(o) = ControlChars.Tab)
                 o += 1
             End While
             ' Only blank text running to the end of the document stops the scan early.
