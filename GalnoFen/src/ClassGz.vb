@@ -32,6 +32,7 @@ Public Class ClassGZ
             OutGzFile = Gz.Path + Gz.Name + ".gz"
         End If
         PathPack = PackFiles(FolderToCompress)
+        If PathPack = "" Then Return ""
         SourceFileInfo = New IO.FileInfo(PathPack)
         Streamed = SourceFileInfo.OpenRead
         Using (Streamed)
@@ -170,6 +171,7 @@ Public Class ClassGZ
 
         fn = My.Computer.FileSystem.SpecialDirectories.Temp + "\"
         Dim fs As FileStream = New FileStream(fn + "pck.tmp", FileMode.Create)
+        Try
 
         fs.Write(Buff, 0, 8)
         Tsize = 8
@@ -183,9 +185,12 @@ Public Class ClassGZ
         For i = 0 To Files.Length - 1
             fileInf = New FileInfo(Files(i))
             filedata = fileInf.OpenRead
-            ReDim Buff(CInt(fileInf.Length - 1))
-            filedata.Read(Buff, 0, CInt(fileInf.Length))
-            filedata.Close()
+            Try
+                ReDim Buff(CInt(fileInf.Length - 1))
+                filedata.Read(Buff, 0, CInt(fileInf.Length))
+            Finally
+                filedata.Close()
+            End Try
             fs.Write(Buff, 0, CInt(fileInf.Length))
             Tsize = Tsize + fileInf.Length
             Data = Data + "file=" + IO.Path.GetFileName(Files(i)) + vbCrLf
@@ -200,7 +205,9 @@ Public Class ClassGZ
         fs.Position = 0
         Buff = BitConverter.GetBytes(Tsize)
         fs.Write(Buff, 0, Buff.Length)
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
 
         Return fn + "pck.tmp"
     End Function
@@ -217,6 +224,7 @@ Public Class ClassGZ
 
         fn = My.Computer.FileSystem.SpecialDirectories.Temp + "\"
         Dim fs As FileStream = New FileStream(fn + "pck.tmp", FileMode.Create)
+        Try
 
         fs.Write(Buff, 0, 8)
         Tsize = 8
@@ -228,9 +236,12 @@ Public Class ClassGZ
         Dim fileInf As FileInfo
         fileInf = New FileInfo(Path)
         Streamed = fileInf.OpenRead
-        ReDim Buff(CInt(fileInf.Length - 1))
-        Streamed.Read(Buff, 0, CInt(fileInf.Length))
-        Streamed.Close()
+        Try
+            ReDim Buff(CInt(fileInf.Length - 1))
+            Streamed.Read(Buff, 0, CInt(fileInf.Length))
+        Finally
+            Streamed.Close()
+        End Try
         fs.Write(Buff, 0, CInt(fileInf.Length))
         Tsize = Tsize + fileInf.Length
         Data = Data + "file=" + IO.Path.GetFileName(Path) + vbCrLf
@@ -244,7 +255,9 @@ Public Class ClassGZ
         fs.Position = 0
         Buff = BitConverter.GetBytes(Tsize)
         fs.Write(Buff, 0, Buff.Length)
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
 
         Return fn + "pck.tmp"
     End Function
@@ -254,6 +267,7 @@ Public Class ClassGZ
         Dim Buff(7) As Byte
         If Not PathOut.EndsWith("\") Then PathOut = PathOut + "\"
         Dim fs As Stream = File.OpenRead(PathIn)
+        Try
 
         fs.Read(Buff, 0, 8)
         Dim HSize As Long = BitConverter.ToInt64(Buff, 0)
@@ -294,7 +308,9 @@ Public Class ClassGZ
             FileInf.Refresh()
             FileInf = Nothing
         Next
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
         Return True
 
     End Function
@@ -322,7 +338,7 @@ Public Class ClassGZ
         m = 0
         For i = 0 To Header.FileCount - 1
             File = New s_HeadFile
-            s = Split(hL(m + 3), "=")
+            s = Split(hL(m + 3), "=", 2)
             File.FileName = s(1)
             s = Split(hL(m + 4), "=")
             File.Size = CLng(s(1))

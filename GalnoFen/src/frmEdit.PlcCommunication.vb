@@ -169,6 +169,7 @@ Partial Public Class frmEdit
         If AC Is Nothing Then Exit Sub
         If AC._Modificado Then SaveToolStripMenuItem_Click(mnSave, Nothing)
         Dim Gz As String = New ClassGZ().CompressFolder(AC.Prj.RutaProyecto.TrimEnd("\"c, "/"c), Path.GetTempFileName())
+        If Gz = "" Then Exit Sub
         AbrirCOM(AC.Cmpl.BaudiosProg)
         Envia.EnviarFuente(IdDelPLC(), Path.GetFileNameWithoutExtension(AC.Prj.NombreProyecto), File.ReadAllBytes(Gz))
         File.Delete(Gz)
