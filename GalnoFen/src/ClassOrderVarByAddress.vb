@@ -102,9 +102,11 @@ Public Class ClassOrderVarByAddress
                     End If
                 Next
                 Try
-                    For i = 0 To Ord3.Count - 1
-                        Ord1(Drs(i)) = Ord3(i)
-                    Next
+                    If Ord3.Count = Drs.Count Then
+                        For i = 0 To Ord3.Count - 1
+                            Ord1(Drs(i)) = Ord3(i)
+                        Next
+                    End If
                 Catch ex As Exception
                     Debug.Print(ex.Message)
                 End Try
