@@ -146,7 +146,7 @@ Public Class FormAddAsEQU
             If Me.opBool.Checked = True Then Talla = E_Talla._Bit
 
             Me.AñadirEQU(Me.txtNombre.Text.Trim, CType(Me.nmCantidad.Value, Integer),
-                   Me.cbBit.SelectedIndex, CType(Me.nmDir.Value, Integer),
+                   If(Me.cbBit.Enabled, Me.cbBit.SelectedIndex, 0), CType(Me.nmDir.Value, Integer),
                    Me.opTipo.Item(i).Tag, Me.chkAutoDir.Checked,
                    CType(Me.nmNumDesde.Value, Integer), Talla)
 
@@ -214,8 +214,8 @@ Public Class FormAddAsEQU
             Dim LocDir As Integer = Dirección + i - 1
             If Talla = E_Talla._32 Or Talla = E_Talla._Real Then LocDir *= 2
 
-            ' cbBit is only disabled for non-bool sizes, not reset, so its last index is still
-            ' passed here.
+            ' cbBit is only disabled for non-bool sizes, not reset, so cmdAdd_Click passes 0
+            ' while cbBit is disabled.
             nmb = ComponeEquAdd(nmb, LocDir, Area, CType(nBit, Byte), Talla)
             GL.FrmMain.AC.Cmpl.EquAdd(nmb)
         Next
