@@ -235,6 +235,7 @@ Public Class FormBuscaPLC
                 Case E_Etapa.DetectarPass
                     ' Only step 7 (password state) is queried here. Reading the password itself
                     ' (step LeePass) happens on the next tick, and only if the licence allows it.
+                    SetPort()
                     PasoIde = 7
                     MB.DeviceIdentification(ID, PasoIde)
                     If _Lee_pass Then
@@ -362,7 +363,7 @@ Public Class FormBuscaPLC
 
         If _CntErrRx > 2 Then
             _CntErrRx = 0
-            NextItemSearch()
+            If Not Me.opPorID.Checked Then NextItemSearch()
         End If
 
     End Sub
@@ -651,6 +652,8 @@ Public Class FormBuscaPLC
             'Dibujar el texto del elemento en la posición indicada
             e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
             e.Graphics.DrawString(s, _font, brush, rect, StringFormat.GenericDefault)
+            brush.Dispose()
+            _fontHl.Dispose()
         End If
     End Sub
 
