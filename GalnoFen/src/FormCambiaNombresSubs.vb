@@ -189,7 +189,7 @@ Public Class formcambianombressubsLang
             Case Else
                 CultureName = "en-US"
                 For Indx = 0 To Arr0.Length - 1
-                    MsgDict.Add(Arr0(Indx), Arr1(Indx))
+                    MsgDict.Add(Arr0(Indx), Arr2(Indx))
                 Next
         End Select
     End Sub
