@@ -155,6 +155,7 @@ Public Class FormDbg1
         TmrMon.Stop()
         TmrReloj.Stop()
         TmrTOut.Stop()
+        TmrFrec.Stop()
         RaiseEvent PermitirCambios()
         RaiseEvent Cerrando()
         MB.Dispose()
@@ -228,10 +229,12 @@ Public Class FormDbg1
         ' never overlap.
         TmrMon.Interval = 100
         TmrMon.AutoReset = False
+        TmrMon.SynchronizingObject = Me
         TmrTOut = New Timers.Timer
         ' If no reply arrives within 500 ms, TmrTOut resends the full setup frame.
         TmrTOut.Interval = 500
         TmrTOut.AutoReset = False
+        TmrTOut.SynchronizingObject = Me
 
         TmrFrec = New Timers.Timer
         TmrFrec.Interval = 1000
