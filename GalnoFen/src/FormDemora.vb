@@ -23,6 +23,11 @@ Public Class FormDemora
         '------otra habilita/inhabilita el reinicio de la cuenta (VALOR FALSE, no inicia la cuenta)
     End Sub
 
+    Private Sub FormDemora_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        tmr.Stop()
+        tmr.Dispose()
+    End Sub
+
     Private Sub tmr_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmr.Elapsed
         _Elapsed = True
         ' Under ShowDialog, setting DialogResult closes the form. AutoReset is False, so this runs
