@@ -92,6 +92,9 @@ Partial Public Class FormExpP
     Private Sub AsumeExps(ByVal value As ClsExp_S.s_ExpS())
         Dim Exp As ClsExp_S.s_ExpS, Cnt As Integer
         Me.Cursor = Cursors.WaitCursor
+        If value Is Exp_Ser Then
+            value = CType(value.Clone(), ClsExp_S.s_ExpS())
+        End If
         ' All 7 slots are cleared first, so slots missing from value stay empty.
         Array.Clear(Exp_Ser, 0, 7)
         Exp_Cnt = 0
@@ -119,8 +122,11 @@ Partial Public Class FormExpP
     Private Sub Exp2Display()
         Dim Exp As ClsExp_S.s_ExpS, Exp_I As Integer, Idx As Integer
         Dim ceq As ClassEQU.ClassEQU.Modelo_EQU
-        For Exp_I = 0 To Exp_Cnt - 1
+        For Exp_I = 0 To Exp_Ser.Length - 1
             Exp = Exp_Ser(Exp_I)
+            If Exp.Name = "" Then
+                Continue For
+            End If
             ' Nombre
             Idx = cbSbusExp(Exp_I).Items.IndexOf(Exp.Name)
             cbSbusExp(Exp_I).SelectedIndex = Idx
