@@ -52,7 +52,7 @@ Partial Public Class FormInspectEqu
         Dim VeriTxt As String
         Dim Cols As Integer
 
-        pb1.Maximum = lstvE.Items.Count - 1
+        pb1.Maximum = Math.Max(0, lstvE.Items.Count - 1)
         pb1.Value = 0
         lbInf.Text = ""
 
@@ -109,30 +109,30 @@ Partial Public Class FormInspectEqu
 
         For Itm = 0 To lstvE.Items.Count - 1
             table &= "<Row>" & ControlChars.CrLf
-            table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).Text & "</Data></Cell>" & ControlChars.CrLf
+            table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).Text) & "</Data></Cell>" & ControlChars.CrLf
             If chkIndex.Checked Then
                 If lstvE.Items(Itm).SubItems.Count > 1 Then
-                    table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).SubItems(1).Text & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).SubItems(1).Text) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             If chkDir.Checked Then
                 If lstvE.Items(Itm).SubItems.Count > 3 Then
-                    table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).SubItems(3).Text & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).SubItems(3).Text) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             If chkMB.Checked Then
                 If lstvE.Items(Itm).SubItems.Count > 4 Then
-                    table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).SubItems(4).Text & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).SubItems(4).Text) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             If chkTipo.Checked Then
                 If lstvE.Items(Itm).SubItems.Count > 5 Then
-                    table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).SubItems(5).Text & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).SubItems(5).Text) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             If chkBytes.Checked Then
                 If lstvE.Items(Itm).SubItems.Count > 6 Then
-                    table &= "<Cell><Data ss:Type=""String"">" & lstvE.Items(Itm).SubItems(6).Text & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(lstvE.Items(Itm).SubItems(6).Text) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             If chkDesc.Checked Then
@@ -147,7 +147,7 @@ Partial Public Class FormInspectEqu
                 ' here, unlike in MakeLine.
                 If lstvE.Items(Itm).SubItems.Count > 2 Then
                     VeriTxt &= lstvE.Items(Itm).SubItems(2).Text
-                    table &= "<Cell><Data ss:Type=""String"">" & VeriTxt & "</Data></Cell>" & ControlChars.CrLf
+                    table &= "<Cell><Data ss:Type=""String"">" & System.Security.SecurityElement.Escape(VeriTxt) & "</Data></Cell>" & ControlChars.CrLf
                 End If
             End If
             table &= "</Row>" & ControlChars.CrLf
@@ -208,7 +208,7 @@ Partial Public Class FormInspectEqu
 
     Private Sub cmdExpTxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExpTxt.Click
 
-        pb1.Maximum = lstvE.Items.Count - 1
+        pb1.Maximum = Math.Max(0, lstvE.Items.Count - 1)
         pb1.Value = 0
         lbInf.Text = ""
 
@@ -249,7 +249,7 @@ Partial Public Class FormInspectEqu
         Dim Itm As Integer
         Dim Line As String
 
-        pb1.Maximum = lstvE.Items.Count - 1
+        pb1.Maximum = Math.Max(0, lstvE.Items.Count - 1)
         pb1.Value = 0
         lbInf.Text = ""
 
@@ -276,7 +276,6 @@ Partial Public Class FormInspectEqu
         Dim mLine As String = MakeLine(lstvE.SelectedIndices(0))
         txtSelItm.Text = mLine
         lbInf.Text = Language.GetString("vb_item_fila") & lstvE.SelectedIndices(0).ToString
-        lbInf.Text = "Item fila " & lstvE.SelectedIndices(0).ToString
     End Sub
 
     Private Sub chkDesc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDesc.CheckedChanged
