@@ -105,6 +105,7 @@ Public Class FormNewProject
         fbd.Description = GL.DirOfLastAccessFile
 
         If fbd.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            fbd.Dispose()
             Exit Sub
         End If
 
@@ -143,7 +144,7 @@ Public Class FormNewProject
                 End If
 
                 'read file selected
-                If Not .FileName.StartsWith(GL.RutaApp) Then Exit Sub
+                If Not .FileName.StartsWith(GL.RutaApp) Then .Dispose() : Exit Sub
                 ' The chosen descriptor's name is split the same way. It needs at least three "_"
                 ' parts, or ar2(2) throws.
                 s = Path.GetFileNameWithoutExtension(Path.GetFileName(.FileName))
@@ -152,8 +153,9 @@ Public Class FormNewProject
 
                 cbCPU.Text = ar2(0)
                 cbROM.Items.Clear()
-                cbROM.Text = ar2(2)
+                cbROM.SelectedIndex = cbROM.Items.Add(ar2(2))
             End With
+            openFile.Dispose()
             'carga la imagen del microcontrolador
             picPLC.Image = Nothing
         Else 'si no es otro
