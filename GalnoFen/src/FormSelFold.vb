@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class FormSelFold
     ''' <summary>
-    ''' Only cmdOk and cmdCancel set this, so any other close reports Cancel in FormClosing.
+    ''' Only cmdOk, cmdCancel and the Enter key set this, so any other close reports Cancel in FormClosing.
     ''' </summary>
     Private _LckResult As Boolean
     Private _MouseX As Integer
@@ -11,8 +11,8 @@ Public Class FormSelFold
     ''' </summary>
     Private _MouseY As Integer
     ''' <summary>
-    ''' Keeps the extension's original case, so ".TXT" does not match the lowercase cases in
-    ''' mnOpenFl_Click and goes to Case Else.
+    ''' Holds the extension in lowercase, so ".TXT" matches the lowercase cases in
+    ''' mnOpenFl_Click.
     ''' </summary>
     Private _FileType As String
     ''' <summary>
@@ -200,7 +200,7 @@ Public Class FormSelFold
         fi = New System.IO.FileInfo(_SelectedFile)
         lbInf.Text = fi.Length.ToString + " bytes, " + fi.LastWriteTime.ToString
         If fi.IsReadOnly Then lbInf.Text += " - Read Only"
-        _FileType = fi.Extension
+        _FileType = fi.Extension.ToLower
     End Sub
     Private Sub ViewTextFile()
         Dim MyTxt As String
@@ -339,11 +339,16 @@ Public Class FormSelFold
             If txtNewFld.Visible = True Then
                 VerificaCreaFld()
             Else
+                _LckResult = True
                 DialogResult = Windows.Forms.DialogResult.OK
             End If
         End If
     End Sub
     Private Sub cmsFls_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cmsFls.Opening
+        If _SelectedFile = "" Then
+            mnOpenFl.Enabled = False
+            Return
+        End If
         Select Case _FileType
             'case Text file
             Case ".txt", ".ini", ".cfg"
