@@ -3192,6 +3192,8 @@ Partial Class FormSimbolos
         '
         resources.ApplyResources(Me.Button544, "Button544")
         Me.Button544.Name = "Button544"
+        Me.Button544.TabStop = False
+        Me.Button544.Tag = "greek"
         Me.Button544.UseVisualStyleBackColor = True
         '
         'Button545
