@@ -103,12 +103,12 @@ Public Class FormViewFile
                         Inicia = TE.ActiveTextAreaControl.Document.TextLength - 1
                         Inicio = TE.ActiveTextAreaControl.Document.OffsetToPosition(Inicia)
                         TE.ActiveTextAreaControl.Caret.Position = Inicio
-                        TIdx = InStrRev(TextInRtf, TextoBusca, Inicia)
+                        TIdx = InStrRev(TextInRtf, TextoBusca, -1)
                     End If
 
                     If TIdx > 0 Then
                         If Match Then
-                            Inicio = TE.ActiveTextAreaControl.Document.OffsetToPosition(TIdx)
+                            Inicio = TE.ActiveTextAreaControl.Document.OffsetToPosition(TIdx - 1)
                             Dim Bus As String = TE.ActiveTextAreaControl.Document.GetLineSegment(Inicio.Line).GetWord(Inicio.Column).Word
                             Debug.Print(TE.ActiveTextAreaControl.SelectionManager.SelectedText)
                             If Bus.ToUpper = TextoBusca And Bus <> "" Then Encontro = True
@@ -151,17 +151,20 @@ Public Class FormViewFile
         Dim J As Integer = TE.Document.GetLineSegmentForOffset(TE.ActiveTextAreaControl.Caret.Offset).Length
         TDir = TE.Document.GetText(i, J)
 
-        ' A line with "_" at index 3 is read as an address line. Chars 0-2 are the table, 4-8 a
+        ' A line with "_" at index 3, at least 15 characters long and with valid numbers in its
+        ' fields, is read as an address line. Chars 0-2 are the table, 4-8 a
         ' zero-based line number shown plus one, and 11-14 a hex address. For example, "00FF"
         ' shows "Dir: 255 (0x00FF)".
-        If TDir.IndexOf("_") = 3 Then
+        Dim NLin As Integer
+        Dim NDir As Integer
+        If TDir.IndexOf("_") = 3 AndAlso TDir.Length >= 15 AndAlso Integer.TryParse(TDir.Substring(4, 5), NLin) AndAlso Integer.TryParse(TDir.Substring(11, 4), System.Globalization.NumberStyles.HexNumber, Nothing, NDir) Then
             Dim Color As System.Drawing.Color = System.Drawing.SystemColors.ControlText
-            Lin = CInt(TDir.Substring(4, 5))
+            Lin = NLin
             lbLin.Text = (Lin + 1).ToString
             lbTab.Text = TDir.Substring(0, 3)
 
-            ' The "&h" prefix makes CInt parse the four characters as hexadecimal.
-            lbExtra.Text = "  Dir: " & CInt("&h" & TDir.Substring(11, 4)) & " (0x" & TDir.Substring(11, 4) & ")"
+            ' HexNumber parses the four characters as hexadecimal.
+            lbExtra.Text = "  Dir: " & NDir & " (0x" & TDir.Substring(11, 4) & ")"
             lbLin.ForeColor = Color
             lbTab.ForeColor = Color
         Else
@@ -366,7 +369,7 @@ Public Class FormViewFile
         T1.Column = 0
         T1.Line = 0
 
-        Dim T2 As TextLocation = TextEditor1.Document.OffsetToPosition(TextEditor1.Text.Length - 1)
+        Dim T2 As TextLocation = TextEditor1.Document.OffsetToPosition(TextEditor1.Text.Length)
 
         TextEditor1.ActiveTextAreaControl.SelectionManager.SetSelection(T1, T2)
 
