@@ -66,7 +66,7 @@ Public Class clsArchivosRecientes
                     Colec.Add(Str)
                 End If
                 rst += 1
-                If rst > TOTAL_HST Then Exit Do
+                If rst >= TOTAL_HST Then Exit Do
             Loop
         Catch ex As Exception
 
