@@ -3,7 +3,7 @@ Public Class clsCompacta
         Dim i As Integer
         Dim j As Integer
         For i = 0 To UBound(Ar)
-            If Ar(i) = "" Then
+            If Ar(i).Trim = "" Then
                 For j = i To UBound(Ar)
                     If Ar(j).Trim <> "" Then
                         Ar(i) = Ar(j).Trim
