@@ -84,6 +84,8 @@ Public Class clsMonitor
 
     Sub ClearItems()
         Items.Clear()
+        Groups.Clear()
+        LC.Sts.IsGrouped = False
     End Sub
     ''' <summary>
     ''' An out-of-range Get returns a default S_ItemLeer instead of throwing.
@@ -162,14 +164,11 @@ Public Class clsMonitor
         For j = 0 To ItemsOrdererQuantity(0) - 1
             CurrentGroup.Items.Add(ItemsOrdererd(j))
             ' A DWord or Flt item spans two words, so it adds one to Quantity.
-            GroupIsDword = (ItemsOrdererd(j).Tipo = E_Tipo_a_leer.DWord Or ItemsOrdererd(j).Tipo = E_Tipo_a_leer.Flt)
             If Not GroupIsDword Then
-                If ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.DWord Or ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.Flt Then
+                If ItemsOrdererd(j).Tipo = E_Tipo_a_leer.DWord Or ItemsOrdererd(j).Tipo = E_Tipo_a_leer.Flt Then
                     GroupIsDword = True
                     CurrentGroup.Quantity += 1
                 End If
-            Else
-                CurrentGroup.Quantity += 1
             End If
         Next
         ' Vuelta is the index in ItemsOrdererd of the first item of the next address.
@@ -200,15 +199,11 @@ Public Class clsMonitor
                 CurrentGroup.Quantity = 1
                 For j = 0 To ItemsOrdererQuantity(i) - 1
                     CurrentGroup.Items.Add(ItemsOrdererd(Vuelta))
-                    GroupIsDword = (ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.DWord Or ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.Flt)
                     If Not GroupIsDword Then
                         If ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.DWord Or ItemsOrdererd(Vuelta).Tipo = E_Tipo_a_leer.Flt Then
                             GroupIsDword = True
                             CurrentGroup.Quantity += 1
                         End If
-                    Else
-                        CurrentGroup.Quantity += 1
-
                     End If
                     Vuelta += 1
                 Next
