@@ -79,13 +79,14 @@ Public Class clsSCD80
             FSA.WriteByte(ArrDirectorio(i))
         Next
         FSA.Close()
+        Return True
     End Function
 
     'Procedimiento que prepara el array de bytes para enviar un archivo de programación inicial.
     Function PreparaParaEnvio(ByVal NombreArch As String, ByVal nBytesOmitidos As Integer) As Boolean
         ' The first nBytesOmitidos bytes are skipped. At least 13 must remain, since bytes 11 and
         ' 12 go into the header.
-        Dim FS As New FileStream(NombreArch, FileMode.Open)
+        Dim FS As New FileStream(NombreArch, FileMode.Open, FileAccess.Read)
         Dim cs As Byte
         ' The upper bound equals the data length, which leaves one extra slot at the end for the
         ' checksum.
