@@ -119,7 +119,7 @@ Public Class clsSCD80_TJT
         End If
         Dim Ar() As String
         Dim ModeloEnDeteccion As Boolean = False
-        Dim SR As New StreamReader(LC.RutaArch + LC.ArchDecrip)
+        Using SR As New StreamReader(LC.RutaArch + LC.ArchDecrip)
         Dim C As Integer
         Dim LS As String
         Dim Modelo As String
@@ -203,7 +203,7 @@ Public Class clsSCD80_TJT
 
         End While
 
-        SR.Close()
+        End Using
         If ModeloEnDeteccion Then LC.Modelos.Add(LC.Modelo)
     End Function
 
