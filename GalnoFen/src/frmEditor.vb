@@ -212,7 +212,7 @@ Partial Public Class frmEditor
                                 TagInf.Int = ProjDesc.e_int_prg.Ninguna
                         End Select
                     Else
-                        If TagInf.Func <> e_TipoSub.Interr Then Cambia = True
+                        If TagInf.Func <> e_TipoSub.Normal Then Cambia = True
                         TagInf.Int = ProjDesc.e_int_prg.Ninguna
                         TagInf.Func = e_TipoSub.Normal
                     End If
@@ -230,6 +230,7 @@ Partial Public Class frmEditor
                     End If
                     _Modificado = True
                     TagInf.Modificado = True
+                    tabCode.TabPages(Tb).Tag = TagInf
                 Else
                     If TagInf.Func = e_TipoSub.Normal Then
                         tabCode.TabPages(Tb).ImageKey = "Control_Panel.bmp"
@@ -506,7 +507,7 @@ Public Class ClsExp
         Get
             ' The bound is the shared ExpTotal, not _Cant. Slots past the used count can still be
             ' read, and an out-of-range read returns an all-zero structure.
-            If Index < 0 Or Index >= ExpTotal Then Return Nothing
+            If Index < 0 Or Index >= ExpTotal OrElse Index >= ExpList.Length Then Return Nothing
             Return ExpList(Index)
         End Get
         Set(value As s_ExpCfg)
