@@ -82,6 +82,7 @@ Partial Public Class frmEdit
             OK = Nmdi.LoadFile(fle.Ruta & fle.NombreArchivo)
         Else
             MessageBox.Show("Not ISafeSerializationData AddressOf program", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Nmdi.Dispose()
             Exit Sub
         End If
         If OK = True Then
@@ -713,6 +714,7 @@ Partial Public Class frmEdit
                 'pasa al control activo
             Case "-"c
                 If cmdMonitor.Checked Then
+                    If MdiChildren.Length = 0 Then Exit Sub
                     AC = ActiveMdiChild
                     Dim K As DataGridView = AC.GetActive_VarGrd(-1)
                     If IsNothing(K) Then Exit Sub
