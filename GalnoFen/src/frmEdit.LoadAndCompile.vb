@@ -617,6 +617,10 @@ Partial Public Class frmEdit
         Dim fs As FileStream
 
         Editor = GL.FrmMain.ActiveMdiChild
+        If IsNothing(Editor) Then
+            GL.Sts.PermisoDescompilar = False
+            Exit Sub
+        End If
 
         If Not Directory.Exists(Editor.Prj.RutaProyecto) Then
             Try
