@@ -81,9 +81,12 @@ Partial Public Class frmEdit
                         If Dts(3) = 1 Then
                             txtEval.SelectionStart = Dts(3)
                             txtEval.SelectedText = "-"
-                        Else
+                        ElseIf Dts(3) > 0 AndAlso txtEval.Text.Substring(Dts(3) - 1, 1) = "+" Then
                             txtEval.SelectionStart = Dts(3) - 1
                             txtEval.SelectionLength = 1
+                            txtEval.SelectedText = "-"
+                        Else
+                            txtEval.SelectionStart = Dts(3)
                             txtEval.SelectedText = "-"
                         End If
                     End If
@@ -201,15 +204,19 @@ Partial Public Class frmEdit
     End Function
 
     ''' <summary>
-    ''' Returns the trailing run of digits, "." and "-" at the end of the text, so "2*-3.5" gives
-    ''' "-3.5". It returns "" when the text is empty or ends in any other character.
+    ''' Returns the trailing run of digits and "." at the end of the text, with a "-" that acts as
+    ''' its sign, so "2*-3.5" gives "-3.5". It returns "" when the text is empty or ends in any
+    ''' other character.
     ''' </summary>
     Private Function txtEval_get_last_val() As String
         Dim i As Integer
         For i = txtEval.Text.Length - 1 To 0 Step -1
             Dim cr As String = txtEval.Text.Substring(i, 1)
-            If Not (IsNumeric(cr) OrElse cr = "." OrElse cr = "-") Then Exit For
+            If Not (IsNumeric(cr) OrElse cr = ".") Then Exit For
         Next
+        If i >= 0 AndAlso txtEval.Text.Substring(i, 1) = "-" Then
+            If i = 0 OrElse "0123456789.)".IndexOf(txtEval.Text.Substring(i - 1, 1)) < 0 Then i -= 1
+        End If
         Dim tx As String = ""
 
         Try
