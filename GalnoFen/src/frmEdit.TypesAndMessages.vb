@@ -173,6 +173,8 @@ Public Class clsDemora
     End Property
 
     Public Sub Dispose()
+        tmr.Stop()
+        tmr.Dispose()
         Me.Finalize()
     End Sub
 
@@ -295,7 +297,7 @@ Public Class frmeditLang
     Private Arr1() As String = {
         "Falta crear proyecto.",
         "Pasado a modo ejecución: verifique estado",
-        "¿Quiere reemplazar el proyecto actual con el recibido? (SI)"" & vbCrLf & ""Sino (NO) cree un proyecto nuevo y comience la recepción del programa otra vez.",
+        "¿Quiere reemplazar el proyecto actual con el recibido? (SI)" & vbCrLf & "Sino (NO) cree un proyecto nuevo y comience la recepción del programa otra vez.",
         "El proyecto no es nuevo o fue salvado. ¿Quiere reemplazarlo con el recibido del PLC?",
         "Compilando...",
         "Enviando programa: espere...",
@@ -390,7 +392,7 @@ Public Class frmeditLang
     Private Arr2() As String = {
         "Necessary to create the project.",
         "Past execution mode: check status",
-        "Do you want to replace the current project with the one received? (YES)"" & vbCrLf & ""If not, create a new project and start receiving the program again.",
+        "Do you want to replace the current project with the one received? (YES)" & vbCrLf & "If not, create a new project and start receiving the program again.",
         "The project is not new or was saved. Do you want to replace it with that received the PLC?",
         "Compiling ...",
         "Sending Program: Wait ...",
@@ -485,7 +487,7 @@ Public Class frmeditLang
     Private Arr3() As String = {
         "Necessário para criar o projeto.",
         "Modo de execução passado: verificar o estado",
-        "Você quer substituir o projeto atual pelo recebido? (Sim)"" & vbCrLf & ""Caso contrário, crie um novo projeto e comece a receber o programa novamente.",
+        "Você quer substituir o projeto atual pelo recebido? (Sim)" & vbCrLf & "Caso contrário, crie um novo projeto e comece a receber o programa novamente.",
         "O projeto não é novo ou foi salvo. Você quer substituí-lo por que recebeu o PLC?",
         "Compilando...",
         "Programa de envio: aguarde ...",
