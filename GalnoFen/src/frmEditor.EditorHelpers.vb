@@ -74,7 +74,7 @@ Partial Public Class frmEditor
                                 aV(x) = &HFF%
                             Case 4
                                 aV(x) = &HFF%
-                                aV(x + 1) = &HFF%
+                                If x + 1 < aV.Length Then aV(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -85,7 +85,7 @@ Partial Public Class frmEditor
                                 aM(x) = &HFF%
                             Case 4
                                 aM(x) = &HFF%
-                                aM(x + 1) = &HFF%
+                                If x + 1 < aM.Length Then aM(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -96,7 +96,7 @@ Partial Public Class frmEditor
                                 aI(x) = &HFF%
                             Case 4
                                 aI(x) = &HFF%
-                                aI(x + 1) = &HFF%
+                                If x + 1 < aI.Length Then aI(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -107,7 +107,7 @@ Partial Public Class frmEditor
                                 aQ(x) = &HFF%
                             Case 4
                                 aQ(x) = &HFF%
-                                aQ(x + 1) = &HFF%
+                                If x + 1 < aQ.Length Then aQ(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -118,7 +118,7 @@ Partial Public Class frmEditor
                                 aAI(x) = &HFF%
                             Case 4
                                 aAI(x) = &HFF%
-                                aAI(x + 1) = &HFF%
+                                If x + 1 < aAI.Length Then aAI(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -129,7 +129,7 @@ Partial Public Class frmEditor
                                 aAQ(x) = &HFF%
                             Case 4
                                 aAQ(x) = &HFF%
-                                aAQ(x + 1) = &HFF%
+                                If x + 1 < aAQ.Length Then aAQ(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -141,7 +141,7 @@ Partial Public Class frmEditor
                                 aTP(x) = &HFF%
                             Case 4
                                 aTP(x) = &HFF%
-                                aTP(x + 1) = &HFF%
+                                If x + 1 < aTP.Length Then aTP(x + 1) = &HFF%
                         End Select
                     End If
 
@@ -152,7 +152,7 @@ Partial Public Class frmEditor
                                 aCT(x) = &HFF%
                             Case 4
                                 aCT(x) = &HFF%
-                                aCT(x + 1) = &HFF%
+                                If x + 1 < aCT.Length Then aCT(x + 1) = &HFF%
                         End Select
                     End If
 
