@@ -105,7 +105,7 @@ Partial Public Class frmEditor
 
             If Not IsNothing(Rtf1(CurrTabSel)) Then
 
-                Rtf1(CurrTabSel).ActiveTextAreaControl.JumpTo(Pos - 1)
+                Rtf1(CurrTabSel).ActiveTextAreaControl.JumpTo(Lin - 1)
                 Rtf1(CurrTabSel).Focus()
 
             End If
@@ -156,7 +156,7 @@ Partial Public Class frmEditor
 
             If Not IsNothing(Rtf1(CurrTabSel)) Then
 
-                Rtf1(CurrTabSel).ActiveTextAreaControl.JumpTo(Pos - 1)
+                Rtf1(CurrTabSel).ActiveTextAreaControl.JumpTo(Lin - 1)
                 Rtf1(CurrTabSel).Focus()
 
             End If
@@ -514,7 +514,7 @@ Partial Public Class frmEditor
                 If .opReal.Checked Then tal = 3
 
                 ' IndexOf returns -1 when the bit text is not one of the list items.
-                FAddAsEQU.AñadirEQU(.txtNombre.Text.Trim(), CInt(.nmCantidad.Value), .cbBit.Items.IndexOf(.cbBit.Text), CInt(.nmDir.Value), CType(.opTipo(._OpSel).Tag, ClassEQU.ClassEQU.Area_de_EQU), .chkAutoDir.Checked, CInt(.nmNumDesde.Value), CType(tal, ClassEQU.ClassEQU.E_Talla))
+                FAddAsEQU.AñadirEQU(.txtNombre.Text.Trim(), CInt(.nmCantidad.Value), If(.cbBit.Enabled, .cbBit.Items.IndexOf(.cbBit.Text), 0), CInt(.nmDir.Value), CType(.opTipo(._OpSel).Tag, ClassEQU.ClassEQU.Area_de_EQU), .chkAutoDir.Checked, CInt(.nmNumDesde.Value), CType(tal, ClassEQU.ClassEQU.E_Talla))
 
                 .Dispose()
 
