@@ -142,6 +142,7 @@ Partial Public Class frmEditor
         End If
 
         If (s.StartsWith("--")) Then
+            If f IsNot e.Font Then f.Dispose()
             f = New Font(e.Font.FontFamily, e.Font.Size, FontStyle.Bold)
         End If
 
@@ -160,6 +161,8 @@ Partial Public Class frmEditor
         r.Height = r.Height + 1
 
         e.Graphics.DrawString(s, f, b, r, StringFormat.GenericDefault)
+        b.Dispose()
+        If f IsNot e.Font Then f.Dispose()
     End Sub
 
     Private Sub mnCopiarLstCmpl_Click(sender As Object, e As EventArgs) Handles mnCopiarLstCmpl.Click
@@ -264,11 +267,11 @@ Partial Public Class frmEditor
             If (Dat.Codif = e_TipoCodigo.IL) Then
                 Txt = Rtf1.Item(i).Text
 
-                ' String.Replace throws on an empty search string. The replace is literal and
-                ' case-sensitive, and it also matches inside longer words.
+                ' An empty search string is skipped. The replace is literal and
+                ' case-sensitive, and it only matches whole words.
                 If OrgNm = "" Then Continue For
 
-                Txt = Txt.Replace(OrgNm, NewNm)
+                Txt = System.Text.RegularExpressions.Regex.Replace(Txt, "(?<!\w)" + System.Text.RegularExpressions.Regex.Escape(OrgNm) + "(?!\w)", NewNm.Replace("$", "$$"))
                 Rtf1.Item(i).Text = Txt
             End If
             If (Dat.Codif = e_TipoCodigo.LD) Then
@@ -284,7 +287,7 @@ Partial Public Class frmEditor
 
     Private Sub txtHidePassPrg_KeyDown(sender As Object, e As KeyEventArgs) Handles txtHidePassPrg.KeyDown
         Select Case e.KeyCode
-            Case Keys.Tab, Keys.D0, Keys.D1, Keys.D2, Keys.D3, Keys.D4, Keys.D5, Keys.D6, Keys.D7, Keys.D8, Keys.D
+            Case Keys.Tab, Keys.D0, Keys.D1, Keys.D2, Keys.D3, Keys.D4, Keys.D5, Keys.D6, Keys.D7, Keys.D8, Keys.D9
             Case Keys.NumPad0, Keys.NumPad1, Keys.NumPad2, Keys.NumPad3, Keys.NumPad4, Keys.NumPad5, Keys.NumPad6, Keys.NumPad7, Keys.NumPad8, Keys.NumPad9
             Case Keys.Delete, Keys.Left, Keys.Right
             Case Else
