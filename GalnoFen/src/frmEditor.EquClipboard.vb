@@ -91,12 +91,15 @@ Partial Public Class frmEditor
         End Select
 
         ' Tag keeps the full info text that mn_EQU_INF_Click copies. The caption shows only the
-        ' first 32 characters, and when the text is shorter Substring throws and the caption is
-        ' left unchanged.
+        ' first 32 characters, and when the text is shorter it is shown whole.
         mn_EQU_INF.Tag = EquInfoFromGrid()
 
         Try
-            mn_EQU_INF.Text = EquInfoFromGrid.Substring(0, 32) & "..."
+            If EquInfoFromGrid.Length >= 32 Then
+                mn_EQU_INF.Text = EquInfoFromGrid.Substring(0, 32) & "..."
+            Else
+                mn_EQU_INF.Text = EquInfoFromGrid()
+            End If
         Catch ex As Exception
             Debug.Print(ex.Message)
         End Try
@@ -324,6 +327,7 @@ Partial Public Class frmEditor
                             Exit Sub
                     End Select
 
+                    MekeChanged(0)
                     Exit Sub
 
                 Case 5 ' Shared
@@ -568,6 +572,7 @@ Partial Public Class frmEditor
         If frmEsc.ShowDialog() = DialogResult.OK Then
             MekeChanged(0)
         End If
+        frmEsc.Dispose()
 
     End Sub
     Private Sub mnEliminarTodasVars_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnEliminarTodasVars.Click
