@@ -107,7 +107,7 @@ Partial Public Class frmEditor
                     ElseIf ChDer = "─" Or ChDer = "┘" Or ChDer = "┐" Or ChDer = "┴" Or ChDer = "┬" Or ChDer = "┤" Or ChDer = "┼" Then
                         det.Val = "─"
 
-                    ElseIf (ChSup = "│" Or ChSup = "┐" Or ChSup = "┌" Or ChSup = "┬" Or ChSup = "├" Or ChSup = "┤" Or ChSup = "┼") And (ChInf = "" Or ChInf = "─" Or ChInf = " " Or ChInf = "┬") Then
+                    ElseIf ChSup = "│" Or ChSup = "┐" Or ChSup = "┌" Or ChSup = "┬" Or ChSup = "├" Or ChSup = "┤" Or ChSup = "┼" Then
                         det.Val = "┘"
                     ElseIf ChInf = "│" Or ChInf = "└" Or ChInf = "┘" Or ChInf = "┴" Or ChInf = "├" Or ChInf = "┤" Or ChInf = "┼" Then
                         det.Val = "┐"
