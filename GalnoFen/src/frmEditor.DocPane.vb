@@ -129,7 +129,11 @@ Partial Public Class frmEditor
             DlgFich.Dispose()
             Exit Sub
         End If
-        Doc1(CurrTabSel).LoadFile(DlgFich.FileName)
+        If DlgFich.FilterIndex = 1 Then
+            Doc1(CurrTabSel).LoadFile(DlgFich.FileName, RichTextBoxStreamType.RichText)
+        Else
+            Doc1(CurrTabSel).LoadFile(DlgFich.FileName, RichTextBoxStreamType.PlainText)
+        End If
 
         DlgFich.Dispose()
 
@@ -202,7 +206,8 @@ Partial Public Class frmEditor
         Dim Txt As Object
         ' The clipboard gets the selection's RTF markup. The True argument keeps the data after
         ' the application exits.
-        Txt = Doc1(CurrTabSel).SelectedRtf
+        Txt = New DataObject(DataFormats.Rtf, Doc1(CurrTabSel).SelectedRtf)
+        Txt.SetData(DataFormats.Text, Doc1(CurrTabSel).SelectedText)
         Clipboard.SetDataObject(Txt, True)
     End Sub
     Private Sub mnDocPegar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnDocPegar.Click
@@ -647,7 +652,7 @@ Partial Public Class frmEditor
             ' not one of the items. The ladder's one name is added, whatever room the area's count
             ' leaves in the quantity box.
             FAddAsEQU.AñadirEQU(.txtNombre.Text.Trim, 1,
-                                .cbBit.Items.IndexOf(.cbBit.Text),
+                                If(.cbBit.Enabled, .cbBit.Items.IndexOf(.cbBit.Text), 0),
                                 System.Convert.ToInt32(.nmDir.Value),
                                 .opTipo(._OpSel).Tag,
                                 .chkAutoDir.Checked, -1, Talla)
