@@ -489,7 +489,7 @@ Partial Public Class frmEditor
         Rtf1(CurrTabSel).ActiveTextAreaControl.Document.ReadOnly = True
         SplitContainer1.Panel2.Enabled = False
 
-        Dim fs As New FileStream(FN, FileMode.Open)
+        Dim fs As New FileStream(FN, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim b As Byte, cnt As Integer
 
         Dim Txt As String = ""
