@@ -30,26 +30,26 @@ Partial Public Class frmEditor
         Dim PrgProject, PrgEQU, PrgMENU, PrgGSM2, PrgPRG, PrgEXP, PrgEXP_P, PrgEXP_S, PrgBmk, PrgSub As Integer
 
         Dim binarios As Byte()
-        Dim objStreamReader As FileStream = New FileStream(NM, FileMode.Open)
+        Dim objStreamReader As FileStream = New FileStream(NM, FileMode.Open, FileAccess.Read)
         ReDim binarios(CInt(objStreamReader.Length - 1))
         objStreamReader.Read(binarios, 0, CInt(objStreamReader.Length))
         objStreamReader.Close()
         ' Without a given encoding, the leading bytes are tested in order and the first match
         ' wins. Without a recognised mark, the system ANSI code page is used.
         If IsNothing(FileEncoding) Then
-            If binarios(0) = &HEF And binarios(1) = &HBB And binarios(2) = &HBF Then
+            If binarios.Length >= 3 AndAlso binarios(0) = &HEF AndAlso binarios(1) = &HBB AndAlso binarios(2) = &HBF Then
                 TextData = Encoding.UTF8.GetString(binarios)
                 Prj.Encoding = Encoding.UTF8
-            ElseIf binarios(0) = &HEF And binarios(1) = &HFF Then
+            ElseIf binarios.Length >= 2 AndAlso binarios(0) = &HFE AndAlso binarios(1) = &HFF Then
                 TextData = Encoding.BigEndianUnicode.GetString(binarios)
                 Prj.Encoding = Encoding.BigEndianUnicode
-            ElseIf binarios(0) = &HFF And binarios(1) = &HEF Then
+            ElseIf binarios.Length >= 2 AndAlso binarios(0) = &HFF AndAlso binarios(1) = &HFE AndAlso Not (binarios.Length >= 4 AndAlso binarios(2) = &H0 AndAlso binarios(3) = &H0) Then
                 TextData = Encoding.Unicode.GetString(binarios)
                 Prj.Encoding = Encoding.Unicode
-            ElseIf binarios(0) = &H0 And binarios(1) = &H0 And binarios(2) = &HFE And binarios(3) = &HFF Then
-                TextData = Encoding.UTF32.GetString(binarios)
-                Prj.Encoding = Encoding.UTF32
-            ElseIf binarios(0) = &HFF And binarios(1) = &HFE And binarios(2) = &H0 And binarios(3) = &H0 Then
+            ElseIf binarios.Length >= 4 AndAlso binarios(0) = &H0 AndAlso binarios(1) = &H0 AndAlso binarios(2) = &HFE AndAlso binarios(3) = &HFF Then
+                TextData = New UTF32Encoding(True, True).GetString(binarios)
+                Prj.Encoding = New UTF32Encoding(True, True)
+            ElseIf binarios.Length >= 4 AndAlso binarios(0) = &HFF AndAlso binarios(1) = &HFE AndAlso binarios(2) = &H0 AndAlso binarios(3) = &H0 Then
                 TextData = Encoding.UTF32.GetString(binarios)
                 Prj.Encoding = Encoding.UTF32
             Else
@@ -129,6 +129,7 @@ Partial Public Class frmEditor
         Prj.Master_EsperaRtaCom1 = 0 : Prj.Master_EsperaRtaCom2 = 0 : Prj.Master_EsperaRtaCom3 = 0 : Prj.Master_EsperaRtaCom4 = 0
         Prj.ProgPassCod = ""
         Prj.ProgPass = 0
+        Prj.Description = ""
 
         ' All interrupt slots are reset so nothing from a previously opened project survives.
         ' int_EncSub has a fifth entry, index 4, which only IntEN4 sets.
