@@ -174,6 +174,7 @@ Partial Public Class frmEdit
                 MessageBox.Show(msgError, Msg, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Returning Nothing gives an S_AskRet with every field at its default, the same
                 ' result as Cancel.
+                Prj.Dispose()
                 Return Nothing
             End If
             ' A CPU or ROM passed in is fixed in the dialog and cannot be changed by the user.
@@ -189,6 +190,7 @@ Partial Public Class frmEdit
                 msgError += ControlChars.NewLine & Language.GetString("vb_ver_actualizar")
 
                 MessageBox.Show(msgError, Msg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Prj.Dispose()
                 Return Nothing
             End If
             Prj.cbROM.SelectedIndex = Prj.cbROM.Items.IndexOf(ROM)
@@ -202,6 +204,7 @@ Partial Public Class frmEdit
         ' ID is 1-based; 0 keeps the dialog's default selection.
         If ID > 0 Then Prj.cbID.SelectedIndex = ID - 1
         If Prj.ShowDialog = DialogResult.Cancel Then
+            Prj.Dispose()
             Return Nothing
         Else
             Dim Ro As S_AskRet
