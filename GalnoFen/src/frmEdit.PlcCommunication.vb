@@ -234,7 +234,7 @@ Partial Public Class frmEdit
         Using F As New frmInputMonVal
             F.Text = E.Nombre
             If IsNumeric(FirstKey) Then F.nmValor.Value = CDec(FirstKey) : F._Select = False
-            If E.IsBool Then F.nmValor.Minimum = 0 : F.nmValor.Maximum = 1
+            If E.IsBool Then F.nmValor.Minimum = 0 : F.nmValor.Maximum = 1 Else F.nmValor.Minimum = -32768 : F.nmValor.Maximum = 32767
             If F.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             V = F.nmValor.Value
         End Using
@@ -243,7 +243,7 @@ Partial Public Class frmEdit
         If E.IsBool Then
             COM.Wr4xBit(IdDelPLC(), Reg, E.nBit, V <> 0)
         Else
-            COM.Wr4x(IdDelPLC(), Reg, {CShort(V)})
+            COM.Wr4x(IdDelPLC(), Reg, {CShort(If(V > 32767, V - 65536, V))})
         End If
     End Sub
 

@@ -81,7 +81,7 @@ Public Class frmInputMonVal
             If nmValor.Maximum = 65535 Then nmValor.Maximum = 32767
         End If
 
-        nmValor.Value = LocalNm.Value
+        nmValor.Value = Math.Min(LocalNm.Value, nmValor.Maximum)
         LocalNm.Dispose()
 
     End Sub
