@@ -207,7 +207,7 @@ Public Class frmeditorLang
 , "Information project." _
 , "No instruction is {0}" _
 , "Menu:" _
-, "There should be a number" _
+, "Must not be a number" _
 , "Must not have tabs" _
 , "Must have no comments" _
 , "Must not have spaces" _
@@ -342,7 +342,7 @@ Public Class frmeditorLang
 , "Projeto de Informação." _
 , "Nenhuma instrução é {0}" _
 , "Menu:" _
-, "Deve haver um número" _
+, "Não deve ser um número" _
 , "Não deve ter abas" _
 , "Must have no comments" _
 , "Não deve ter espaços" _
