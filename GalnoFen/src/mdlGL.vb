@@ -326,6 +326,9 @@ Module mdlGL
         frmEdit.FennoVik.PutIni("Cfg", "LastBinNameSaved", GL.LastBinNameSaved)
         frmEdit.FennoVik.PutIni("Cfg", "LastDescompSaved", GL.LastDescompSaved)
         frmEdit.FennoVik.PutIni("Cfg", "PuertoSerie", GL.COM.PuertoSerie)
+        frmEdit.FennoVik.PutIni("Cfg", "FontSize", GL.SizeOfFont)  'Font Size
+        frmEdit.FennoVik.PutIni("Cfg", "NoChkSintaxis", CInt(GL.NoChkSintaxis))  'Forzar la salida sin chequear
+        frmEdit.FennoVik.PutIni("Cfg", "NoTooltipHelp", CInt(GL.NoTooltipHelp))  'MOstrar el ayudante flotante
         ' CInt(True) is -1 in Visual Basic, so negating it stores "1" for True and "0" for False.
         frmEdit.FennoVik.PutIni("Cfg", "IniciarMaximizado", (-CInt(GL.IniciarMaximizado)).ToString)
         ' The value is read straight back from the file, so GL holds what the INI will give on the
