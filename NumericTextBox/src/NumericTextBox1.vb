@@ -570,11 +570,11 @@ Public Class NumericTextBox1
 
     Public ReadOnly Property IsValidIP() As Boolean
         Get
-            ' Accepts two to four dot-separated parts, each within 0..255 as read by Val.
+            ' Accepts exactly four dot-separated parts, each within 0..255 as read by Val.
             ' Empty text splits into one part and fails. Val reads a non-numeric part as 0,
             ' which passes.
             Dim asIP() As String = Split(Me.Text, ".")
-            If asIP.Length <= 1 Or asIP.Length > 4 Then Return False
+            If asIP.Length <> 4 Then Return False
             For i = 0 To asIP.Length - 1
                 If (Val(asIP(i)) > 255 Or Val(asIP(i)) < 0) Then Return False
             Next
@@ -785,7 +785,7 @@ Public Class NumericTextBox1
 
                             If TB1.Text.Substring(R, 1) = "." Then
                                 TB1.SelectionStart = SPoint + 1
-                                TB1.SelectionLength = Spoint2 - SPoint - 1
+                                TB1.SelectionLength = If(Spoint2 > 0, Spoint2, TB1.Text.Length) - SPoint - 1
                             End If
 
                         ElseIf R = Spoint2 Then
@@ -793,7 +793,7 @@ Public Class NumericTextBox1
                             If Spoint2 - SPoint > 3 Then
                                 If TB1.Text.Substring(R, 1) = "." Then
                                     TB1.SelectionStart = Spoint2 + 1
-                                    TB1.SelectionLength = Spoint3 - Spoint2 - 1
+                                    TB1.SelectionLength = If(Spoint3 > 0, Spoint3, TB1.Text.Length) - Spoint2 - 1
                                 Else
                                     TB1.AppendText(".")
                                 End If

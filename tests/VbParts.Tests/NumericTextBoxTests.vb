@@ -64,9 +64,16 @@ Public Class NumericTextBoxTests
         Assert.True(Press(Tb, "."c))
         Tb.Text = "300.1.1.1"
         Assert.False(Tb.IsValidIP)
-        Tb.Text = "10"
-        Assert.False(Tb.IsValidIP)
-        Assert.Equal(0UI, Tb.IPu32)
+        For Each T As String In {"10", "192.168.1"}
+            Tb.Text = T
+            Assert.False(Tb.IsValidIP)
+            Assert.Equal(0UI, Tb.IPu32)
+        Next
+        ' A digit typed before the only dot replaces the second part.
+        Tb.Text = "192.5"
+        Tb.SelectionStart = 3
+        Press(Tb, "1"c)
+        Assert.Equal("192.1", Tb.Text)
     End Sub
 
     <Fact>
