@@ -447,6 +447,7 @@ Public Class FormDLR
             lstvRead.Columns.Add(Col.SubItems(3).Text)
         Next
         _Leer.Reg_Bytes = CalcRegSize()
+        _Leer.Reg_cantidad = CInt(nmRegsToRead.Value)
         ' The number of blocks is total bytes divided by 176, rounded up. Example: 20 records of
         ' 12 bytes are 240 bytes, which gives 1 with a remainder, so 2 reads. This divisor and the
         ' one in the Mod below must stay equal.
@@ -486,6 +487,7 @@ Public Class FormDLR
         Dim InBox As New clsInBox
         InBox.Message = Language.GetString("vb_AsCa") 'Asigne una descripción corta (Hasta 20 Caracteres):
         InBox.Title = Language.GetString("vb_name") 'Nombre de la variable
+        If _CurrentItem < 0 Or _CurrentItem >= lstvDesc.Items.Count Then Exit Sub
         InBox.Text = lstvDesc.Items(_CurrentItem).SubItems(3).Text
         If InBox.ShowDialog = Windows.Forms.DialogResult.Cancel Then
             InBox = Nothing
@@ -541,6 +543,7 @@ Public Class FormDLR
         'Obtengo la profundidad del read en Nro de Registros
         'Necesitamos determinar cual es la longitud del registro individual
         NumFrames = (Recibido.Count - 0) \ _Leer.Reg_Bytes
+        If NumFrames > _Leer.Reg_cantidad Then NumFrames = _Leer.Reg_cantidad
         ItSize = ItemsRegSizes()
         For j = 0 To NumFrames - 1
             Recibido.CopyTo((j * _Leer.Reg_Bytes) + 0, Tmp, 0, _Leer.Reg_Bytes)
@@ -714,7 +717,7 @@ Public Class FormDLR
         saveFd.Title = Language.GetString("vb_sccsv") 'Exportar lectura como archivo csv
         saveFd.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         If saveFd.ShowDialog = Windows.Forms.DialogResult.Cancel Then
-            saveFd.Dispose() : Exit Sub
+            saveFd.Dispose() : Cursor = Cursors.Default : Exit Sub
         End If
         Dim C As New ClassCSV
         If C.ListView_to_CSV(lstvRead, saveFd.FileName, ClassCSV.e_FileOptions.ConEncabezados) Then

@@ -44,15 +44,15 @@ Public Class FormDLRTests
             D.nmRegsToRead.Value = 20
             D.cmdLeer.PerformClick()
             Assert.True(WaitFor(Function() D.lstvRead.Items.Count >= 20, 5000))
-            ' Two blocks of 176 bytes hold 25 whole records.
-            Assert.Equal(25, D.lstvRead.Items.Count)
+            ' Two blocks of 176 bytes hold 25 whole records; only the 20 asked for are shown.
+            Assert.Equal(20, D.lstvRead.Items.Count)
             Assert.Equal({"1", "4/2/29 01:01:01", "-5", "100000", "0.5"}, Row(D, 0))
             Assert.Equal({"20", "4/2/29 01:01:20", "185", "100019", "19.5"}, Row(D, 19))
             Dim Csv As String = IO.Path.GetTempFileName
             Dim C As New ClassCSV
             Assert.True(C.ListView_to_CSV(D.lstvRead, Csv, ClassCSV.e_FileOptions.ConEncabezados))
             Dim Lines = IO.File.ReadAllLines(Csv)
-            Assert.Equal(26, Lines.Length)
+            Assert.Equal(21, Lines.Length)
             Dim Sep As String = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
             Assert.Equal(String.Join(Sep, "#", "YY/MM/DD hh:mm:ss", "Reg.", "Reg.", "Reg."), Lines(0))
             Assert.Equal(String.Join(Sep, Row(D, 0)), Lines(1))
