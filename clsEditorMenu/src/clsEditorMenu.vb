@@ -388,7 +388,7 @@ Public Class clsEditorMenu
             Case ClassEQU.ClassEQU.E_Talla._Int
                 If (dV > Int16.MaxValue) Or (dV < Int16.MinValue) Or (Txt.IndexOf(d) >= 0) Then R.Rtdo = False
             Case ClassEQU.ClassEQU.E_Talla.LInt
-                If (dV > 2147483648.0) Or (dV < -2147483648.0) Or (Txt.IndexOf(d) >= 0) Then R.Rtdo = False
+                If (dV > Int32.MaxValue) Or (dV < Int32.MinValue) Or (Txt.IndexOf(d) >= 0) Then R.Rtdo = False
             Case ClassEQU.ClassEQU.E_Talla._Real
                 If dV > 3.402823E+38 Or dV < -3.402823E+38 Then R.Rtdo = False
         End Select
