@@ -39,7 +39,7 @@ Public Class Base32
            M = N.Length - T - 1
            ' The leftmost character weighs 2^(5*T), and ToUpper makes lowercase read the same.
            ' Example: "10" = 1*32 + 0 = 32.
-           K = K + Base32Deco(N.Substring(M, 1).ToUpper) * 2 ^ E
+           K = (K << 5) Or Base32Deco(N.Substring(M, 1).ToUpper)
        Next
        Return K
    End Function
