@@ -207,7 +207,11 @@ Public Class FormColor
         G.SmoothingMode = SmoothingMode.AntiAlias
 
         G.FillRectangle(LBr, picGrad.ClientRectangle)
+        G.Dispose()
+        LBr.Dispose()
+        Dim OldImg As Image = picGrad.Image
         picGrad.Image = Btm
+        If OldImg IsNot Nothing Then OldImg.Dispose()
 
     End Sub
 
@@ -499,17 +503,18 @@ Public Class FormColor
     ''' Preview only: the scrollbars and events are left unchanged until MouseUp.
     ''' </summary>
     Private Sub picGrad_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picGrad.MouseMove
-        Dim Bmp As New Bitmap(picGrad.Image)
-        Dim Col As Color
-        ' Coordinates can fall outside the image while the button is held.
-        If e.X < 0 OrElse e.Y < 0 OrElse e.X >= Bmp.Width OrElse e.Y >= Bmp.Height Then Exit Sub
-        Col = Bmp.GetPixel(e.X, e.Y)
-        lbColor.BackColor = Col
-        txtColorName.Text = lbColor.BackColor.Name.ToUpper
+        Using Bmp As New Bitmap(picGrad.Image)
+            Dim Col As Color
+            ' Coordinates can fall outside the image while the button is held.
+            If e.X < 0 OrElse e.Y < 0 OrElse e.X >= Bmp.Width OrElse e.Y >= Bmp.Height Then Exit Sub
+            Col = Bmp.GetPixel(e.X, e.Y)
+            lbColor.BackColor = Col
+            txtColorName.Text = lbColor.BackColor.Name.ToUpper
+        End Using
     End Sub
 
     Private Sub picGrad_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picGrad.MouseUp
-        Dim Bmp As New Bitmap(picGrad.Image)
+        Dim Bmp As Bitmap = CType(picGrad.Image, Bitmap)
         If e.X < 0 OrElse e.Y < 0 OrElse e.X >= Bmp.Width OrElse e.Y >= Bmp.Height Then Exit Sub
 
         _Color = Bmp.GetPixel(e.X, e.Y)
@@ -532,7 +537,7 @@ Public Class FormColor
     End Sub
 
     Private Sub picPal_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picPal.MouseDown
-        Dim Bmp As New Bitmap(picPal.Image)
+        Dim Bmp As Bitmap = CType(picPal.Image, Bitmap)
         Dim Col As Color
         Col = Bmp.GetPixel(e.X, e.Y)
         lbPalColor2.BackColor = Col
@@ -550,12 +555,13 @@ Public Class FormColor
     End Sub
 
     Private Sub picPal_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picPal.MouseMove
-        Dim Bmp As New Bitmap(picPal.Image)
-        Dim Col As Color
-        If e.X < 0 OrElse e.Y < 0 OrElse e.X >= Bmp.Width OrElse e.Y >= Bmp.Height Then Exit Sub
-        Col = Bmp.GetPixel(e.X, e.Y)
-        lbPalColor.BackColor = Col
-        txtPalColor.Text = lbPalColor.BackColor.Name.ToUpper
+        Using Bmp As New Bitmap(picPal.Image)
+            Dim Col As Color
+            If e.X < 0 OrElse e.Y < 0 OrElse e.X >= Bmp.Width OrElse e.Y >= Bmp.Height Then Exit Sub
+            Col = Bmp.GetPixel(e.X, e.Y)
+            lbPalColor.BackColor = Col
+            txtPalColor.Text = lbPalColor.BackColor.Name.ToUpper
+        End Using
 
     End Sub
 
