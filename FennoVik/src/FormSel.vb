@@ -24,7 +24,7 @@ Public Class FormSel
         Else
             Try
                 ' A root that is not listed gives index -1, leaving no drive selected and no tree.
-                DriveList.SelectedIndex = DriveList.Items.IndexOf(IO.Path.GetPathRoot(_RutaInicial))
+                DriveList.SelectedIndex = Array.FindIndex(b, Function(d) String.Equals(d, IO.Path.GetPathRoot(IO.Path.GetFullPath(_RutaInicial)), StringComparison.OrdinalIgnoreCase))
             Catch ex As Exception
                 DriveList.SelectedIndex = 0
             End Try
@@ -96,6 +96,7 @@ Public Class FormSel
         TN.Nodes.Clear()
         TN.Text = DriveList.Text
         Arbol(TN)
+        If _NodoSel IsNot Nothing Then _RutaInicial = TN.FullPath
     End Sub
 
     Private Sub mnCrearCarpetaEn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnCrearCarpetaEn.Click
