@@ -21,6 +21,8 @@ Public Class FormUpdateWE
 
     Dim _NoHide As Boolean
     Dim fr As HttpWebRequest
+    Dim _DnlError As Exception
+    Dim _DnlDone As Boolean
 
     '============================================================================================
     Public Enum e_Paso
@@ -211,10 +213,10 @@ Public Class FormUpdateWE
             FlVer = 0
             Version_MIN = "0.0.0.0"
             SR = New StreamReader(DSC_FLS(i))
-
+            Try
             Do
                 Line = SR.ReadLine()
-                If SR.EndOfStream Then Exit Do
+                If Line Is Nothing Then Exit Do
                 If Line.StartsWith("[INSTRUCCIONES]") Then
                     DscNms.Add(Path.GetFileName(DSC_FLS(i)).ToLower)
                     DscVer.Add(FlVer)
@@ -224,7 +226,9 @@ Public Class FormUpdateWE
                 If Line.StartsWith("FILEVER=") Then FlVer = Convert.ToInt64(Line.Substring(8))
                 If Line.StartsWith("MinWE_Ver=") Then Version_MIN = Line.Substring(10)
             Loop
-            SR.Close()
+            Finally
+                SR.Close()
+            End Try
         Next
     End Sub
     '================================================================
@@ -242,17 +246,23 @@ Public Class FormUpdateWE
         picInf.Image = ilObj.Images.Item("Disconnected.bmp")
 
         Dim c As Integer
+        Dim LastErr As String = ""
         For c = 0 To URL_Dnl.Length - 1
 
             Dim D_Uri As New Uri(URL_Main(URL_Main_index) & URL_Dnl(c) & "setup_winedit3.exe")
             Try
-                WClient.OpenRead(D_Uri)
+                WClient.OpenRead(D_Uri).Close()
                 WClient.DownloadFileAsync(D_Uri, ExeFile)
             Catch ex As Exception
+                LastErr = ex.Message
                 Continue For
             End Try
-            Exit For
+            Exit Sub
         Next
+        Me.Cursor = Cursors.Default
+        cmdAbort.Enabled = False
+        picInf.Image = ilObj.Images.Item("Critical.bmp")
+        MessageBox.Show(LastErr, Language.GetString("vb_Falló_la_descarga"), MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
     '============================================================================================
     Private Function Get_WE_Ver_Min(Fl As String) As Version
@@ -350,16 +360,23 @@ Public Class FormUpdateWE
         For i = 0 To DscUpd.Count - 1
             'ROM
             a = DscUpd(i)
+            If a.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 OrElse a.Trim("."c) = "" Then
+                Errores.Add(a)
+                Continue For
+            End If
             Fl2DNLD_Tmp = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & a
             If File.Exists(Fl2DNLD_Tmp) Then File.Delete(Fl2DNLD_Tmp)
 
             lbInf.Text = Language.GetString("vb_Descargado_en") & Fl2DNLD_Tmp
             d_Uri = New Uri(URL_Main(URL_Main_index) & _WEFls & a)
             Try
+                _DnlDone = False
+                _DnlError = Nothing
                 WClient.DownloadFileAsync(d_Uri, Fl2DNLD_Tmp)
-                Do While WClient.IsBusy
+                Do While WClient.IsBusy OrElse Not _DnlDone
                     Application.DoEvents()
                 Loop
+                If _DnlError IsNot Nothing AndAlso _Paso = e_Paso.ROMs Then Throw _DnlError
                 If _Paso = e_Paso.ROMs Then
                     'Aqui disparo proceso para copiar.
                     lbInf.Text = Language.GetString("vb_actualizando") & a
@@ -379,10 +396,13 @@ Public Class FormUpdateWE
             lbInf.Text = Language.GetString("vb_Descargado_en") & Fl2DNLD_Tmp
             d_Uri = New Uri(URL_Main(URL_Main_index) & _WEFls & a)
             Try
+                _DnlDone = False
+                _DnlError = Nothing
                 WClient.DownloadFileAsync(d_Uri, Fl2DNLD_Tmp)
-                Do While WClient.IsBusy
+                Do While WClient.IsBusy OrElse Not _DnlDone
                     Application.DoEvents()
                 Loop
+                If _DnlError IsNot Nothing AndAlso _Paso = e_Paso.ROMs Then Throw _DnlError
                 If _Paso = e_Paso.ROMs Then
                     'Aqui disparo proceso para copiar.
                     Fl2DNLD = My.Application.Info.DirectoryPath & "\" & a
@@ -399,6 +419,9 @@ Public Class FormUpdateWE
 
 
         TaskLst.Close()
+        If Errores.Count > 0 Then
+            MessageBox.Show(String.Join(vbCrLf, Errores.ToArray()), Language.GetString("vb_Falló_la_descarga"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
 
         ' In quotes, the task stays one argument with its backslashes (a path with spaces, Mono's argument splitting).
         Process.Start("AdminExe.exe", """EXE_TASKS►►" & My.Computer.FileSystem.SpecialDirectories.Temp & "\TaskList.txt►""")
@@ -424,6 +447,8 @@ Public Class FormUpdateWE
 
     Private Sub WClient_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles WClient.DownloadFileCompleted
 
+        _DnlError = e.Error
+        _DnlDone = True
         If _Paso <> e_Paso.Actualizacion Then Exit Sub
         Me.Cursor = Cursors.Default
         If e.Cancelled = True Then
@@ -431,7 +456,7 @@ Public Class FormUpdateWE
 
             picInf.Image = ilObj.Images.Item("warning.bmp")
             WClient.Dispose()
-            MessageBox.Show(e.Error.Message, Language.GetString("vb_Falló_la_descarga"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(Language.GetString("vb_Descarga_cancelada"), Language.GetString("vb_Falló_la_descarga"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             If _NoHide Then : Else : Me.Dispose() : End If
             Exit Sub
