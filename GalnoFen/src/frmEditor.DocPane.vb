@@ -469,7 +469,6 @@ Partial Public Class frmEditor
         Dim match As String
         Dim finded As Boolean
         Dim Direccion As String
-        Dim Codigo As String
 
         With mdlGL.GL.FrmMain.frmDbg
             ' The lookup key is the tab index padded to three digits, "_", the zero-based line
@@ -490,10 +489,9 @@ Partial Public Class frmEditor
             If Not finded Then
                 Cmpl.UltimoError.Msg = String.Format(Language.GetString("vb_noSeHallaLinea"), CurLine.ToString, CurrTabSel.ToString)
             Else
-                ' Entries in _Dep need at least 20 characters. The first 10 are the key,
-                ' characters 11 to 14 are read as Codigo and characters 16 to 19 as Direccion.
-                Direccion = ._Dep(indice).Substring(16, 4)
-                Codigo = ._Dep(indice).Substring(11, 4)
+                ' Entries in _Dep need at least 15 characters. The first 10 are the key, and
+                ' characters 11 to 14 hold the address.
+                Direccion = ._Dep(indice).Substring(11, 4)
 
                 Dim lIni As TextLocation
                 Dim pIni As Integer
@@ -520,7 +518,7 @@ Partial Public Class frmEditor
 
                 .lbLinea.Text = CStr(CurLine)
                 .lbTab.Text = tabCode.TabPages(CurrTabSel).Text
-                .lbDir.Text = Codigo
+                .lbDir.Text = Direccion
                 .lbID.Text = Prj.IdPLC.ToString
 
                 ' This flag tells the debugger form that the shown address has changed.
