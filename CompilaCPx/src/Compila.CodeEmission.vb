@@ -410,7 +410,6 @@ Partial Public Class Compila
         If OnLbl Then
             ' A labelled line must hold a space or tab after the label.
             i = Code.Lin.IndexOfAny(New Char() {" "c, ControlChars.Tab})
-            If i < 0 Then i = Code.Lin.IndexOf(vbTab)
             Str = Code.Lin.Substring(0, i)
             Txt = Code.Lin.Substring(i + 1)
             j = Str.Length

@@ -32,10 +32,9 @@ Public Class Base32
        Return Regla.Substring(N, 1)
    End Function
    Function B32ToLng(ByVal N As String) As Long
-       Dim K As New Long, T As Integer, E As Long
+       Dim K As New Long, T As Integer
        Dim M As Integer
        For T = N.Length - 1 To 0 Step -1
-           E = 5 * T
            M = N.Length - T - 1
            ' The leftmost character weighs 2^(5*T), and ToUpper makes lowercase read the same.
            ' Example: "10" = 1*32 + 0 = 32.

@@ -567,7 +567,6 @@ Public Class RegionFoldingStrategy
             Dim lineSegment As Object = document.GetLineSegment(i)
             Dim ll As Integer = document.TextLength
             Dim o As Integer = lineSegment.Offset
-            Dim c As Char
             While o < ll AndAlso (document.GetCharAt(o) = " "c OrElse document.GetCharAt(o) = ControlChars.Tab)
                 o += 1
             End While
