@@ -140,9 +140,9 @@ Partial Public Class LadderControl
                         Case E_DrawAs._Ninguno
                             bObj = Nothing
                             ' A tag with negative Column or Row2 has no network item behind it.
-                            ' The target is then found again: upward for the grid row whose Row2
-                            ' is 0, then rightward in that row for the first cell whose Column is
-                            ' 1.
+                            ' The target is then the left column, one past the clicked cell's,
+                            ' in the row of the cell found upward for the grid row whose Row2 is
+                            ' 0, then rightward in that row for the first cell whose Column is 1.
                             If cll.Column < 0 Or cll.Row2 < 0 Then
 
                                 For n = _mouseState.Row To 0 Step -1  ' buscar hacia arriba el cable horizontal mas alto
