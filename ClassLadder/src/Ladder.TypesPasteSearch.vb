@@ -279,15 +279,14 @@ Partial Public Class Ladder
                 For EQlnk = 4 To ArrNdo.Length - 1  'Le mete el resto de argumentos
                     If ArrNdo(EQlnk) = "" Then : Continue For : Else : SNT.Args.Add(ArrNdo(EQlnk)) : End If
                 Next
-                ' The levels are checked first, so only a real paste uses up a number and an undo step.
+                ' Nothing is pasted at the root. Level 1 takes only a copied level-1 node; from level
+                ' 2 down any copied level of 2 or more is accepted, not just an exact match. The
+                ' levels are checked first, so only a real paste uses up a number and an undo step.
                 If nr(0).Level = 0 OrElse (nr(0).Level = 1 AndAlso CInt(ArrNdo(0)) <> 1) OrElse (nr(0).Level > 1 AndAlso CInt(ArrNdo(0)) < 2) Then Exit Sub
                 _ItmCnt += 1
                 SetUndo()
                 Select Case nr(0).Level
-                    Case 0 'Esta inscrita en la raiz
-                        Exit Sub 'En la raiz no se inserta ningun nodo
                     Case 1 'Esta inscrita en el Level 1
-                        If nr(0).Level <> CInt(ArrNdo(0)) Then Exit Sub 'Si no coinciden los niveles
                         ' A lone "nul" placeholder branch is filled in place, keeping its Name,
                         ' instead of getting a sibling.
                         If nr(0).Parent.Nodes.Count = 1 And nr(0).Text.ToLower = "nul" Then ' Si es la unica rama del elemento
@@ -300,9 +299,6 @@ Partial Public Class Ladder
                             nr(0).Parent.Nodes(nr(0).Parent.Nodes.Count - 1).Tag = SNT     'Metemos la estructura en el tag del componente
                         End If
                     Case Else
-                        ' From level 2 down, any copied level of 2 or more is accepted, not just
-                        ' an exact match.
-                        If CInt(ArrNdo(0)) < 2 Then Exit Sub   'Si no coinciden los niveles
                         If mnAñadirALaDerecha.Checked Then InsDer(nr(0), TxtCP, SNT) Else InsIzq(nr(0), TxtCP, SNT)
                 End Select
                 trvLdr.Refresh()
