@@ -128,7 +128,7 @@ Public Class MnStr
             Dim i As Integer
             Dim pss As Boolean = False
             For i = 0 To LC.Items.Count - 1
-                If LC.Items.Item(i).Level = "SUPERVISOR" Or LC.Items.Item(i).Level = "ADMINISTRADOR" Or LC.Items.Item(i).Level = "ADMIN" Then
+                If ConClave(LC.Items.Item(i).Level) Then
                     pss = True
                 End If
             Next
@@ -393,7 +393,7 @@ Public Class MnStr
         Dim item As MnStr.S_MenuItem
         'tiene ki computar primero si hay passw..xki si se kiere ypasar..el sist lo detecta cuando se va a mirar el msg0
         For iit = 0 To LC.Items.Count - 1
-            If LC.Items.Item(iit).Level = "SUPERVISOR" Or LC.Items.Item(iit).Level = "ADMINISTRADOR" Or LC.Items.Item(iit).Level = "ADMIN" Then
+            If ConClave(LC.Items.Item(iit).Level) Then
                 MENU.WPass = 1
                 item.Msg = "PASSW"
                 item.Level = "TODOS"
@@ -788,7 +788,7 @@ sigue:
         Dim sz As Byte()
         Dim item As MnStr.S_MenuItem
         For iit = 0 To LC.Items.Count - 1
-            If LC.Items.Item(iit).Level = "SUPERVISOR" Or LC.Items.Item(iit).Level = "ADMINISTRADOR" Or LC.Items.Item(iit).Level = "ADMIN" Then
+            If ConClave(LC.Items.Item(iit).Level) Then
                 MENU.WPass = 1
                 If (LC.MnFlgs And e_FlagsMenu.LCD) = e_FlagsMenu.LCD Then
                     item.Msg = "PASSWORD"
@@ -841,6 +841,12 @@ sigue:
     ''' Addresses are laid out area after area, e.g. LargoV 100, LargoM 50 puts an I variable
     ''' with Direc 3 at 153 after the caller adds Direc.
     ''' </summary>
+    ' The levels that CompilaAddItem maps to SUPERVISOR or ADMINISTRADOR are behind the password;
+    ' TODOS, EVERYONE and any other level are not.
+    Private Shared Function ConClave(ByVal Level As String) As Boolean
+        Return Level = "SUPERVISOR" Or Level = "ADMINISTRADOR" Or Level = "ADMIN"
+    End Function
+
     Private Function EquOffsetAddress(ByVal EQ As ClassEQU.ClassEQU.Modelo_EQU) As Integer
         Select Case EQ.Area
             Case ClassEQU.ClassEQU.Area_de_EQU.V
