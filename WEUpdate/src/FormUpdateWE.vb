@@ -370,13 +370,7 @@ Public Class FormUpdateWE
             lbInf.Text = Language.GetString("vb_Descargado_en") & Fl2DNLD_Tmp
             d_Uri = New Uri(URL_Main(URL_Main_index) & _WEFls & a)
             Try
-                _DnlDone = False
-                _DnlError = Nothing
-                WClient.DownloadFileAsync(d_Uri, Fl2DNLD_Tmp)
-                Do While WClient.IsBusy OrElse Not _DnlDone
-                    Application.DoEvents()
-                Loop
-                If _DnlError IsNot Nothing AndAlso _Paso = e_Paso.ROMs Then Throw _DnlError
+                DescargaYEspera(d_Uri, Fl2DNLD_Tmp)
                 If _Paso = e_Paso.ROMs Then
                     'Aqui disparo proceso para copiar.
                     lbInf.Text = Language.GetString("vb_actualizando") & a
@@ -396,13 +390,7 @@ Public Class FormUpdateWE
             lbInf.Text = Language.GetString("vb_Descargado_en") & Fl2DNLD_Tmp
             d_Uri = New Uri(URL_Main(URL_Main_index) & _WEFls & a)
             Try
-                _DnlDone = False
-                _DnlError = Nothing
-                WClient.DownloadFileAsync(d_Uri, Fl2DNLD_Tmp)
-                Do While WClient.IsBusy OrElse Not _DnlDone
-                    Application.DoEvents()
-                Loop
-                If _DnlError IsNot Nothing AndAlso _Paso = e_Paso.ROMs Then Throw _DnlError
+                DescargaYEspera(d_Uri, Fl2DNLD_Tmp)
                 If _Paso = e_Paso.ROMs Then
                     'Aqui disparo proceso para copiar.
                     Fl2DNLD = My.Application.Info.DirectoryPath & "\" & a
@@ -438,6 +426,18 @@ Public Class FormUpdateWE
         Next
         MessageBox.Show(ST, "Descriptors", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
+    End Sub
+
+    ' Downloads one file and waits for its own Completed event, so a late event of the previous
+    ' download cannot answer for it. In the ROM step a failed download throws.
+    Private Sub DescargaYEspera(ByVal Uri As Uri, ByVal Archivo As String)
+        _DnlDone = False
+        _DnlError = Nothing
+        WClient.DownloadFileAsync(Uri, Archivo)
+        Do While WClient.IsBusy OrElse Not _DnlDone
+            Application.DoEvents()
+        Loop
+        If _DnlError IsNot Nothing AndAlso _Paso = e_Paso.ROMs Then Throw _DnlError
     End Sub
 
     Private Sub WClient_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles WClient.DownloadProgressChanged
