@@ -1876,6 +1876,11 @@ Public Class ProgramTests
             Dim T As New Threading.Thread(Sub() UpdateServer.Server.Main({Port.ToString, Path.Combine(GL.RutaApp, "www")})) With {.IsBackground = True}
             T.Start()
             ' The program runs as the user starts it (mono WinEdit.exe): the helper warns, and on OK ends it before it copies.
+            ' Its own ini (XDG_CONFIG_HOME/company/product) turns its automatic check off, whose updater would come up over the buttons.
+            Dim Cfg As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid.ToString("N"), "WinEdit", "WinEdit")
+            Directory.CreateDirectory(Cfg)
+            File.WriteAllText(Path.Combine(Cfg, "WinEdit.ini"), "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.GetDirectoryName(Path.GetDirectoryName(Cfg)))
             Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
             ' Its window up beside the test's own, so that it doesn't come up over the updater's buttons as they are clicked.
             Assert.True(WaitFor(Function() Xdo("search --onlyvisible --name ^WinEdit$ getwindowname %2") IsNot Nothing, 20000))
