@@ -1877,10 +1877,10 @@ Public Class ProgramTests
             T.Start()
             ' The program runs as the user starts it (mono WinEdit.exe): the helper warns, and on OK ends it before it copies.
             ' Its own ini (XDG_CONFIG_HOME/company/product) turns its automatic check off, whose updater would come up over the buttons.
-            Dim Cfg As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid.ToString("N"), "WinEdit", "WinEdit")
-            Directory.CreateDirectory(Cfg)
-            File.WriteAllText(Path.Combine(Cfg, "WinEdit.ini"), "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.GetDirectoryName(Path.GetDirectoryName(Cfg)))
+            Dim Xdg As String = Path.Combine(Path.GetTempPath(), "xdg" & Guid.NewGuid.ToString("N"))
+            Directory.CreateDirectory(Path.Combine(Xdg, "WinEdit", "WinEdit"))
+            File.WriteAllText(Path.Combine(Xdg, "WinEdit", "WinEdit", "WinEdit.ini"), "[Cfg]" & vbCrLf & "Update_CheckEneble=0" & vbCrLf)
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Xdg)
             Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
             ' Its window up beside the test's own, so that it doesn't come up over the updater's buttons as they are clicked.
             Assert.True(WaitFor(Function() Xdo("search --onlyvisible --name ^WinEdit$ getwindowname %2") IsNot Nothing, 20000))
@@ -1892,9 +1892,7 @@ Public Class ProgramTests
             Assert.True(WaitFor(Function() File.Exists(Xshd) AndAlso File.ReadAllBytes(Xshd).SequenceEqual(Servido), 10000))
             Assert.Contains("FILEVER=2", File.ReadAllText(Dsc))
             ' The same helper makes the program the user's application for .cp1 files.
-            Dim Xdg As String = Path.Combine(Path.GetTempPath(), "xdg" & Guid.NewGuid.ToString("N"))
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Xdg)
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Xdg)
             F.mnAsociarExtensióncp1ConWinEdit3.PerformClick()
             Assert.True(WaitFor(Function() File.Exists(Path.Combine(Xdg, "mimeapps.list")), 10000))
             Assert.Contains("application/x-cp1=WinEdit-cp1.desktop", File.ReadAllText(Path.Combine(Xdg, "mimeapps.list")))
