@@ -564,8 +564,9 @@ Partial Public Class LadderControl
     Public Sub BookmarkPrev()
         If BookMarks.Count = 0 Then Exit Sub
         _Bookmark_ix -= 1
-        ' With 3 bookmarks, Prev from index 0 goes to 2.
-        If _Bookmark_ix < 0 Then _Bookmark_ix = BookMarks.Count - 1
+        ' With 3 bookmarks, Prev from index 0 goes to 2. An index left past the end by bookmarks
+        ' toggled off also goes to the last one.
+        If _Bookmark_ix < 0 OrElse _Bookmark_ix >= BookMarks.Count Then _Bookmark_ix = BookMarks.Count - 1
         Call BookmarkGoto(BookMarks(_Bookmark_ix))
     End Sub
 

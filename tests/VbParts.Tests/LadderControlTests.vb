@@ -213,6 +213,19 @@ Public Class LadderControlTests
         L.LadderGrid.CurrentCell = L.LadderGrid(5, 1)
         L.BookmarkPrev()
         Assert.Equal(Empty, L.LadderGrid.CurrentCell.RowIndex)
+        ' Prev after the bookmarks from the one last gone to onwards were toggled off.
+        For Each Fila In {1, 2}
+            L.LadderGrid.CurrentCell = L.LadderGrid(1, Fila)
+            L.BookmarkToogle()
+        Next
+        L.BookmarkNext()
+        L.BookmarkNext()
+        For Each Fila In {2, 1}
+            L.LadderGrid.CurrentCell = L.LadderGrid(1, Fila)
+            L.BookmarkToogle()
+        Next
+        L.BookmarkPrev()
+        Assert.Equal(Empty, L.LadderGrid.CurrentCell.RowIndex)
     End Sub
 
     Private Sub OpenMenu()
