@@ -77,6 +77,8 @@ Partial Public Class Compila
         For i = Arg1st To Arg.Length - 1
             If Arg(i) = "" Then Continue For
             Arg_org = Arg(i)
+            ' Each argument starts without a size, so only its own type prefix sets one.
+            T = -1
             ' Text such as ".5" is not numeric on its own. It becomes "0.5" and is forced to
             ' single precision.
             If Not IsNumeric(Arg(i)) And Arg(i).StartsWith(".") Then
@@ -270,7 +272,7 @@ Partial Public Class Compila
                 ' Outside timer and counter instructions, a counter operand passes its address as
                 ' a non-constant int16 value. With TP_CT_32bit the address is doubled, so counter
                 ' 3 becomes 6.
-                If Not (Inst.FLAGS And e_Flags.CntAdmiteLectura) Then
+                If (Inst.FLAGS And e_Flags.CntAdmiteLectura) = 0 Then
                     If Desc.ParaCmpl.TP_CT_32bit Then
                         '|| Sí maneja 32 bits
                         fEQU.Direc *= 2

@@ -124,6 +124,16 @@ Public Class CompilaTests
         Assert.Contains("CP121", C.ListaModelosReconocibles())
         Assert.Contains("MOV", C.Instkeys)
         Assert.Contains("MOV__C16,INT,", C.BuscarInstruccion("mov"))
+        ' With 32-bit counters, an instruction flagged to take the counter itself addresses ct3,
+        ' not the doubled address of its value.
+        Dim Cnt As String = IO.Path.Combine(IO.Path.GetTempPath(), "cnt" & Guid.NewGuid.ToString("N") & ".dsc")
+        IO.File.WriteAllText(Cnt, IO.File.ReadAllText(Dsc).Replace("TP_CT_32bit=False", "TP_CT_32bit=True").Replace("MOV" & vbTab & "384", "MOV" & vbTab & (384 Or ClassInstDesc.ClassInstruccion.e_Flags.CntAdmiteLectura)))
+        Dim K As New Compila("es-AR")
+        Assert.True(K.LoadDescriptor(Cnt))
+        Dim F = Source({}, {"Main"}, {"0|        MOV     ct3, m20", "0|        END"})
+        Assert.True(K.LoadFuente(F))
+        Assert.True(K.CompilarAhora(True, True))
+        Assert.Equal(K.Desc.OffsetAreaCT + 3, BitConverter.ToUInt16(IO.File.ReadAllBytes(IO.Path.ChangeExtension(F, ".bin")), &H82))
     End Sub
 
     <Fact>
