@@ -176,6 +176,9 @@ Public Class ClassDefaultIO
                 End If
             Next
         End If
+        ' The entries read above leave the last one in m_io. The new inputs start from an empty
+        ' one, so they take no sensor or scaling of it.
+        m_io = New Modelo_EQU
 
         _Names = AnalogNames()
         mLst = _CMPL.EQUsDelArea(Area_de_EQU.mAnalogInputs)

@@ -849,6 +849,14 @@ Public Class ProgramTests
         F.mnLastFile1.PerformClick()
         Assert.Equal(frmEditor.e_TipoSub.Interr, CType(F.AC.tabCode.TabPages(1).Tag, frmEditor.s_TabCodeTag).Func)
         Assert.Equal(10.0F, CSng(F.AC.grdAI(9, 0).Value))
+        ' A deleted input, inserted again from the ROM's list, takes none of the last input's scaling.
+        F.AC.tabVars.SelectedIndex = 4
+        F.AC.grdAI(9, 3).Value = 5.0F
+        F.AC.grdAI.CurrentCell = F.AC.grdAI(0, 0)
+        PressKey(F.AC.grdAI, Keys.Delete)
+        F.AC.mnInserarAI_ROM.PerformClick()
+        Dim AI0 As DataGridViewRow = F.AC.grdAI.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells(0).Value) = "AI0")
+        Assert.Equal(0.0F, CSng(AI0.Cells(9).Value))
         F.AC._Modificado = False
         F.Close()
     End Sub
