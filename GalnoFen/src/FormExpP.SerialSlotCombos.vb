@@ -84,13 +84,14 @@ Partial Public Class FormExpP
                 lbSBusNVars(I).Text = .Reads.WordCount.ToString
 
                 ' The stored origin is whatever text the combo holds: either the fixed value or
-                ' what the user typed. CShort needs a number in -32768..32767.
-                .Reads.Org = CShort(cbSBusOrg(I).Text)
+                ' what the user typed. CShort needs a number in -32768..32767; an empty origin keeps
+                ' its value.
+                If IsNumeric(cbSBusOrg(I).Text) Then .Reads.Org = CShort(cbSBusOrg(I).Text)
 
                 ' The destination variable name is resolved to its address (Direc). No area offset
-                ' is added here.
+                ' is added here. A fixed address, or no variable chosen yet, keeps its value.
                 Id = Cmpl.EQU.IndexOf(cbSBusDst(I).Text)
-                .Reads.Dst = CShort(Cmpl.EQU.EquOf(Id).Direc)
+                If Id >= 0 Then .Reads.Dst = CShort(Cmpl.EQU.EquOf(Id).Direc)
             Else
                 cbSBusOrg(I).Enabled = False
                 cbSBusOrg(I).DropDownStyle = ComboBoxStyle.Simple
@@ -124,10 +125,10 @@ Partial Public Class FormExpP
 
                 ' The same rules apply to writes: the expansion destination comes from text, and
                 ' the controller origin comes from the chosen variable.
-                .Writes.Dst = CShort(cbSBusExpDst(I).Text)
+                If IsNumeric(cbSBusExpDst(I).Text) Then .Writes.Dst = CShort(cbSBusExpDst(I).Text)
 
                 Id = Cmpl.EQU.IndexOf(cbSBusPlcOrg(I).Text)
-                .Writes.Org = CShort(Cmpl.EQU.EquOf(Id).Direc)
+                If Id >= 0 Then .Writes.Org = CShort(Cmpl.EQU.EquOf(Id).Direc)
 
             Else
                 cbSBusPlcOrg(I).Text = ""

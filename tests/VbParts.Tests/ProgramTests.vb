@@ -676,6 +676,24 @@ Public Class ProgramTests
         F.cmdExpP.PerformClick()
         F.CompilarToolStripMenuItem.PerformClick()
         Assert.Matches("\[SECTION IOP\]\r\n0200[0-9A-F]{16}0100[0-9A-F]{16}F{100}02\r\n", File.ReadAllText(Dir & "cmpl.tmp"))
+        ' A function whose read origin and write destination are typed later, and whose read destination is fixed.
+        Dim Ruta As String = GL.RutaApp, Fallo As Exception = Nothing
+        Dim Lista As String = Path.Combine(Path.GetTempPath(), "exps" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Lista)
+        File.WriteAllText(Lista & "exps.lst", File.ReadAllText(Ruta & "exps.lst") & "SEFIJ;3;0;Fija;2;?;100;1;?;?;1;;;;;x;x;x" & vbCrLf)
+        GL.RutaApp = Lista
+        Answer(Of FormExpP)(Sub(D)
+                                GL.RutaApp = Ruta
+                                Try
+                                    D.cbSbusExp2.SelectedItem = "SEFIJ"
+                                Catch ex As Exception
+                                    Fallo = ex
+                                End Try
+                                D.cmdOK.PerformClick()
+                            End Sub)
+        F.cmdExpP.PerformClick()
+        Assert.Null(Fallo)
+        Assert.Equal(100S, F.AC.ExpS.IO_Exps(1).Reads.Dst)
         F.AC._Modificado = False
         F.Close()
     End Sub
