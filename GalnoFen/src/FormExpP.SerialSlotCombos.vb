@@ -186,7 +186,7 @@ Partial Public Class FormExpP
         If ExpSer.Writes.WordCount > 0 Then
             IndexEQU = Cmpl.EQU.IndexOf(cbSBusOrg(I).Text)
             With Cmpl.EQU.EquOf(IndexEQU)
-                ExpSer.Writes.Org = CShort(.Direc)
+                If IndexEQU >= 0 Then ExpSer.Writes.Org = CShort(.Direc)
             End With
         End If
         Exp_Ser(I) = ExpSer

@@ -655,6 +655,9 @@ Public Class ProgramTests
         Answer(Of FormExpP)(Sub(D)
                                 Assert.Equal({"No", "SE8E8S", "SE4EA"}, D.cbSbusExp1.Items.Cast(Of String))
                                 D.cbSbusExp1.SelectedItem = "SE8E8S"
+                                ' The variable written from, then the one read into.
+                                D.cbSBusPlcOrg1.SelectedItem = "AI1"
+                                D.cbSBusDst1.SelectedItem = "AI0"
                                 ' Two parallel-bus modules: inputs and outputs, then inputs only.
                                 D.ComboBox1.SelectedItem = "MD16E16S"
                                 D.ComboBox2.SelectedItem = "MD32E"
@@ -662,6 +665,7 @@ Public Class ProgramTests
                             End Sub)
         F.cmdExpP.PerformClick()
         Assert.Equal("SE8E8S", F.AC.ExpS.IO_Exps(0).Name)
+        Assert.Equal(2S, F.AC.ExpS.IO_Exps(0).Writes.Org)
         ' Saved, reopened, and in the compiler's input (models 2 and 1, the rest empty, 2 modules).
         F.mnSave.PerformClick()
         Assert.Contains("[EXP_P]3" & vbTab & "2" & vbTab & "0" & vbTab, File.ReadAllText(Dir & "P1.cp1"))
