@@ -24,10 +24,20 @@ Public Class CompilaTests
         Return F
     End Function
 
-    Private Shared Function NewCompiler(Msgs As List(Of String)) As Compila
+    ' A compiler on the shipped descriptor, or on a copy of it with Cambios (old, new) replaced.
+    Private Shared Function NewCompiler(Msgs As List(Of String), ParamArray Cambios As String()) As Compila
         Dim C As New Compila("es-AR")
         AddHandler C.MsgCmpl, Sub(M) Msgs.Add(M)
-        Assert.True(C.LoadDescriptor(Dsc))
+        Dim Desc As String = Dsc
+        If Cambios.Length > 0 Then
+            Dim Texto As String = IO.File.ReadAllText(Dsc)
+            For i = 0 To Cambios.Length - 1 Step 2
+                Texto = Texto.Replace(Cambios(i), Cambios(i + 1))
+            Next
+            Desc = IO.Path.Combine(IO.Path.GetTempPath(), "dsc" & Guid.NewGuid.ToString("N") & ".dsc")
+            IO.File.WriteAllText(Desc, Texto)
+        End If
+        Assert.True(C.LoadDescriptor(Desc))
         Return C
     End Function
 
@@ -91,11 +101,8 @@ Public Class CompilaTests
         Assert.Contains("Nadie", Fails({"0|        INC     Nadie"}, C))
         Assert.Contains("NOHAY", Fails({"0|        JMP     nohay"}, C).ToUpper)
         ' A descriptor allowing 4 bytes of program makes any program too big.
-        Dim Small As String = IO.Path.Combine(IO.Path.GetTempPath(), "small" & Guid.NewGuid.ToString("N") & ".dsc")
-        IO.File.WriteAllText(Small, IO.File.ReadAllText(Dsc).Replace("MaxBytecompilado=16384", "MaxBytecompilado=4"))
-        Dim S As New Compila("es-AR"), Said As New List(Of String)
-        AddHandler S.MsgCmpl, Sub(T) Said.Add(T)
-        Assert.True(S.LoadDescriptor(Small))
+        Dim Said As New List(Of String)
+        Dim S = NewCompiler(Said, "MaxBytecompilado=16384", "MaxBytecompilado=4")
         Assert.True(S.LoadFuente(Source({}, {"Main"}, {"0|        INC     m10", "0|        END"})))
         Assert.False(S.CompilarAhora(True, True))
         Assert.Contains(Said, Function(T) T.StartsWith("Lin_3_0: "))
@@ -126,10 +133,8 @@ Public Class CompilaTests
         Assert.Contains("MOV__C16,INT,", C.BuscarInstruccion("mov"))
         ' With 32-bit counters, an instruction flagged to take the counter itself addresses ct3,
         ' not the doubled address of its value.
-        Dim Cnt As String = IO.Path.Combine(IO.Path.GetTempPath(), "cnt" & Guid.NewGuid.ToString("N") & ".dsc")
-        IO.File.WriteAllText(Cnt, IO.File.ReadAllText(Dsc).Replace("TP_CT_32bit=False", "TP_CT_32bit=True").Replace("MOV" & vbTab & "384", "MOV" & vbTab & (384 Or ClassInstDesc.ClassInstruccion.e_Flags.CntAdmiteLectura)))
-        Dim K As New Compila("es-AR")
-        Assert.True(K.LoadDescriptor(Cnt))
+        Dim K = NewCompiler(New List(Of String), "TP_CT_32bit=False", "TP_CT_32bit=True",
+                            "MOV" & vbTab & "384", "MOV" & vbTab & (384 Or ClassInstDesc.ClassInstruccion.e_Flags.CntAdmiteLectura))
         Dim F = Source({}, {"Main"}, {"0|        MOV     ct3, m20", "0|        END"})
         Assert.True(K.LoadFuente(F))
         Assert.True(K.CompilarAhora(True, True))
