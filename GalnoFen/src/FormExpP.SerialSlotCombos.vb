@@ -184,9 +184,9 @@ Partial Public Class FormExpP
             End With
         End If
         If ExpSer.Writes.WordCount > 0 Then
-            IndexEQU = Cmpl.EQU.IndexOf(cbSBusOrg(I).Text)
+            IndexEQU = Cmpl.EQU.IndexOf(cbSBusPlcOrg(I).Text)
             With Cmpl.EQU.EquOf(IndexEQU)
-                If IndexEQU >= 0 Then ExpSer.Writes.Org = CShort(.Direc)
+                If IndexEQU >= 0 Then ExpSer.Writes.Org = CShort(.Direc + Cmpl.Desc.OffsetOfArea(.Area))
             End With
         End If
         Exp_Ser(I) = ExpSer
@@ -234,7 +234,7 @@ Partial Public Class FormExpP
         If ExpSer.Writes.WordCount > 0 Then
             IndexEQU = Cmpl.EQU.IndexOf(cbSBusPlcOrg(I).Text)
             With Cmpl.EQU.EquOf(IndexEQU)
-                ExpSer.Writes.Org = CShort(.Direc)
+                ExpSer.Writes.Org = CShort(.Direc + Cmpl.Desc.OffsetOfArea(.Area))
             End With
         End If
         Exp_Ser(I) = ExpSer

@@ -66,6 +66,8 @@ Partial Public Class frmEdit
                     Modelo.Direc = CInt(R(1).Substring(0, j))
                     Modelo.Valor = CDbl(R(1).Substring(0, j))
             End Select
+            ' The name the AI table gives it, by which the variable is found by its address.
+            Modelo.IEC_Name = "ai" & Modelo.Direc
 
             ' Entries already in the table are not added again.
             AC.Cmpl.EQU.AddEquIfNotExists(Modelo)

@@ -664,8 +664,11 @@ Public Class ProgramTests
                                 D.cmdOK.PerformClick()
                             End Sub)
         F.cmdExpP.PerformClick()
+        ' Opened again and accepted as it stands, before the project is saved.
+        Answer(Of FormExpP)(Sub(D) D.cmdOK.PerformClick())
+        F.cmdExpP.PerformClick()
         Assert.Equal("SE8E8S", F.AC.ExpS.IO_Exps(0).Name)
-        Assert.Equal(2S, F.AC.ExpS.IO_Exps(0).Writes.Org)
+        Assert.Equal(CShort(F.AC.Cmpl.Desc.OffsetAreaAI + 2), F.AC.ExpS.IO_Exps(0).Writes.Org)
         ' Saved, reopened, and in the compiler's input (models 2 and 1, the rest empty, 2 modules).
         F.mnSave.PerformClick()
         Assert.Contains("[EXP_P]3" & vbTab & "2" & vbTab & "0" & vbTab, File.ReadAllText(Dir & "P1.cp1"))
@@ -674,7 +677,7 @@ Public Class ProgramTests
         Assert.Equal({ClassPLC.clsCP22x.e_Modelo_P.P2230, ClassPLC.clsCP22x.e_Modelo_P.P2031}, {F.AC.ExpP(0), F.AC.ExpP(1)})
         ' The dialog opens again on the project's slots and serial module.
         Answer(Of FormExpP)(Sub(D)
-                                Assert.Equal({"MD16E16S", "MD32E", "SE8E8S"}, {D.ComboBox1.SelectedItem, D.ComboBox2.SelectedItem, D.cbSbusExp1.SelectedItem})
+                                Assert.Equal({"MD16E16S", "MD32E", "SE8E8S", "AI1", "AI0"}, {D.ComboBox1.SelectedItem, D.ComboBox2.SelectedItem, D.cbSbusExp1.SelectedItem, D.cbSBusPlcOrg1.SelectedItem, D.cbSBusDst1.SelectedItem})
                                 D.cmdOK.PerformClick()
                             End Sub)
         F.cmdExpP.PerformClick()
