@@ -492,6 +492,7 @@ Partial Public Class frmEditor
         ExpP.SetDescriptor(Cmpl.Desc) : ExpP.Clear()
         If PrgEXP_P < Integer.MaxValue Then ExpP.UnpackFile(NewLine(PrgEXP_P)) Else lstCmpl.Items.Add("(i) No sector EXP_P")
 
+        ExpS = New ClsExp_S()
         If PrgEXP_S < Integer.MaxValue Then
             If NewLine(PrgEXP_S) <> "" Then
                 ExpS.SetDescriptor(Cmpl.Desc)

@@ -701,6 +701,10 @@ Public Class ProgramTests
         F.cmdExpP.PerformClick()
         Assert.Null(Fallo)
         Assert.Equal(100S, F.AC.ExpS.IO_Exps(1).Reads.Dst)
+        ' A project with no serial modules loaded into the same window leaves none of these.
+        File.WriteAllText(Dir & "P2.cp1", Text.RegularExpressions.Regex.Replace(File.ReadAllText(Dir & "P1.cp1"), "\[EXP_S\][^\[]*", "[EXP_S]"))
+        F.AC.LoadSngFile(Dir & "P2.cp1")
+        Assert.Equal(0, F.AC.ExpS.Count)
         F.AC._Modificado = False
         F.Close()
     End Sub
