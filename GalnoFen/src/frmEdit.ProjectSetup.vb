@@ -222,9 +222,10 @@ Partial Public Class frmEdit
         AC.tabCode.TabPages(0).Tag = TabCode
         AC.Prj.SUBs.Clear()
         ' The triple is replaced first so runs collapse to one backslash. For example, four
-        ' backslashes become two, then one.
-        ff.Ruta = ff.Ruta.Replace("\\\", "\")
-        ff.Ruta = ff.Ruta.Replace("\\", "\")
+        ' backslashes become two, then one. The first character is kept, so a network path
+        ' (\\server\share) keeps its leading two.
+        ff.Ruta = Mid(ff.Ruta, 1, 1) & Mid(ff.Ruta, 2).Replace("\\\", "\")
+        ff.Ruta = Mid(ff.Ruta, 1, 1) & Mid(ff.Ruta, 2).Replace("\\", "\")
         With AC.Prj
             .BuadCom2 = AC.Cmpl.Desc.ParaCmpl.BaudiosMon
             .BuadCom3 = AC.Cmpl.Desc.ParaCmpl.BaudiosMon
