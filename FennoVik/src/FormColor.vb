@@ -99,6 +99,9 @@ Public Class FormColor
             Else
                 tabColors.SelectedIndex = 2
             End If
+            ' Given before the form is shown, the colour is kept from the grids' own first
+            ' selection, which they make as they are shown; Load releases it.
+            Lck = Not IsHandleCreated
         End Set
     End Property
 
@@ -265,6 +268,7 @@ Public Class FormColor
         Else
             tabColors.SelectedIndex = 1
         End If
+        Lck = False
 
     End Sub
 
@@ -296,7 +300,8 @@ Public Class FormColor
                     _Color = dgvSystem.Rows(dgvSystem.SelectedCells(0).RowIndex).Cells(0).Style.BackColor
                 End If
             Case 2
-                _Color = lbColor.BackColor
+                ' The scrollbars hold the committed colour; the swatch may show a gradient hover.
+                _Color = Color.FromArgb(255 - vsbA.Value, 255 - vsbR.Value, 255 - vsbG.Value, 255 - vsbB.Value)
         End Select
 
         ' The events are raised before the form closes or is disposed.
@@ -378,7 +383,7 @@ Public Class FormColor
 
     Private Sub dgvSolid_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvSolid.SelectionChanged
 
-        If dgvSolid.SelectedCells.Count = 0 Then Exit Sub
+        If dgvSolid.SelectedCells.Count = 0 Or Lck Then Exit Sub
 
         _Color = dgvSolid.Rows(dgvSolid.SelectedCells(0).RowIndex).Cells(0).Style.BackColor
         vsbA.Value = 255 - _Color.A
@@ -478,7 +483,7 @@ Public Class FormColor
     End Sub
 
     Private Sub dgvSystem_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvSystem.SelectionChanged
-        If dgvSystem.SelectedCells.Count = 0 Then Exit Sub
+        If dgvSystem.SelectedCells.Count = 0 Or Lck Then Exit Sub
 
         _Color = dgvSystem.Rows(dgvSystem.SelectedCells(0).RowIndex).Cells(0).Style.BackColor
         vsbA.Value = 255 - _Color.A

@@ -45,11 +45,14 @@ Public Class FennoVikFormsTests
     <Fact>
     Public Sub FormColor_OkRaisesTheChosenColour()
         Dim Got As Color, Argb As Byte() = Nothing
-        Using F As New FennoVik.FormColor
+        Using F As New FennoVik.FormColor With {.StartPanel = FennoVik.FormColor.e_Panel.Custom}
             AddHandler F.NewColor, Sub(C) Got = C
             AddHandler F.NewColorARGB, Sub(A, Rr, G, B) Argb = {A, Rr, G, B}
-            F.Show()
+            ' Given before the dialog is shown, as the program gives it.
             F.Color = Color.FromArgb(255, 10, 20, 30)
+            F.Show()
+            ' A hover over the gradient, with no click, is only a preview.
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.picGrad, {New MouseEventArgs(MouseButtons.None, 0, 2, 2, 0)})
             F.cmdOk.PerformClick()
         End Using
         Assert.Equal(Color.FromArgb(255, 10, 20, 30).ToArgb, Got.ToArgb)
