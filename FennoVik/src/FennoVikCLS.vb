@@ -328,7 +328,7 @@ Public Class FennoVikCLS
 
 
         Public Function AddSpaces(ByVal Ch As String, ByVal Sp As Integer)
-            Return Ch & Space(Sp - Len(Ch))
+            Return Ch & Space(Math.Max(0, Sp - Len(Ch)))
         End Function
     End Class
 

@@ -40,6 +40,7 @@ Public Class FennoVikFormsTests
         Assert.Equal("main", R.CutExt("/tmp/x/main.cp1"))
         Assert.Equal("main.cp1", R.CutPath("/tmp/x/main.cp1"))
         Assert.Equal(".cp1", R.GetExt("main.cp1"))
+        Assert.Equal("abcdef", New FennoVik.FennoVikCLS.CriptaCls().AddSpaces("abcdef", 3))
     End Sub
 
     <Fact>
