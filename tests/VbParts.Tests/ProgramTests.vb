@@ -1895,18 +1895,19 @@ Public Class ProgramTests
         Dim Port As Integer = FreePort()
         Dim Boton = Function(Texto As String) Xdo("search --onlyvisible --name ^" & Texto & "$")
         ' Its button (an X window named by its text) clicked until Hecho, as a click while the window still loads is lost.
+        ' The waits are long: each of its programs is a Mono process of its own, whose start takes many seconds on a slow machine.
         Dim Pulsar = Function(Texto As String, Hecho As Func(Of Boolean)) WaitFor(Function()
                                                                                       If Hecho() Then Return True
                                                                                       If Boton(Texto) IsNot Nothing Then Xdo("mousemove --window " & Boton(Texto) & " 20 10 click 1 sleep 0.2")
                                                                                       Return False
-                                                                                  End Function, 20000)
+                                                                                  End Function, 90000)
         Environment.SetEnvironmentVariable("WEUPDATE_URL", "http://127.0.0.1:" & Port & "/")
         Dim Programa As Process = Nothing
         Dim Xshd As String = Path.Combine(GL.RutaApp, "CP121_ROM_276.xshd")
         Try
             ' No server: the window stays, with nothing to download, until it is closed; nothing is installed.
             F.cmdChkUpdate.PerformClick()
-            Assert.True(WaitFor(Function() Boton("Cancel") IsNot Nothing, 20000))
+            Assert.True(WaitFor(Function() Boton("Cancel") IsNot Nothing, 90000))
             Assert.Null(Boton("Download"))
             Assert.True(Pulsar("Cancel", Function() Boton("Cancel") Is Nothing))
             ' The stand-in serves a newer descriptor: its download button shows, and the helper copies it beside the program.
@@ -1920,19 +1921,20 @@ Public Class ProgramTests
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Xdg)
             Programa = Process.Start("mono", """" & Path.Combine(GL.RutaApp, "WinEdit.exe") & """")
             ' Its window up beside the test's own, so that it doesn't come up over the updater's buttons as they are clicked.
-            Assert.True(WaitFor(Function() Xdo("search --onlyvisible --name ^WinEdit$ getwindowname %2") IsNot Nothing, 20000))
+            Assert.True(WaitFor(Function() Xdo("search --onlyvisible --name ^WinEdit$ getwindowname %2") IsNot Nothing, 90000))
             F.cmdChkUpdate.PerformClick()
             Assert.True(Pulsar("Download", Function() Boton("Antes.de.continuar") IsNot Nothing), "no warning")
             Assert.True(Pulsar("OK", Function() Programa.HasExited), "not ended")
             ' Only what the server gave is installed: the descriptor and its syntax definition, as served.
             Dim Servido As Byte() = File.ReadAllBytes(Path.Combine(GL.RutaApp, "www", "winedit3", "CP121_ROM_276.xshd"))
-            Assert.True(WaitFor(Function() File.Exists(Xshd) AndAlso File.ReadAllBytes(Xshd).SequenceEqual(Servido), 10000))
+            Assert.True(WaitFor(Function() File.Exists(Xshd) AndAlso File.ReadAllBytes(Xshd).SequenceEqual(Servido), 60000))
             Assert.Contains("FILEVER=2", File.ReadAllText(Dsc))
             ' The same helper makes the program the user's application for .cp1 files.
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Xdg)
             F.mnAsociarExtensióncp1ConWinEdit3.PerformClick()
-            Assert.True(WaitFor(Function() File.Exists(Path.Combine(Xdg, "mimeapps.list")), 10000))
-            Assert.Contains("application/x-cp1=WinEdit-cp1.desktop", File.ReadAllText(Path.Combine(Xdg, "mimeapps.list")))
+            ' The list shows before its lines are written: the wait is for the line.
+            Dim Lista As String = Path.Combine(Xdg, "mimeapps.list")
+            Assert.True(WaitFor(Function() File.Exists(Lista) AndAlso File.ReadAllText(Lista).Contains("application/x-cp1=WinEdit-cp1.desktop"), 60000))
             Assert.Matches("Exec=mono "".*/WinEdit\.exe"" %f", File.ReadAllText(Path.Combine(Xdg, "applications", "WinEdit-cp1.desktop")))
         Finally
             If Programa IsNot Nothing AndAlso Not Programa.HasExited Then Programa.Kill()
